@@ -1,0 +1,158 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+    
+    '''<summary>
+    '''  ローカライズされた文字列などを検索するための、厳密に型指定されたリソース クラスです。
+    '''</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "2.0.0.0"),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+    Public Class Res_FormGraph
+        
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+        
+        Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+        
+        <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+        Friend Sub New()
+            MyBase.New
+        End Sub
+        
+        '''<summary>
+        '''  このクラスで使用されているキャッシュされた ResourceManager インスタンスを返します。
+        '''</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Brilavel.SmartSiteViewer.Res_FormGraph", GetType(Res_FormGraph).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  標準の CurrentUICulture プロパティをオーバーライドし、すべてのリソース検索に対してこの
+        '''  厳密に型指定されたリソース クラスを使用するオブジェクトです。
+        '''</summary>
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+        
+        Public Shared ReadOnly Property Res_ABExpansion() As String
+            Get
+                Return ResourceManager.GetString("Res_ABExpansion", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_Assignment() As String
+            Get
+                Return ResourceManager.GetString("Res_Assignment", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_AutoShaftSetting() As String
+            Get
+                Return ResourceManager.GetString("Res_AutoShaftSetting", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_CHSetting() As String
+            Get
+                Return ResourceManager.GetString("Res_CHSetting", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_CHSettings() As String
+            Get
+                Return ResourceManager.GetString("Res_CHSettings", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_ClipBoard() As String
+            Get
+                Return ResourceManager.GetString("Res_ClipBoard", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_CursorA() As String
+            Get
+                Return ResourceManager.GetString("Res_CursorA", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_CursorB() As String
+            Get
+                Return ResourceManager.GetString("Res_CursorB", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_GridLine() As String
+            Get
+                Return ResourceManager.GetString("Res_GridLine", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_MenuGraph() As String
+            Get
+                Return ResourceManager.GetString("Res_MenuGraph", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_MoveCursor() As String
+            Get
+                Return ResourceManager.GetString("Res_MoveCursor", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_MoveWave() As String
+            Get
+                Return ResourceManager.GetString("Res_MoveWave", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_PrePicture() As String
+            Get
+                Return ResourceManager.GetString("Res_PrePicture", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_ScopeExpand() As String
+            Get
+                Return ResourceManager.GetString("Res_ScopeExpand", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_StatisticsInformation() As String
+            Get
+                Return ResourceManager.GetString("Res_StatisticsInformation", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_TimeShaft() As String
+            Get
+                Return ResourceManager.GetString("Res_TimeShaft", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_YGridLine() As String
+            Get
+                Return ResourceManager.GetString("Res_YGridLine", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property Res_YShaft() As String
+            Get
+                Return ResourceManager.GetString("Res_YShaft", resourceCulture)
+            End Get
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,100 @@
+Namespace My.Resources
+'''<summary>
+'''  ローカライズされた文字列などを検索するための、厳密に型指定されたリソース クラスです。
+'''</summary>
+<Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "2.0.0.0"),  _
+ Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+Public Class Res_ClassOptionCSV
+    
+    Private Shared resourceMan As Global.System.Resources.ResourceManager
+    
+    Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+    
+    <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+    Friend Sub New()
+        MyBase.New
+    End Sub
+    
+    '''<summary>
+    '''  このクラスで使用されているキャッシュされた ResourceManager インスタンスを返します。
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Get
+            If Object.ReferenceEquals(resourceMan, Nothing) Then
+                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("SmartSiteUtility.Res_ClassOptionCSV", GetType(Res_ClassOptionCSV).Assembly)
+                resourceMan = temp
+            End If
+            Return resourceMan
+        End Get
+    End Property
+    
+    '''<summary>
+    '''  厳密に型指定されたこのリソース クラスを使用して、すべての検索リソースに対し、
+    '''  現在のスレッドの CurrentUICulture プロパティをオーバーライドします。
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+        Get
+            Return resourceCulture
+        End Get
+        Set
+            resourceCulture = value
+        End Set
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Comment() As String
+        Get
+            Return ResourceManager.GetString("Res_Comment", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Date() As String
+        Get
+            Return ResourceManager.GetString("Res_Date", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_MeasDate() As String
+        Get
+            Return ResourceManager.GetString("Res_MeasDate", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_MemberID() As String
+        Get
+            Return ResourceManager.GetString("Res_MemberID", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Message1() As String
+        Get
+            Return ResourceManager.GetString("Res_Message1", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Message2() As String
+        Get
+            Return ResourceManager.GetString("Res_Message2", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Message3() As String
+        Get
+            Return ResourceManager.GetString("Res_Message3", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Message4() As String
+        Get
+            Return ResourceManager.GetString("Res_Message4", resourceCulture)
+        End Get
+    End Property
+    
+    Public Overloads Shared ReadOnly Property Res_Unit() As String
+        Get
+            Return ResourceManager.GetString("Res_Unit", resourceCulture)
+        End Get
+    End Property
+End Class
+End Namespace

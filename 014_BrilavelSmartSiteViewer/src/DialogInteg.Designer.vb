@@ -1,0 +1,136 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class DialogInteg
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(DialogInteg))
+        Me.ButtonExecute = New System.Windows.Forms.Button()
+        Me.ButtonClose = New System.Windows.Forms.Button()
+        Me.PanelButton = New System.Windows.Forms.Panel()
+        Me.LabelTitle1 = New System.Windows.Forms.Label()
+        Me.GroupMember = New System.Windows.Forms.GroupBox()
+        Me.ControlDateAndMember1 = New Brilavel.SmartSiteViewer.ControlDateAndMember()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.PanelButton.SuspendLayout()
+        Me.GroupMember.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ButtonExecute
+        '
+        Me.ButtonExecute.Location = New System.Drawing.Point(0, 0)
+        Me.ButtonExecute.Name = "ButtonExecute"
+        Me.ButtonExecute.Size = New System.Drawing.Size(92, 32)
+        Me.ButtonExecute.TabIndex = 1
+        Me.ButtonExecute.Text = "実行"
+        Me.ButtonExecute.UseVisualStyleBackColor = True
+        '
+        'ButtonClose
+        '
+        Me.ButtonClose.Location = New System.Drawing.Point(108, 0)
+        Me.ButtonClose.Name = "ButtonClose"
+        Me.ButtonClose.Size = New System.Drawing.Size(92, 32)
+        Me.ButtonClose.TabIndex = 0
+        Me.ButtonClose.Text = "終了"
+        Me.ButtonClose.UseVisualStyleBackColor = True
+        '
+        'PanelButton
+        '
+        Me.PanelButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.PanelButton.Controls.Add(Me.ButtonExecute)
+        Me.PanelButton.Controls.Add(Me.ButtonClose)
+        Me.PanelButton.Location = New System.Drawing.Point(338, 213)
+        Me.PanelButton.Name = "PanelButton"
+        Me.PanelButton.Size = New System.Drawing.Size(201, 32)
+        Me.PanelButton.TabIndex = 0
+        '
+        'LabelTitle1
+        '
+        Me.LabelTitle1.Location = New System.Drawing.Point(12, 9)
+        Me.LabelTitle1.Name = "LabelTitle1"
+        Me.LabelTitle1.Size = New System.Drawing.Size(527, 53)
+        Me.LabelTitle1.TabIndex = 1
+        Me.LabelTitle1.Text = "指定された範囲のデータを積算して、新しい測定項目に保存します。"
+        '
+        'GroupMember
+        '
+        Me.GroupMember.Controls.Add(Me.ControlDateAndMember1)
+        Me.GroupMember.Location = New System.Drawing.Point(12, 83)
+        Me.GroupMember.Name = "GroupMember"
+        Me.GroupMember.Size = New System.Drawing.Size(526, 117)
+        Me.GroupMember.TabIndex = 5
+        Me.GroupMember.TabStop = False
+        Me.GroupMember.Text = "測定項目と範囲の設定"
+        '
+        'ControlDateAndMember1
+        '
+        Me.ControlDateAndMember1.EnableMember2 = True
+        Me.ControlDateAndMember1.Location = New System.Drawing.Point(6, 18)
+        Me.ControlDateAndMember1.Member1Text = "Item for calculation"
+        Me.ControlDateAndMember1.Member2Text = "Item for calculation"
+        Me.ControlDateAndMember1.Name = "ControlDateAndMember1"
+        Me.ControlDateAndMember1.Size = New System.Drawing.Size(513, 92)
+        Me.ControlDateAndMember1.SpanABText = "Time span for calculation"
+        Me.ControlDateAndMember1.SpanText = "計算する期間"
+        Me.ControlDateAndMember1.TabIndex = 1001
+        Me.ControlDateAndMember1.VisibleAB = False
+        Me.ControlDateAndMember1.VisibleMember2 = False
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 65)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(527, 10)
+        Me.GroupBox2.TabIndex = 4
+        Me.GroupBox2.TabStop = False
+        '
+        'DialogInteg
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(551, 257)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupMember)
+        Me.Controls.Add(Me.LabelTitle1)
+        Me.Controls.Add(Me.PanelButton)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "DialogInteg"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "積算"
+        Me.PanelButton.ResumeLayout(False)
+        Me.GroupMember.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Private WithEvents LabelTitle1 As System.Windows.Forms.Label
+    Private WithEvents ButtonExecute As System.Windows.Forms.Button
+    Private WithEvents ButtonClose As System.Windows.Forms.Button
+    Private WithEvents PanelButton As System.Windows.Forms.Panel
+    Private WithEvents ControlDateAndMember1 As ControlDateAndMember
+    Private WithEvents GroupMember As System.Windows.Forms.GroupBox
+    Private WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Window As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem_TileVertical As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem_TileHorizontal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip_ViewRange1 As Brilavel.SmartSiteViewer.ToolStrip_ViewRange
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSSVSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSSVSelectWindow As Brilavel.SmartSiteViewer.ToolStrip_SelectWindow
+    Friend WithEvents ToolStripSSVView As Brilavel.SmartSiteViewer.ToolStrip_OriginalButton
+    Friend WithEvents ToolStripSSVSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSSVSelect As Brilavel.SmartSiteViewer.ToolStrip_OriginalButton
+    Friend WithEvents ToolStripSSVViewSelect As Brilavel.SmartSiteViewer.ToolStrip_SelectView
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip_ReportStatus As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents MenuFileRecentOpenFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReportFormatFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuReportAuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReportAutoOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReportAutoMake As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuReportManual As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFilePrintGraph As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents MenuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileBarReLoad As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFileExcelOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileCSV As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFile_Separator_Save As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuFile_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuHelp_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuHelp_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuHelp_VersionInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip_OriginalButton1 As Brilavel.SmartSiteViewer.ToolStrip_OriginalButton
+    Friend WithEvents ToolStripSSVGraph As Brilavel.SmartSiteViewer.ToolStrip_OriginalPushButton
+    Friend WithEvents MenuFileReLoad As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileBarExcelOut As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Label_Date As System.Windows.Forms.Label
+    Friend WithEvents MenuFileExcelAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileExcelAB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileCsvAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileCsvAB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Menu2354FileOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuFileBarPrintGraph As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuCalc As System.Windows.Forms.ToolStripMenuItem
+End Class

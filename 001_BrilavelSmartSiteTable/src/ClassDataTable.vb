@@ -320,7 +320,7 @@ Namespace Brilavel.SmartSite.Table
 
             Catch ex As Exception
 
-                Throw New Exception(My.Resources.Res_ClassDataTable.Res_Err_MakeTempFile & vbCrLf & ex.Message)
+                Throw New Exception(Res_ClassDataTable.Res_Err_MakeTempFile & vbCrLf & ex.Message)
 
             End Try
 
@@ -366,7 +366,7 @@ Namespace Brilavel.SmartSite.Table
 
                 System.Runtime.InteropServices.Marshal.ReleaseComObject(excel)
 
-                Throw New Exception(My.Resources.Res_ClassDataTable.Res_Err_CreateExcelObj & ControlChars.CrLf)
+                Throw New Exception(Res_ClassDataTable.Res_Err_CreateExcelObj & ControlChars.CrLf)
 
             End If
 
@@ -388,7 +388,7 @@ Namespace Brilavel.SmartSite.Table
 
             Catch exp As Exception
 
-                Throw New Exception(My.Resources.Res_ClassDataTable.Res_Err_DelTempFile & ControlChars.CrLf & exp.Message)
+                Throw New Exception(Res_ClassDataTable.Res_Err_DelTempFile & ControlChars.CrLf & exp.Message)
 
             End Try
 

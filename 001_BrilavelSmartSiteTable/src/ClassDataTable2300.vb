@@ -34,8 +34,9 @@ Public Class ClassDataTable2300
         With retriever
             MyBase._RowHeadersCount = .RowHeadersCount
             MyBase._ColumnHeadersCount = .ColumnHeadersCount
-            MyBase.RowCount = .RowCount
+            ' Columns first: Mono's DataGridView refuses rows while it has no column.
             MyBase.ColumnCount = .ColumnCount
+            MyBase.RowCount = .RowCount
         End With ' retriever
 
         MyBase.Init()

@@ -10,6 +10,8 @@ Public Enum EnumPlotType
     PowerDown
     Events
     NotPlot
+    ' The graph's name for the kinds that get no mark.
+    MEMORY_END = NotPlot
 End Enum
 <Serializable()> _
 Public Class ClassAlarmDataItem

@@ -1,7 +1,7 @@
 Public Module Module2300Alarm
     ''' <summary>
     ''' Each value indexes ss, and the record type codes in Class2300Alarm map onto these values.
-    ''' LoOccur is 0 and each later name adds 1, so the last one, Demand2354DemandOver, is 36.
+    ''' LoOccur is 0 and each later name adds 1, so Demand2354DemandOver is 36.
     ''' </summary>
     Enum Enum2300Alarm
         ''' <summary>
@@ -46,6 +46,34 @@ Public Module Module2300Alarm
         Demand2354Recovery  ' デマンド警報解除 2012.04.04
         Demand2354DemandOver    ' デマンド超過  ロジック 更新 2012.04.04
         ' 並びを変えないこと
+        ' Kinds that the 2354 reader and the graph name; none of them has an entry in ss.
+        PowerOn
+        ExternalTrigger
+        Reset
+        UpperLimitInst
+        UpperLimitInstRecover
+        UpperLimitAve
+        UpperLimitAveRecover
+        UpperLimitMax
+        UpperLimitMaxRecover
+        UpperLimitMin
+        UpperLimitMinRecover
+        UpperLimitLeak
+        UpperLimitLeakRecover
+        UpperLimitHarmonic
+        UpperLimitHarmonicRecover
+        LowerLimitInst
+        LowerLimitInstRecover
+        LowerLimitAve
+        LowerLimitAveRecover
+        ' Other names of the kinds above.
+        WaveTrigger = Trigger
+        WAVE = Trigger
+        PowerOff = PowerDown
+        UpperLimit = HiOccur
+        UpperLimitRecover = HiRecovery
+        LowerLimit = LoOccur
+        LowerLimitRecover = LoRecovery
     End Enum
 
     ''' <summary>

@@ -22,6 +22,12 @@ End Class
 
 'Power設定保存用クラス
 <Serializable()> Public Class ClassPowerCalcSetting
+    ''' <summary>Values of Wiring, in the order of the wiring combo box.</summary>
+    Public Enum PowerWiring
+        ekW1P2W
+        ekW1P3W
+        ekW3P3W
+    End Enum
     ''' <summary>
     ''' Of these setting classes, only this one is marked Serializable.
     ''' </summary>

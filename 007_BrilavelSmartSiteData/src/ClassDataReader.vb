@@ -49,7 +49,7 @@ Public MustInherit Class ClassDataReader
     Public Function GetLastReadError() As Boolean Implements IDataReader.GetLastReadError
         Return LastReadError
     End Function
-    Protected Property ReadMode() As IDataReader.idrReadMode
+    Public Property ReadMode() As IDataReader.idrReadMode Implements IDataReader.ReadMode
         Get
             Return _ReadMode
         End Get
@@ -58,7 +58,7 @@ Public MustInherit Class ClassDataReader
         End Set
     End Property
     Private _ReadMode As IDataReader.idrReadMode = IDataReader.idrReadMode.The0HourIsToday
-    Protected Overridable Property ReadForDisplay() As Boolean
+    Public Overridable Property ReadForDisplay() As Boolean Implements IDataReader.ReadForDisplay
         Get
             Return _ReadForDisplay
         End Get

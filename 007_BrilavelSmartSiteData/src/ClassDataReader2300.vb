@@ -12,14 +12,16 @@ Partial Public Class ClassDataReader2300
 #End Region
 
 #Region " データリーダー（CSV＆dllライブラリ使用） "
-  Public Declare Function DLLCsvRead Lib "HiViewer.dll" Alias "CsvRead" (ByRef pReadCount As Integer, _
+  ' DataDate crosses as OLE dates (how .NET marshals a DateTime): Mono marshals no DateTime
+  ' array, so DLLCsvRead (ClassDataReader2300.2.vb) converts them.
+  Private Declare Function CsvRead Lib "HiViewer.dll" (ByRef pReadCount As Integer, _
                                      ByVal FileName As String, _
                                      ByVal MemberCount As Int32, _
                                      ByVal HeaderLineCount As Integer, _
                                      ByVal FileDate As Date, _
                                      ByVal StartIndex As Integer, _
                                      ByVal ArraySize As Integer, _
-                  <[In](), Out()> ByVal DataDate() As DateTime, _
+                  <[In](), Out()> ByVal DataDate() As Double, _
                   <[In](), Out()> ByVal DataX() As Integer, _
                   <[In](), Out()> ByVal DataY(,) As Single, _
                                      ByVal OptSkip0Hour As Integer, _
@@ -131,7 +133,7 @@ ERR_TRAP:
 
 #Region " メンバー情報読込み "
   ''' <summary>表示用に読み込みを行うかどうか</summary>
-  Protected Overrides Property ReadForDisplay() As Boolean
+  Public Overrides Property ReadForDisplay() As Boolean
     Get
       Return MyBase.ReadForDisplay
     End Get

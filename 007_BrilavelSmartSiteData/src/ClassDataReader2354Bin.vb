@@ -448,7 +448,7 @@ Public Class ClassDataReader2354Bin
         Dim IniFile As String = IO.Path.Combine(RecFolder, "SET\master.ini")
 
         If Not IO.File.Exists(IniFile) Then
-            Errmsg = My.Resources.Res_ClassDataReader2300.Res_Message1
+            Errmsg = CommonResource.My.Resources.Res_ClassDataReader2300.Res_Message1
             Return Lst
         End If
 
@@ -487,7 +487,7 @@ Public Class ClassDataReader2354Bin
         Catch ex As Exception
             ' A parse error keeps the modules read so far but sets the message, which makes
             ' CreateMember report zero members.
-            Errmsg = My.Resources.Res_ClassDataReader2300.Res_Message2 & vbCrLf & ex.Message
+            Errmsg = CommonResource.My.Resources.Res_ClassDataReader2300.Res_Message2 & vbCrLf & ex.Message
         Finally
             sr.Close()
             sr.Dispose()

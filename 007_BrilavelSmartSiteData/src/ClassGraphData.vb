@@ -252,6 +252,12 @@ Partial Public Class ClassGraphData
         month
         year
         _date
+        ' Other names of the methods above.
+        BeforeDay = day
+        BeforeWeek = week
+        BeforeMonth = month
+        SpecifiedDate = _date
+        EditedDate = _date
     End Enum
 #Region "プロパティー"
     Public Event UpDateCursorValue()
@@ -339,8 +345,8 @@ Partial Public Class ClassGraphData
                                                  CursorDate(CursorKind.CursorB))
 
             cur_index = ch
-            _cursorABValue(cur_index).CurAValue = MeasCHList(ch).MeasValue(CursorDate(CursorKind.CursorA))
-            _cursorABValue(cur_index).CurBValue = MeasCHList(ch).MeasValue(CursorDate(CursorKind.CursorB))
+            _cursorABValue(cur_index).CurAValue = MeasCHList(ch).Value(CursorDate(CursorKind.CursorA))
+            _cursorABValue(cur_index).CurBValue = MeasCHList(ch).Value(CursorDate(CursorKind.CursorB))
             _cursorABValue(cur_index).Max = ab_data.Max
             _cursorABValue(cur_index).Min = ab_data.Min
             _cursorABValue(cur_index).MaxValueDate = ab_data.MaxDate

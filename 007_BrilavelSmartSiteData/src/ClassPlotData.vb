@@ -48,6 +48,14 @@ Public Class ClassPlotData
     End Property
 
     ''' <summary>
+    ''' Moves the time back by d's ticks, e.g. 10:30 on a day less that day's 10:00 gives 00:30 on
+    ''' 0001-01-01 (relative and compare modes).
+    ''' </summary>
+    Public Sub SubMeasDate(ByVal d As Date)
+        _measDate = _measDate.AddTicks(-d.Ticks)
+    End Sub
+
+    ''' <summary>
     ''' データがどちらが遅い時刻のデータかを決める
     ''' </summary>
     ''' <param name="other">比べるもの</param>

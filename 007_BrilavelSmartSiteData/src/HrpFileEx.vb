@@ -326,12 +326,12 @@ Public Class ClassHrpFileEx
 
 
         'ミリ秒以下を0にする
-        StdDate = New DateTime(StdDate.Ticks \ 10000000 * 10000000)
+        StdDate = New DateTime((StdDate.Ticks \ 10000000) * 10000000)
 
-        ' Ticks \ 10000000 * 10000000 drops fractions of a second (there are 10,000,000 ticks
+        ' (Ticks \ 10000000) * 10000000 drops fractions of a second (there are 10,000,000 ticks
         ' per second), so 10:00:05.7 becomes 10:00:05. StdDate was truncated the same way
         ' above, but only after it was compared with the untruncated first entry.
-        Dim FromDate As DateTime = New DateTime(DateList(0).Ticks \ 10000000 * 10000000)
+        Dim FromDate As DateTime = New DateTime((DateList(0).Ticks \ 10000000) * 10000000)
         Dim ToDate As DateTime = StdDate
         ' The entries alternate: an even index starts a recording segment and an odd index
         ' starts a pause. Segment i runs from entry i-1 to entry i, and it is recording when i
@@ -344,7 +344,7 @@ Public Class ClassHrpFileEx
         For i As Integer = 1 To DateList.Count - 1
 
             'ミリ秒以下を0にする
-            ToDate = New DateTime(DateList(i).Ticks \ 10000000 * 10000000)
+            ToDate = New DateTime((DateList(i).Ticks \ 10000000) * 10000000)
 
             '処理の対象が（一時停止区間・記録実行区間を）から終わる区間かを算出する
             'i + 1回目

@@ -5,7 +5,11 @@ Public Interface IDataReader
     Enum idrReadMode As Integer
         The0HourIsPrevDay = 0
         The0HourIsToday = 1
+        StartAtSecond0 = The0HourIsToday
     End Enum
+
+    Property ReadMode() As idrReadMode
+    Property ReadForDisplay() As Boolean
 
     ''' <summary>
     ''' The arguments match FormDoing.DispProgressBar, so a handler can pass them straight

@@ -10,6 +10,15 @@ Public Module ModuleLib
         Inst
         Integ
         Logic
+        ' Kinds that the item-select form removes from its lists; no reader gives them.
+        [Option]
+        Reference
+        Calculation
+        制御
+        設定
+        ' Other names of Integ.
+        Integral = Integ
+        MEMBER_ATTRI_INTEG = Integ
     End Enum
 
     ''' <summary>
@@ -74,4 +83,17 @@ End Module
 Public Enum CursorKind
     CursorA
     CursorB
+    ' Other names of the two cursors.
+    A = CursorA
+    B = CursorB
+    スタート = CursorA
+    エンド = CursorB
+End Enum
+
+''' <summary>
+''' Value kinds of a member in the module record; All (0) is passed where a made member has no
+''' hardware channel of its own.
+''' </summary>
+Public Enum RecMduValueTypes
+    All
 End Enum

@@ -17,8 +17,8 @@ Public Class ClassExcelCheck
                 iExcel2007Installed = CInt(IIf(証明書Obj.IsExcel2007(), 2007, 2000))
                 Call 証明書Obj.DisposeExcelObject(True)
             End If
-            ' The COM wrapper is released on both paths.
-            Call System.Runtime.InteropServices.Marshal.ReleaseComObject(証明書Obj)
+            ' The COM wrapper is released on both paths (the stand-in in stubs/HiExcel is no COM object).
+            If System.Runtime.InteropServices.Marshal.IsComObject(証明書Obj) Then Call System.Runtime.InteropServices.Marshal.ReleaseComObject(証明書Obj)
         End If
         ' Both -1 and 2000 count as not installed.
         Return iExcel2007Installed = 2007
@@ -28,7 +28,7 @@ Public Class ClassExcelCheck
         If IsFileExtentionExcel2007(FileName) = False Then Return True
         If IsExcel2007Installed() Then Return True
         If fMsg Then
-            [Lib].ModuleSystem.AppMsgBox(My.Resources.Res_ClassExcelReport.Res_Not2007, MsgBoxStyle.Exclamation)
+            [Lib].ModuleSystem.AppMsgBox(Res_ClassExcelReport.Res_Not2007, MsgBoxStyle.Exclamation)
         End If
 
         Return False
@@ -52,7 +52,7 @@ Public Class ClassExcelCheck
             End If
         Next
         If b2003 AndAlso b2007 Then
-            [Lib].ModuleSystem.AppMsgBox(My.Resources.Res_ControlReport.Res_SameExt, MsgBoxStyle.Exclamation)
+            [Lib].ModuleSystem.AppMsgBox(Res_ControlReport.Res_SameExt, MsgBoxStyle.Exclamation)
             Return False
         End If
         Return True

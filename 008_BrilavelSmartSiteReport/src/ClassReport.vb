@@ -28,7 +28,7 @@ Partial Public Class ClassReport
         OwnerForm = Owner
 
         ' The timer starts in Invaild mode, so nothing fires until StartAutoReportTimer.
-        ConstTimer = New [Lib].ClassConstTimer2([Lib].ClassConstTimer2.EnumMode.Invaild, 1, Nothing)
+        ConstTimer = New [Lib].ClassConstTimer2([Lib].ClassConstTimer2.EnumMode.Off, 1, Nothing)
         AddHandler ConstTimer.TimeArrived, AddressOf Timer_TimeArrived
 
         ' Once the form is gone, OwnerForm is Nothing and the Invoke calls are skipped.
@@ -67,7 +67,7 @@ Partial Public Class ClassReport
     End Sub
 
     Private Sub StopAutoReportTimer()
-        ConstTimer.Change([Lib].ClassConstTimer2.EnumMode.Invaild, 1, Nothing)
+        ConstTimer.Change([Lib].ClassConstTimer2.EnumMode.Off, 1, Nothing)
     End Sub
 
     Public Function SetRecFile(ByVal RecFileName As String) As ClassReportSetting
@@ -252,7 +252,7 @@ Partial Public Class ClassReport
         Return [Lib].ObjectSerialize(GetSettingFileName(s.RecFile), s, True)
     End Function
 
-    Public ReadOnly Property IsRunning() As Boolean
+    Public ReadOnly Property IsRunning() As Boolean Implements LibMail.IEventObject.IsRunning
         Get
             Return Setting.IsRunning
         End Get
@@ -271,7 +271,7 @@ Partial Public Class ClassReport
             Return Setting.ObjectID
         End Get
     End Property
-    Public Sub SetAndSaveObjectID(ByVal id As Long)
+    Public Sub SetAndSaveObjectID(ByVal id As Long) Implements LibMail.IEventObject.SetAndSaveObjectID
         Setting.ObjectID = id
         WriteReportSetting(Setting)
     End Sub

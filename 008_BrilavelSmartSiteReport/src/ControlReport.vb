@@ -33,23 +33,23 @@ Partial Friend Class ControlReport
 
     ''' <summary>表示リソースを初期化する</summary>
     Private Sub InitResources()
-        CheckExec.Text = My.Resources.Res_ControlReport.Res_MakeReport
-        CheckD.Text = My.Resources.Res_ControlReport.Res_DailyReportFormat
-        CheckM.Text = My.Resources.Res_ControlReport.Res_MonthlyReportFormat
-        LabelSheetD.Text = My.Resources.Res_ControlReport.Res_UseSheetCount
-        LabelSheetM.Text = My.Resources.Res_ControlReport.Res_UseSheetCount
-        LabelSheetY.Text = My.Resources.Res_ControlReport.Res_UseSheetCount
+        CheckExec.Text = Res_ControlReport.Res_MakeReport
+        CheckD.Text = Res_ControlReport.Res_DailyReportFormat
+        CheckM.Text = Res_ControlReport.Res_MonthlyReportFormat
+        LabelSheetD.Text = Res_ControlReport.Res_UseSheetCount
+        LabelSheetM.Text = Res_ControlReport.Res_UseSheetCount
+        LabelSheetY.Text = Res_ControlReport.Res_UseSheetCount
 
-        ButtonD.Text = My.Resources.Res_ControlReport.Res_Reference
-        ButtonM.Text = My.Resources.Res_ControlReport.Res_Reference
-        ButtonY.Text = My.Resources.Res_ControlReport.Res_Reference
-        ButtonFolder.Text = My.Resources.Res_ControlReport.Res_Reference
-        LabelFolder.Text = My.Resources.Res_ControlReport.Res_SaveFolder
-        LabelFileName.Text = My.Resources.Res_ControlReport.Res_SaveFileName
+        ButtonD.Text = Res_ControlReport.Res_Reference
+        ButtonM.Text = Res_ControlReport.Res_Reference
+        ButtonY.Text = Res_ControlReport.Res_Reference
+        ButtonFolder.Text = Res_ControlReport.Res_Reference
+        LabelFolder.Text = Res_ControlReport.Res_SaveFolder
+        LabelFileName.Text = Res_ControlReport.Res_SaveFileName
 
-        ButtonCheck.Text = My.Resources.Res_ControlReport.Res_ConfirmationItem
-        CheckCellAutoWidth.Text = My.Resources.Res_ControlReport.Res_CellWidthAdjustment
-        CheckUseMacro.Text = My.Resources.Res_ControlReport.Res_PracticeFormatFile
+        ButtonCheck.Text = Res_ControlReport.Res_ConfirmationItem
+        CheckCellAutoWidth.Text = Res_ControlReport.Res_CellWidthAdjustment
+        CheckUseMacro.Text = Res_ControlReport.Res_PracticeFormatFile
     End Sub
 
 #Region " 表示情報のロード、セーブ処理 "  '=========================================
@@ -142,7 +142,7 @@ Partial Friend Class ControlReport
             ' NG!
             ctl = TextFooter
         ElseIf Not s.Daily.Enabled AndAlso Not s.Monthly.Enabled AndAlso Not s.Yearly.Enabled Then
-            msg = My.Resources.Res_ControlReport.Res_Message1
+            msg = Res_ControlReport.Res_Message1
             ctl = Nothing
         Else
             Try
@@ -150,19 +150,19 @@ Partial Friend Class ControlReport
                 ' The first failure wins, and focus goes to its browse button because the path
                 ' boxes are read-only.
                 If s.SaveFolder = String.Empty OrElse Not IO.Directory.Exists(s.SaveFolder) Then
-                    msg = My.Resources.Res_ControlReport.Res_Message2
+                    msg = Res_ControlReport.Res_Message2
                     ctl = ButtonFolder
                     GoTo lblErrReturn
                 End If
 
                 If s.Daily.Enabled AndAlso (s.Daily.FileName = String.Empty OrElse Not IO.File.Exists(s.Daily.FileName)) Then
-                    msg = My.Resources.Res_ControlReport.Res_Message3
+                    msg = Res_ControlReport.Res_Message3
                     ctl = ButtonD
                     GoTo lblErrReturn
                 End If
 
                 If s.Monthly.Enabled AndAlso (s.Monthly.FileName = String.Empty OrElse Not IO.File.Exists(s.Monthly.FileName)) Then
-                    msg = My.Resources.Res_ControlReport.Res_Message4
+                    msg = Res_ControlReport.Res_Message4
                     ctl = ButtonM
                     GoTo lblErrReturn
                 End If
@@ -175,7 +175,7 @@ Partial Friend Class ControlReport
             Catch ex As Exception
                 ' Any exception from the existence checks is reported with this single generic
                 ' message.
-                msg = My.Resources.Res_ControlReport.Res_Message5
+                msg = Res_ControlReport.Res_Message5
                 ctl = Nothing
                 GoTo lblErrReturn
             End Try
@@ -216,7 +216,7 @@ lblErrReturn:
         With d
             .SelectedPath = TextFolder.Text
             .ShowNewFolderButton = True
-            .Description = My.Resources.Res_ControlReport.Res_Message6
+            .Description = Res_ControlReport.Res_Message6
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 TextFolder.Text = .SelectedPath
             End If
@@ -238,8 +238,8 @@ lblErrReturn:
 
         Dim d As New OpenFileDialog
         With d
-            .Filter = My.Resources.Res_ControlReport.Res_Template
-            .Title = My.Resources.Res_ControlReport.Res_ReportFormatFileSelect
+            .Filter = Res_ControlReport.Res_Template
+            .Title = Res_ControlReport.Res_ReportFormatFileSelect
             .FileName = box.Text
         End With
         If d.ShowDialog() = Windows.Forms.DialogResult.OK Then

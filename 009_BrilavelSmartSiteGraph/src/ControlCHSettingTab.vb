@@ -148,8 +148,8 @@ Public Class ControlCHSettingTab
                         dataGridView1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
                     End If
 
-                    Call InitDataGridViewHeader(dataGridView1, True)
                     Call InitDataGridViewStyle(dataGridView1)
+                    Call InitDataGridViewHeader(dataGridView1, True)
                     Call DisplayCHInfo(dataGridView1, True, _fDiff)
                 End With
 
@@ -169,8 +169,8 @@ Public Class ControlCHSettingTab
                             .Controls.Add(dataGridView2)
                             dataGridView2.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
                         End If
-                        Call InitDataGridViewHeader(dataGridView2, False)
                         Call InitDataGridViewStyle(dataGridView2)
+                        Call InitDataGridViewHeader(dataGridView2, False)
                         Call DisplayCHInfo(dataGridView2, False, _fDiff)
                     End With
                 End If

@@ -102,7 +102,7 @@ Partial Class ControlCursorView
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.Color.White
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.Color.Black
         Me.CursorDataView.RowsDefaultCellStyle = DataGridViewCellStyle3
-        Me.CursorDataView.RowTemplate.Height = 15
+        Me.CursorDataView.RowTemplate.Height = 19
         Me.CursorDataView.Size = New System.Drawing.Size(833, 165)
         Me.CursorDataView.TabIndex = 16
         '

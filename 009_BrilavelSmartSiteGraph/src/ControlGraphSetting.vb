@@ -522,6 +522,15 @@ Partial Public Class ControlGraphSetting
         'y軸用タブのコントロールを選択する。
         TabYMultiAxis.Visible = True
     End Sub
+    ''' <summary>
+    ''' A channel box of an axis tab shows or hides the channel on that axis.
+    ''' </summary>
+    Private Sub CHChange(ByVal sender As ControlYMultiAxisSetting, ByVal chIndex As Integer)
+        If Builder Is Nothing OrElse IsDisableEventHandler() OrElse chIndex < 0 Then Exit Sub
+        Builder.Axis(ctrlYMultiAxis.IndexOf(sender)).CHVisible(chIndex) = sender.CHVisible(chIndex)
+        Builder.DisplayPanel_DrawGraph(True)
+    End Sub
+
     Private Sub TabYMultiAxis_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabYMultiAxis.SelectedIndexChanged
 
         If Builder Is Nothing OrElse IsDisableEventHandler() Then Exit Sub

@@ -148,6 +148,33 @@ Public Class ControlTestCondition
     End Sub
 
 
+    ''' <summary>
+    ''' Standard time axis scale: that of a new graph setting.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        If Builder Is Nothing Then Exit Sub
+        Dim standard As Long = New Brilavel.SmartSite.Graph.SaveGraphSetting().DivisionIntervalX
+        For i As Integer = 0 To Builder.dataTimeString.Length - 1
+            If Builder.TimeAxisItem(i).DivisionIntervalX = standard Then
+                Builder.GraphOperation(AwGraphBuilder.GraphOperationItem.TimeAxis, Builder.TimeAxisItem(i))
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Reduces the graph: the next larger time axis scale.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        If Builder Is Nothing Then Exit Sub
+        For i As Integer = 0 To Builder.dataTimeString.Length - 1
+            If Builder.TimeAxisItem(i).DivisionIntervalX > Builder.DivisionIntervalX.Ticks Then
+                Builder.GraphOperation(AwGraphBuilder.GraphOperationItem.TimeAxis, Builder.TimeAxisItem(i))
+                Exit Sub
+            End If
+        Next
+    End Sub
+
     'データ更新
     Private Sub UpdateData(ByVal sender As ClassGraphData)
         ' Changing Checked here raises CheckedChanged, which writes the same mode back and raises

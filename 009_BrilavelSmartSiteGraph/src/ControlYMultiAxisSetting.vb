@@ -122,6 +122,28 @@ Public Class ControlYMultiAxisSetting
         EnableEventHandler()
     End Sub
 
+    ''' <summary>
+    ''' Shows the axis's settings: comment, channels, scale, grid, kind, limits and span.
+    ''' </summary>
+    Public Sub Update_GraphSetting(ByVal sender As Data.ClassGraphData)
+        DisableEventHandler()
+        txtComment.Text = Axis.AxisComment
+        For i As Integer = 0 To CheckCHList.GetUpperBound(0)
+            CheckCHList(i).Visible = i < Graph.RealCHCount
+            CheckCHList(i).Checked = Axis.CHVisible(i)
+        Next
+        ControlYScale1.cboYScale.SelectedIndex = Builder.YAxisIndex(Axis.AxisIndex)
+        ControlGridSetting2.TrackBar1.Value = ToYGridIndex(Axis.GridY_divisionCount)
+        chkIntegrate.Checked = Axis.AxisGraphKind = GraphKind.INTEGRATE
+        chkLogic.Checked = Axis.AxisGraphKind = GraphKind.LOGIC
+        chkDispLimit.Checked = Axis.IsBoundary
+        RadioButton1.Checked = Axis.BoundaryKind = AxisBoundaryKind.FillPaint
+        RadioButton2.Checked = Axis.BoundaryKind = AxisBoundaryKind.DrawLine
+        TextLo.Text = Axis.DrawMinValue.ToString
+        TextHi.Text = Axis.DrawMaxValue.ToString
+        EnableEventHandler()
+    End Sub
+
     Private Function ToYGridIndex(ByVal g As Integer) As Integer
         ' Track bar positions 0 to 4 map to 1, 2, 4, 8 and 16 divisions; for example 8 gives 3. A
         ' count not in the list falls back to 2, which is 4 divisions.

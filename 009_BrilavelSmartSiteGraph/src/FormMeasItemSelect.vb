@@ -186,9 +186,9 @@ Public Class FormMeasItemSelect
                 Return ret
             End If
 
-            MsgBox(My.Resources.Res_FormMeasItemSelect.Res_Text1 & _
+            MsgBox(CommonResource.My.Resources.Res_FormMeasItemSelect.Res_Text1 & _
                    ChMaxCount.ToString() & _
-                   My.Resources.Res_FormMeasItemSelect.Res_Text2)
+                   CommonResource.My.Resources.Res_FormMeasItemSelect.Res_Text2)
 
             ret = False
         End If
@@ -288,9 +288,9 @@ Public Class FormMeasItemSelect
         ' For example, 14 checked plus 3 selected makes 17, which is over 16, so the addition is
         ' refused.
         If ChMaxCount < CheckedCount + SelectedCount Then
-            MsgBox(My.Resources.Res_FormMeasItemSelect.Res_Text1 & _
+            MsgBox(CommonResource.My.Resources.Res_FormMeasItemSelect.Res_Text1 & _
                    ChMaxCount.ToString() & _
-                   My.Resources.Res_FormMeasItemSelect.Res_Text2)
+                   CommonResource.My.Resources.Res_FormMeasItemSelect.Res_Text2)
 
             Return False
         End If
@@ -303,10 +303,10 @@ Public Class FormMeasItemSelect
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub InitResources()
-        Me.Text = My.Resources.Res_FormMeasItemSelect.Res_ItemSelect
-        Me.ColumnMemberID.HeaderText = My.Resources.Res_FormMeasItemSelect.Res_MemberID
-        Me.MenuItemAlignMemberID.Text = My.Resources.Res_FormMeasItemSelect.Res_MenuItemAlignMemberID
-        Me.GroupMemberID.Text = My.Resources.Res_FormMeasItemSelect.Res_GroupMemberID
+        Me.Text = CommonResource.My.Resources.Res_FormMeasItemSelect.Res_ItemSelect
+        Me.ColumnMemberID.HeaderText = CommonResource.My.Resources.Res_FormMeasItemSelect.Res_MemberID
+        Me.MenuItemAlignMemberID.Text = CommonResource.My.Resources.Res_FormMeasItemSelect.Res_MenuItemAlignMemberID
+        Me.GroupMemberID.Text = CommonResource.My.Resources.Res_FormMeasItemSelect.Res_GroupMemberID
     End Sub
 
 #End Region

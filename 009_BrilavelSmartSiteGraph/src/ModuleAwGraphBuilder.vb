@@ -15,26 +15,26 @@ Public Module ModuleAwGraphBuilder
         If Module9768Option.IsAppForLR5000() Then
             Return "" 'LRの場合は表示しない
         End If
-        Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AllCommon.ResC_CH
+        Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AllCommon.ResC_CH
     End Function
 
     Public Function CHNumString() As String
         If Module9768Option.IsAppForLR5000() Then
-            Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AllCommon.ResC_Item
+            Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AllCommon.ResC_Item
         End If
-        Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AllCommon.ResC_CH
+        Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AllCommon.ResC_CH
     End Function
     Public Function CHSettingString() As String
         If Module9768Option.IsAppForLR5000() Then
-            Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AwGraphBuilder.Res_ItemSetting
+            Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AwGraphBuilder.Res_ItemSetting
         End If
-        Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AwGraphBuilder.Res_CHSetting
+        Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AwGraphBuilder.Res_CHSetting
     End Function
     Public Function CHDispString() As String
         If Module9768Option.IsAppForLR5000() Then
-            Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AwGraphBuilder.Res_DispItem
+            Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AwGraphBuilder.Res_DispItem
         End If
-        Return Global.Brilavel.SmartSite.Graph.My.Resources.Res_AwGraphBuilder.Res_DispCH
+        Return Global.Brilavel.SmartSite.CommonResource.My.Resources.Res_AwGraphBuilder.Res_DispCH
     End Function
 
 End Module

@@ -390,6 +390,9 @@ Public Module ModuleSystem
     End Function
 
     Private Function BackupFileName(ByVal FileName As String, Optional ByVal fPrev As Boolean = False) As String
+        ' Under Mono Path.Combine joins with "/" while HomePathYen ends in "\": both are compared in "\" form.
+        FileName = FileName.Replace("/", "\")
+        Dim HomePathYen As String = ModuleSystem.HomePathYen.Replace("/", "\")
         If fPrev Then
             ' The file name is lowercased, and the lowercased home prefix is swapped for the
             ' backup folder. Example: "C:\App\Setting\A.xml" with home "C:\App\" becomes
@@ -504,6 +507,10 @@ Public Module ModuleSystem
         Private Shared LogList As New List(Of String)
         Public Shared FileHeader As String = "V_"
         Public Shared OutLogEnabled As Boolean = True
+        ''' <summary>Message IDs for OutLog; Debug is the default ID 900.</summary>
+        Public Enum LOG_LEVEL As Integer
+            Debug = 900
+        End Enum
 
         Public Shared Sub OutLog(ByVal Msg As String, Optional ByVal MsgID As Integer = 900)
             If OutLogEnabled = False Then

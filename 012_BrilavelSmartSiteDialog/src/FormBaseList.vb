@@ -15,6 +15,10 @@ Public Class FormBaseList
     ''' </summary>
     Private ListSelectedRecMember As New List(Of ClassRecMember)
     Private fInitializing As Boolean
+    ''' <summary>
+    ''' Set while EndEdit runs: Mono's EndEdit commits the cell again, which raises CellValueChanged.
+    ''' </summary>
+    Private fEndEdit As Boolean
     Protected fInstancing As Boolean
 
 #Region " Windows フォーム デザイナによって生成されたコード "
@@ -650,9 +654,11 @@ Public Class FormBaseList
 
             dc = Me.DataGridView1.CurrentCell
             ' EndEdit is called only when the changed cell is the current one.
-            If dc.ColumnIndex = e.ColumnIndex AndAlso dc.RowIndex = e.RowIndex Then
+            If dc.ColumnIndex = e.ColumnIndex AndAlso dc.RowIndex = e.RowIndex AndAlso Not fEndEdit Then
                 '↓ロジックの場合は不要か？
+                fEndEdit = True
                 Me.DataGridView1.EndEdit()
+                fEndEdit = False
             End If
             dc = Nothing
         End If

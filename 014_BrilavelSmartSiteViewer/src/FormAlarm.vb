@@ -24,6 +24,9 @@ Public Class FormAlarm
         MyBase.New()
         ModuleFormTool.AutoScaleModeSetting(Me)
         InitializeComponent()
+        ' Under Mono an auto-sized MDI child does not lay out its docked list again once it has been
+        ' restored to its small normal size and maximized anew, so the list stayed 1 pixel high.
+        Me.AutoSize = False
         ModuleFormTool.DefaultFontSetting(Me)
         ' Must run after InitializeComponent, because the columns do not exist before it.
         InitResources()

@@ -561,7 +561,10 @@ not_first:
                 .WindowState = FormWindowState.Maximized
             End If
             .MdiParent = Me
-            .Dock = DockStyle.Fill
+            ' A maximized child, and any child beside one, is shown maximized and fills the MDI area;
+            ' docking it as well makes Mono's MDI layout and the graph's sizing resize each other
+            ' without end.
+            If Not Array.Exists(Me.MdiChildren, Function(c) c.WindowState = FormWindowState.Maximized) Then .Dock = DockStyle.Fill
             .ControlBox = False
             .Show()
         End With

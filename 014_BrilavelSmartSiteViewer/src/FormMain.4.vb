@@ -77,7 +77,7 @@ Partial Friend Class FormMain
                     RemoveHandler .CompareMethodChanged, AddressOf ControlGraph_CompareMethodChanged
                     RemoveHandler .CompareDateChanged, AddressOf ControlGraph_CompareDateChanged
                     ' Removed under the same option check that governs this event.
-                    If Brilavel.SmartSite.Lib.Module9768Option.IsOptionMatsushitaMultiTestEnabled() Then
+                    If Brilavel.SmartSite.Lib.Module9768Option.IsOptionBravirexMultiTestEnabled() Then
                         RemoveHandler .RelativeModeChanged, AddressOf ControlGraph_RelativeModeChanged
                     End If
                     .Dispose()
@@ -323,6 +323,39 @@ Partial Friend Class FormMain
 #Region "表示開始日、表示終了日を計算し、グラフの上部に表示する"
 
     ''' <summary>
+    ''' The shown range as whole days, both ends included, as the readers' ReadData takes it: from
+    ''' the standard date forward (DispFrom) or up to it, over the span (Day1..OneWeek = value + 1
+    ''' days, OneMonth, ThisMonth = the standard date's month, All = oldest to newest day).
+    ''' </summary>
+    Private Shared Sub CalcDispDate(ByVal ReaderList As List(Of IDataReader), ByVal StandardDate As Date, ByVal DispFrom As Boolean, ByVal DispSpan As ModuleSpan.EnumSpan, ByRef StartDate As Date, ByRef StopDate As Date)
+        Dim std As Date = ModuleValue.ToYMD(StandardDate)
+        Select Case DispSpan
+            Case ModuleSpan.EnumSpan.All
+                StartDate = ModuleValue.ToYMD(GetOldestDate(ReaderList))
+                StopDate = ModuleValue.ToYMD(GetNewestDate(ReaderList))
+            Case ModuleSpan.EnumSpan.ThisMonth
+                StartDate = New Date(std.Year, std.Month, 1)
+                StopDate = StartDate.AddMonths(1).AddDays(-1)
+            Case ModuleSpan.EnumSpan.OneMonth
+                If DispFrom Then
+                    StartDate = std
+                    StopDate = std.AddMonths(1).AddDays(-1)
+                Else
+                    StartDate = std.AddMonths(-1).AddDays(1)
+                    StopDate = std
+                End If
+            Case Else
+                If DispFrom Then
+                    StartDate = std
+                    StopDate = std.AddDays(DispSpan)
+                Else
+                    StartDate = std.AddDays(-DispSpan)
+                    StopDate = std
+                End If
+        End Select
+    End Sub
+
+    ''' <summary>
     ''' The comparison start is derived from the display start, then clamped to the day of the
     ''' oldest loaded data. For example, a start of 15 Mar with BeforeMonth gives 15 Feb, or 1 Mar
     ''' if the oldest data is 1 Mar.
@@ -524,6 +557,9 @@ Partial Friend Class FormMain
                     CheckFlag = True
                     FormList(i).Visible = True
                     FormList(i).BringToFront()
+                    ' Activating the child also shows it maximized when the MDI area is; Mono does not do
+                    ' that on BringToFront alone.
+                    FormList(i).Activate()
                     Exit Sub
                 End If
                 ' Every child ahead of the match is hidden. Later children keep their state.

@@ -497,7 +497,7 @@ Partial Friend Class FormMain
 
         ' Every tick raises TimeArrived, and DisposeAutoReLoad removes that handler before
         ' disposing the timer.
-        ReLoadTimer = New SmartSite.Lib.ClassConstTimer2(SmartSite.Lib.ClassConstTimer2.EnumMode._1秒ごと, 1, Nothing)
+        ReLoadTimer = New SmartSite.Lib.ClassConstTimer2(SmartSite.Lib.ClassConstTimer2.EnumMode.Interval, 1, Nothing)
         AddHandler ReLoadTimer.TimeArrived, AddressOf ReLoadTimer_TimeArrived
     End Sub
 

@@ -77,7 +77,6 @@ Partial Class FormMain
 
     Private ToolWindowGraph As Brilavel.SmartSite.Graph.ControlGraphSetting
 
-    Private Const MAX_READ_COUNT As Integer = 86400 'データリーダーの最大読み込み数
     Private DispMember As List(Of Brilavel.SmartSite.Data.ClassRecMember)
     Private Builder As Brilavel.SmartSite.Graph.AwGraphBuilder
     Private Graph As Brilavel.SmartSite.Data.ClassGraphData

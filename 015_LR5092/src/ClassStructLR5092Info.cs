@@ -20,6 +20,61 @@ namespace LR5092
          XG145 = 110,
          LR5091 = 150,
          LR5092 = 151,  
+
+         // The same models under the names that other versions of the program give them (the number is
+         // the model's; ToString of such a number may give any of its names, so names are taken with nameof).
+         LR5001_10M = LR5001,
+         LR5002_20M = LR5011,
+         LR5003_5M = LR5021,
+         LR5004_10M = LR5031,
+         LR5005_1M = LR5041,
+         LR5006_2M = LR5042,
+         LR5011_200C = LR5043,
+         LR5013_logger_CH = LR5051,
+         LR5020_100 = LR5061,
+         TypeLR5092 = LR5001,
+         TypeLR5093 = LR5011,
+         TypeLR5094 = LR5021,
+         TypeLR5095 = LR5031,
+         TypeLR5096 = LR5041,
+         TypeLR5097 = LR5042,
+         TypeLR5098 = LR5043,
+         TypeLR5099 = LR5051,
+         TypeLR5092F = LR5061,
+         LR5003 = LR5031,
+         LR5050 = LR5042,
+         LR5071 = LR5051,
+         LR5081 = LR5051,
+    }
+
+    /// <summary>
+    /// The model numbers of LR500ModelKind under the names another version of the program used
+    /// (ModuleKind as in LR500ModelKind; LR5000ModuleKind named 102, 103 and 106 LR5019, LR5021 and LR5045).
+    /// </summary>
+    public static class ModuleKind
+    {
+        public const int LR5001 = (int)LR500ModelKind.LR5001;
+        public const int LR5011 = (int)LR500ModelKind.LR5011;
+        public const int LR5021 = (int)LR500ModelKind.LR5021;
+        public const int LR5031 = (int)LR500ModelKind.LR5031;
+        public const int LR5041 = (int)LR500ModelKind.LR5041;
+        public const int LR5042 = (int)LR500ModelKind.LR5042;
+        public const int LR5043 = (int)LR500ModelKind.LR5043;
+        public const int LR5051 = (int)LR500ModelKind.LR5051;
+        public const int LR5061 = (int)LR500ModelKind.LR5061;
+    }
+
+    public static class LR5000ModuleKind
+    {
+        public const int LR5001 = (int)LR500ModelKind.LR5001;
+        public const int LR5011 = (int)LR500ModelKind.LR5011;
+        public const int LR5019 = (int)LR500ModelKind.LR5021;
+        public const int LR5021 = (int)LR500ModelKind.LR5031;
+        public const int LR5041 = (int)LR500ModelKind.LR5041;
+        public const int LR5042 = (int)LR500ModelKind.LR5042;
+        public const int LR5045 = (int)LR500ModelKind.LR5043;
+        public const int LR5051 = (int)LR500ModelKind.LR5051;
+        public const int LR5061 = (int)LR500ModelKind.LR5061;
     }
     #endregion
 
@@ -55,6 +110,7 @@ namespace LR5092
         /// 没有删除
         /// </summary>
         LR5092_Not_Remov = 5,
+        _0x04000000_1602FromBack = 0x04000000,
     }
 
     /// <summary>
@@ -69,5 +125,8 @@ namespace LR5092
         LR5092_Folder_NotExist = 5,
         LR5092_PathRooted = 6,
         LR5092_PathNotRooted = 7,
+        OK = LR5092_OK,
+        Success = LR5092_OK,
+        LR5092_SUCCESS = LR5092_OK,
     }
 }

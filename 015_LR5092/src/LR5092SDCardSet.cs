@@ -38,7 +38,7 @@ namespace LR5092
                 {
                     string pathFileName = addressString;
                     pathFileName += "\\";
-                    pathFileName = pathFileName + fileInfos;
+                    pathFileName = pathFileName + fileInfos.Name;
                     if (subStringCount < PublicClass.SDCardSetCount)
                     {
                         saveName.Add(pathFileName);
@@ -81,31 +81,31 @@ namespace LR5092
                     switch (m_LR5000Settings.ModuleKind)
                     {
                         case (int)LR500ModelKind.LR5001:
-                            model = LR500ModelKind.LR5001.ToString();
+                            model = nameof(LR500ModelKind.LR5001);
                             break;
                         case (int)LR500ModelKind.LR5011:
-                            model = LR500ModelKind.LR5011.ToString();
+                            model = nameof(LR500ModelKind.LR5011);
                             break;
                         case (int)LR500ModelKind.LR5021:
-                            model = LR500ModelKind.LR5021.ToString();
+                            model = nameof(LR500ModelKind.LR5021);
                             break;
                         case (int)LR500ModelKind.LR5031:
-                            model = LR500ModelKind.LR5031.ToString();
+                            model = nameof(LR500ModelKind.LR5031);
                             break;
                         case (int)LR500ModelKind.LR5041:
-                            model = LR500ModelKind.LR5041.ToString();
+                            model = nameof(LR500ModelKind.LR5041);
                             break;
                         case (int)LR500ModelKind.LR5042:
-                            model = LR500ModelKind.LR5042.ToString();
+                            model = nameof(LR500ModelKind.LR5042);
                             break;
                         case (int)LR500ModelKind.LR5043:
-                            model = LR500ModelKind.LR5043.ToString();
+                            model = nameof(LR500ModelKind.LR5043);
                             break;
                         case (int)LR500ModelKind.LR5051:
-                            model = LR500ModelKind.LR5051.ToString();
+                            model = nameof(LR500ModelKind.LR5051);
                             break;
                         case (int)LR500ModelKind.LR5061:
-                            model = LR500ModelKind.LR5061.ToString();
+                            model = nameof(LR500ModelKind.LR5061);
                             break;
                     }
                     for (int i = 0; i < saveName.Count; i++)
@@ -162,31 +162,31 @@ namespace LR5092
                     switch (m_LR5000Settings.ModuleKind)
                     {
                         case (int)LR500ModelKind.LR5001:
-                            model = LR500ModelKind.LR5001.ToString();
+                            model = nameof(LR500ModelKind.LR5001);
                             break;
                         case (int)LR500ModelKind.LR5011:
-                            model = LR500ModelKind.LR5011.ToString();
+                            model = nameof(LR500ModelKind.LR5011);
                             break;
                         case (int)LR500ModelKind.LR5021:
-                            model = LR500ModelKind.LR5021.ToString();
+                            model = nameof(LR500ModelKind.LR5021);
                             break;
                         case (int)LR500ModelKind.LR5031:
-                            model = LR500ModelKind.LR5031.ToString();
+                            model = nameof(LR500ModelKind.LR5031);
                             break;
                         case (int)LR500ModelKind.LR5041:
-                            model = LR500ModelKind.LR5041.ToString();
+                            model = nameof(LR500ModelKind.LR5041);
                             break;
                         case (int)LR500ModelKind.LR5042:
-                            model = LR500ModelKind.LR5042.ToString();
+                            model = nameof(LR500ModelKind.LR5042);
                             break;
                         case (int)LR500ModelKind.LR5043:
-                            model = LR500ModelKind.LR5043.ToString();
+                            model = nameof(LR500ModelKind.LR5043);
                             break;
                         case (int)LR500ModelKind.LR5051:
-                            model = LR500ModelKind.LR5051.ToString();
+                            model = nameof(LR500ModelKind.LR5051);
                             break;
                         case (int)LR500ModelKind.LR5061:
-                            model = LR500ModelKind.LR5061.ToString();
+                            model = nameof(LR500ModelKind.LR5061);
                             break;
                     }
                     sourcePath = saveNamePath[0].ToString();

@@ -47,33 +47,33 @@ namespace LR5092
                 case (int)LR500ModelKind.None:
                     return "-1";
                 case (int)LR500ModelKind.LR5001:
-                    return LR500ModelKind.LR5001.ToString();
+                    return nameof(LR500ModelKind.LR5001);
                 case (int)LR500ModelKind.LR5011:
-                    return LR500ModelKind.LR5011.ToString();
+                    return nameof(LR500ModelKind.LR5011);
                 case (int)LR500ModelKind.LR5021:
-                    return LR500ModelKind.LR5021.ToString();
+                    return nameof(LR500ModelKind.LR5021);
                 case (int)LR500ModelKind.LR5031:
-                    return LR500ModelKind.LR5031.ToString();
+                    return nameof(LR500ModelKind.LR5031);
                 case (int)LR500ModelKind.LR5041:
-                    return LR500ModelKind.LR5041.ToString();
+                    return nameof(LR500ModelKind.LR5041);
                 case (int)LR500ModelKind.LR5042:
-                    return LR500ModelKind.LR5042.ToString();
+                    return nameof(LR500ModelKind.LR5042);
                 case (int)LR500ModelKind.LR5043:
-                    return LR500ModelKind.LR5043.ToString();
+                    return nameof(LR500ModelKind.LR5043);
                 case (int)LR500ModelKind.LR5051:
-                    return LR500ModelKind.LR5051.ToString();
+                    return nameof(LR500ModelKind.LR5051);
                 case (int)LR500ModelKind.LR5061:
-                    return LR500ModelKind.LR5061.ToString();
+                    return nameof(LR500ModelKind.LR5061);
                 case (int)LR500ModelKind.LR5049:
-                    return LR500ModelKind.LR5049.ToString();
+                    return nameof(LR500ModelKind.LR5049);
                 case (int)LR500ModelKind.XG145:
-                    return LR500ModelKind.XG145.ToString();
+                    return nameof(LR500ModelKind.XG145);
                 case (int)LR500ModelKind.LR5091:
-                    return LR500ModelKind.LR5091.ToString();
+                    return nameof(LR500ModelKind.LR5091);
                 case (int)LR500ModelKind.LR5092:
-                    return LR500ModelKind.LR5092.ToString();  
+                    return nameof(LR500ModelKind.LR5092);  
                 default:
-                    return LR500ModelKind.LR5001.ToString();
+                    return nameof(LR500ModelKind.LR5001);
             }
         }
         #endregion
@@ -235,7 +235,7 @@ namespace LR5092
         public static string GetApplicationPath(string FolderName)
         {
             string strAppPath = Application.LocalUserAppDataPath;//得到C盘下的...\Setting\sd卡批量保存的地址
-            string strThisFolder = strAppPath.Substring(0, strAppPath.LastIndexOf("\\"));
+            string strThisFolder = strAppPath.Substring(0, strAppPath.LastIndexOf(Path.DirectorySeparatorChar));
             strThisFolder = strThisFolder + "\\LR5000Setings\\Module\\" + FolderName;
 
             if (!Directory.Exists(strThisFolder))
@@ -250,7 +250,7 @@ namespace LR5092
         public static string GetXMLFilePath()
         {
             string strAppPath = Application.LocalUserAppDataPath;
-            string strThisFolder = strAppPath.Substring(0, strAppPath.LastIndexOf("\\"));
+            string strThisFolder = strAppPath.Substring(0, strAppPath.LastIndexOf(Path.DirectorySeparatorChar));
             strThisFolder = strThisFolder + "\\LR5000Setings\\Module\\LR5000";      
             return strThisFolder;
         }

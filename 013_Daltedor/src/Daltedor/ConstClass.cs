@@ -87,6 +87,11 @@ namespace Daltedor
                 // from the application Version above.
                 get { return _RecordDataVersion; }
             }
+
+            /// <summary>
+            /// 一日の秒数
+            /// </summary>
+            public const int C_OneDaySec = 24 * 60 * 60;
         }
     }
 }

@@ -29,11 +29,11 @@ namespace Daltedor
             Point ptCurrentCell = new Point();
             ptCurrentCell = this.DataGridView.PointToClient(Cursor.Position);
             strPath = System.Windows.Forms.Application.ExecutablePath;
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\DataCollectorSeting";
             // Loads the icon from the Image\DataCollectorSeting folder next to the executable on
             // every paint; a missing file makes Image.FromFile throw during painting.
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgEdit_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgEdit_x16.png");
             graphics.DrawImage(m_ImageOne, (cellBounds.Location.X + 5), (cellBounds.Location.Y + 5), m_ImageOne.Width, m_ImageOne.Height);
         }
 

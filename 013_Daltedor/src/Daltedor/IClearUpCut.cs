@@ -92,10 +92,10 @@ namespace Daltedor {
         private void InavalidShowImage()
         {
             strPath = Application.ExecutablePath;
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += @"\Image\ClearUp";
-            m_ImageOne = System.Drawing.Image.FromFile(strFilePaht + @"\imgR2.png");
-            m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht + @"\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + @"\imgR2.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + @"\imgHome_x16.png");
             pictureBox1.Image = m_ImageOne;
             m_ClearUpCutReturnButton.ImageAlign = ContentAlignment.MiddleCenter;
             m_ClearUpCutReturnButton.Image = m_ImageTwo;
@@ -129,7 +129,7 @@ namespace Daltedor {
             objClearUpPublicClass.BindDriverToComboBox(m_ClearUpCutDriveNameComboBox, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem);
             objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpCutDisplayFolderNameTreeView, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString());
             objClearUpPublicClass.LocationRecentlyOpenFolder(m_ClearUpCutDisplayFolderNameTreeView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem);//定位最近文件夹位置
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpCutDriveNameComboBox.SelectedValue.ToString()));
             objClearUpPublicClass.DeleFileWithNotHave(m_ClearUpCutDataFileNameDataGridView);
         }
         /// <summary>
@@ -138,7 +138,7 @@ namespace Daltedor {
         public void BindRecent()
         {
             objClearUpPublicClass.BindRecentlyOpenFilePath(m_ClearUpCutRecentlyOpenedFolderComboBox);
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpCutDriveNameComboBox.SelectedValue.ToString()));
         }
         #endregion
         #region 切出数据
@@ -164,9 +164,9 @@ namespace Daltedor {
             // A recent folder may since have been removed or its drive unplugged, so existence is
             // checked before the drive combo and tree are moved to it.
             if (Directory.Exists(m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem.ToString())) {
-                // The drive is chosen by the folder's first three characters, which must match a
+                // The drive is chosen by the folder's root (GetPathRoot), which must match a
                 // drive item's value.
-                m_ClearUpCutDriveNameComboBox.SelectedValue = m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem.ToString().Substring(0, 3);
+                m_ClearUpCutDriveNameComboBox.SelectedValue = System.IO.Path.GetPathRoot(m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem.ToString());
                 objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpCutDisplayFolderNameTreeView, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString());
                 objClearUpPublicClass.LocationRecentlyOpenFolder(m_ClearUpCutDisplayFolderNameTreeView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem);//定位最近文件夹位置
                 objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutRecentlyOpenedFolderComboBox.SelectedItem.ToString(), null);
@@ -182,9 +182,8 @@ namespace Daltedor {
         private void ClearUpCutDriveNameComboBox_SelectionChangeCommitted(object sender, EventArgs e)
         {
             objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpCutDisplayFolderNameTreeView, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString());
-            // The file list is bound from the drive root, the first three characters of the
-            // selected value.
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, m_ClearUpCutDriveNameComboBox.SelectedValue.ToString().Substring(0, 3), null);
+            // The file list is bound from the drive root of the selected value.
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpCutDataFileNameDataGridView, System.IO.Path.GetPathRoot(m_ClearUpCutDriveNameComboBox.SelectedValue.ToString()), null);
         }
         /// <summary>
         /// 加载目录
@@ -459,8 +458,8 @@ namespace Daltedor {
             this.m_ClearUpCutReturnButton = new System.Windows.Forms.Button();
             this.groupBox4 = new System.Windows.Forms.GroupBox();
             this.label5 = new System.Windows.Forms.Label();
-            this.m_ClearUpCutSelectEndDateTimePicker = new System.Windows.Forms.DateTimePicker();
-            this.m_ClearUpCutSelectBeginDateTimePicker = new System.Windows.Forms.DateTimePicker();
+            this.m_ClearUpCutSelectEndDateTimePicker = new DateTimePickerParse();
+            this.m_ClearUpCutSelectBeginDateTimePicker = new DateTimePickerParse();
             this.m_ClearUpCutSelectAllTimeButton = new System.Windows.Forms.Button();
             this.m_ClearUpCutShoSelectTimelabel = new System.Windows.Forms.Label();
             this.groupBox3 = new System.Windows.Forms.GroupBox();

@@ -56,13 +56,13 @@ namespace Daltedor
             strPath = System.Windows.Forms.Application.ExecutablePath;
             // Drops the executable name, so "C:\Tool\app.exe" gives "C:\Tool". The next line then
             // gives "C:\Tool\Image\ClearUp".
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 
             strFilePaht += @"\Image\ClearUp";
 
 
-            m_ImageOne = System.Drawing.Image.FromFile(strFilePaht + @"\imgR2.png");
-            m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht + @"\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + @"\imgR2.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + @"\imgHome_x16.png");
 
             pictureBox1.Image = m_ImageOne;
 
@@ -117,12 +117,12 @@ namespace Daltedor
             objClearUpPublicClass.DelRecentlyOpendFolder(m_ClearUpMoveRecentlyOpenedFolderLeftComboBox);
             // Stale recent entries are removed only after the trees have been positioned. The
             // grids below are then bound from the entry left selected. Their drive argument is the
-            // first three characters of the drive value, for example "D:\" from "D:\Data".
+            // root of the drive value, for example "D:\" from "D:\Data".
             objClearUpPublicClass.DelRecentlyOpendFolderRight(m_ClearUpMoveRecentlyOpenedFolderRightComboBox);
             //加载XML文件到数据网格视图--左
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString()));
             //加载XML文件到数据网格视图--右
-            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString()));
 
             //删除datagridview中的不存在的文件
             objClearUpPublicClass.DeleFileWithNotHave(m_ClearUpMoveDisplayDataFileNameLeftDataGridView);
@@ -140,12 +140,12 @@ namespace Daltedor
             //加载最近打开文件夹下拉框
             objClearUpPublicClass.BindRecentlyOpenFilePath(m_ClearUpMoveRecentlyOpenedFolderLeftComboBox);
             //加载XML文件到数据网格视图-左
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString()));
 
             //加载最近打开文件夹下拉框
             objClearUpPublicClass.BindRecentlyOpenFilePathRight(m_ClearUpMoveRecentlyOpenedFolderRightComboBox);
             //加载XML文件到数据网格视图-右
-            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString()));
             //绑定label
             Bindlbl();
         }
@@ -170,7 +170,7 @@ namespace Daltedor
             if (System.IO.Directory.Exists(m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem.ToString()))
             {
                 //绑定驱动器列表框
-                m_ClearUpMoveDriveNameLeftComboBox.SelectedValue = m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem.ToString().Substring(0, 3);
+                m_ClearUpMoveDriveNameLeftComboBox.SelectedValue = System.IO.Path.GetPathRoot(m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem.ToString());
                 //绑定驱动器的根目录
                 objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpMoveDisplayFolderNameLeftTreeView, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString());
                 //定位最近打开的文件夹
@@ -195,7 +195,7 @@ namespace Daltedor
                 //定位最近打开的文件夹
                 objClearUpPublicClass.LocationRecentlyOpenFolder(m_ClearUpMoveDisplayFolderNameLeftTreeView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem);
                 //加载XML文件到数据网格视图
-                objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3));
+                objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, m_ClearUpMoveRecentlyOpenedFolderLeftComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString()));
                 //删除datagridview中的不存在的文件
                 objClearUpPublicClass.DeleFileWithNotHave(m_ClearUpMoveDisplayDataFileNameLeftDataGridView);
             }
@@ -214,7 +214,7 @@ namespace Daltedor
             if (System.IO.Directory.Exists(m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem.ToString()))
             {
                 //绑定驱动器列表框
-                m_ClearUpMoveDriveNameRightComboBox.SelectedValue = m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem.ToString().Substring(0, 3);
+                m_ClearUpMoveDriveNameRightComboBox.SelectedValue = System.IO.Path.GetPathRoot(m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem.ToString());
                 //绑定驱动器的根目录
                 objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpMoveDisplayFolderNameRightTreeView, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString());
                 //定位最近打开的文件夹
@@ -237,7 +237,7 @@ namespace Daltedor
                 //定位最近打开的文件夹
                 objClearUpPublicClass.LocationRecentlyOpenFolder(m_ClearUpMoveDisplayFolderNameRightTreeView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem);
                 //加载XML文件到数据网格视图
-                objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3));
+                objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, m_ClearUpMoveRecentlyOpenedFolderRightComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString()));
                 //删除datagridview中的不存在的文件
                 objClearUpPublicClass.DeleFileWithNotHave(m_ClearUpMoveDisplayDataFileNameRightDataGridView);
             }
@@ -254,7 +254,7 @@ namespace Daltedor
             //绑定驱动器的根目录
             objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpMoveDisplayFolderNameLeftTreeView, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString());
             //加载XML文件到数据网格视图--左
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, null, m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, null, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString()));
         }
         /// <summary>
         /// 驱动器列表--右-改变索引触发的方法
@@ -266,7 +266,7 @@ namespace Daltedor
             //绑定驱动器的根目录
             objClearUpPublicClass.BindDrivesRootFolder(m_ClearUpMoveDisplayFolderNameRightTreeView, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString());
             //加载XML文件到数据网格视图--右
-            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, null, m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, null, System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString()));
         }
         /// <summary>
         /// 要移动的文件路径--显示文件夹和.hrp文件名方法---左
@@ -300,7 +300,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderChildWithTreeView(e.Node);
 
                     //加载XML文件到数据网格视图--左
-                    string DriverName = m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3);
+                    string DriverName = System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString());
                     objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, e.Node.Name, DriverName);
                 }
                 else
@@ -309,7 +309,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderNotHrpWithTreeView(e.Node);
 
                     //加载XML文件到数据网格视图--左
-                    string DriverName = m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().Substring(0, 3);
+                    string DriverName = System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString());
                     objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpMoveDisplayDataFileNameLeftDataGridView, e.Node.Name, DriverName);
                 }
             }
@@ -337,7 +337,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderChildWithTreeView(e.Node);
 
                     //加载XML文件到数据网格视图--右
-                    string DriverName = m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3);
+                    string DriverName = System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString());
                     // The destination grid is bound without tick boxes; only the left grid takes
                     // part in selection.
                     objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, e.Node.Name, DriverName);
@@ -348,7 +348,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderNotHrpWithTreeView(e.Node);
 
                     //加载XML文件到数据网格视图--右
-                    string DriverName = m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().Substring(0, 3);
+                    string DriverName = System.IO.Path.GetPathRoot(m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString());
                     objClearUpPublicClass.BindXMLFileToDataGridView(m_ClearUpMoveDisplayDataFileNameRightDataGridView, e.Node.Name, DriverName);
                 }
             }
@@ -376,9 +376,9 @@ namespace Daltedor
                 try
                 {
                     // Takes the folder part of the file path, for example "D:\Data\a.xml" gives
-                    // "D:\Data". If the cell is null or has no backslash, this throws, and the
+                    // "D:\Data". If the cell is null or has no separator, this throws, and the
                     // catch leaves that row untouched.
-                    string strTestPath = m_ClearUpMoveDisplayDataFileNameLeftDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().Substring(0, m_ClearUpMoveDisplayDataFileNameLeftDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().LastIndexOf('\\'));
+                    string strTestPath = m_ClearUpMoveDisplayDataFileNameLeftDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().Substring(0, m_ClearUpMoveDisplayDataFileNameLeftDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().LastIndexOfAny(new char[] { '\\', '/' }));
                     // Rows whose folder differs from the selected tree folder (or from the drive
                     // value when no node is selected) are dropped from the grid, not just
                     // unticked.

@@ -85,7 +85,7 @@ namespace Daltedor
             objClearUpPublicClass.LocationRecentlyOpenFolder(this.m_ClearUpSynthesizeDisplayFolderNameTreeView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem);
 
             //ファイル名フォルダ一覧をバインド
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString()));
 
             //ファイル名フォルダ一覧に予めあったファイル削除
             objClearUpPublicClass.DeleFileWithNotHave(m_ClearUpSynthesizeDataFileNameDataGridView);
@@ -103,7 +103,7 @@ namespace Daltedor
             objClearUpPublicClass.BindRecentlyOpenFilePath(this.m_ClearUpSynthesizeRecentlyOpenedFolderComboBox); 
 
             //ファイル名フォルダ一覧をバインド
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString()));
 
             //合計選択数量をバインド
             Bindlbl();
@@ -130,13 +130,13 @@ namespace Daltedor
                
             if (System.IO.Directory.Exists(m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem.ToString()))
             {
-                // The first three characters form the drive root, e.g. "D:\Logs\A" gives "D:\".
+                // The root of the folder is the drive, e.g. "D:\Logs\A" gives "D:\".
                 // The folder is checked to exist first so the drive and tree are not rebound to a
                 // missing path.
-                m_ClearUpSynthesizeDriveNameComboBox.SelectedValue = m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem.ToString().Substring(0, 3);
+                m_ClearUpSynthesizeDriveNameComboBox.SelectedValue = System.IO.Path.GetPathRoot(m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem.ToString());
                 objClearUpPublicClass.BindDrivesRootFolder(this.m_ClearUpSynthesizeDisplayFolderNameTreeView, m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString());
                 objClearUpPublicClass.LocationRecentlyOpenFolder(this.m_ClearUpSynthesizeDisplayFolderNameTreeView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem.ToString());
-                objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+                objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, m_ClearUpSynthesizeRecentlyOpenedFolderComboBox.SelectedItem, System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString()));
             }
             else
             {
@@ -155,7 +155,7 @@ namespace Daltedor
 
             
             // A drive change passes no folder, only the drive root.
-            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView,null, m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3));
+            objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView,null, System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString()));
         }
         #endregion
 
@@ -186,7 +186,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderChildWithTreeView( e.Node);
             
                     string StarDriver;
-                    StarDriver = m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3);
+                    StarDriver = System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString());
 
                     ////ファイル名フォルダ一覧をバインド
                     objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, e.Node.Name, StarDriver);                                       
@@ -196,7 +196,7 @@ namespace Daltedor
                     objClearUpPublicClass.AddFolderNotHrpWithTreeView(e.Node);
     
                     string strDriver;
-                    strDriver = m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().Substring(0, 3);
+                    strDriver = System.IO.Path.GetPathRoot(m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString());
 
                     //ファイル名フォルダ一覧をバインド
                     objClearUpPublicClass.BindXMLFileWithCheckBoxToDataGridView(m_ClearUpSynthesizeDataFileNameDataGridView, e.Node.Name, strDriver);
@@ -224,9 +224,9 @@ namespace Daltedor
                 try
                 {
                     // This keeps the folder part of the stored path, e.g. "D:\Logs\run1" gives
-                    // "D:\Logs". A path with no backslash makes Substring throw, and the empty
+                    // "D:\Logs". A path with no separator makes Substring throw, and the empty
                     // catch then keeps that row and unticks it.
-                    string strFolderPathAndName = m_ClearUpSynthesizeDataFileNameDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().Substring(0, m_ClearUpSynthesizeDataFileNameDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().LastIndexOf('\\'));
+                    string strFolderPathAndName = m_ClearUpSynthesizeDataFileNameDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().Substring(0, m_ClearUpSynthesizeDataFileNameDataGridView.Rows[i].Cells["FilePathName"].Value.ToString().LastIndexOfAny(new char[] { '\\', '/' }));
                     if (!strSelectNodeFolderPathAndName.Equals(strFolderPathAndName))
                     {
                         m_ClearUpSynthesizeDataFileNameDataGridView.Rows.RemoveAt(i);
@@ -440,12 +440,12 @@ namespace Daltedor
             strPath = System.Windows.Forms.Application.ExecutablePath;
             // Cutting at the last backslash gives the executable's folder, e.g. "C:\App\Tool.exe"
             // gives "C:\App". The images then come from "C:\App\Image\ClearUp".
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));// 現在の実行ファイルパスを取得
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));// 現在の実行ファイルパスを取得
             strFilePaht = strFilePaht + "\\Image\\ClearUp";
             // Image.FromFile throws if a file is missing, which fails the constructor, and it
             // keeps the file locked while the image is alive.
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgR2.png");           
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgR2.png");           
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
             pictureBox1.Image = m_ImageOne;
             m_ClearUpSynthesizeReturnButton.ImageAlign = ContentAlignment.MiddleCenter;
             m_ClearUpSynthesizeReturnButton.Image = m_ImageTwo;

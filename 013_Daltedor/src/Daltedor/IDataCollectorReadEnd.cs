@@ -1,6 +1,5 @@
 using System;
 
-using LR5000.Comm;
 using Brilavel.LR5000.Comm;
 using System.Collections.Generic;
 using System.Text;
@@ -12,7 +11,6 @@ using SerialCommunication;
 using DataCollectorDataStructFile;
 using DataCollectorReadDataStructFile;
 using ReadOrWriteXmlFile;
-using DataCollectorXmlFileClass;
 using ReadOrWriteIniFile;
 using DataStructFile;
 using Brilavel.LR5000Utility;
@@ -92,20 +90,20 @@ namespace Daltedor
             // Takes the folder of the running executable. For example, "C:\Tool\App.exe" gives
             // "C:\Tool", which then becomes "C:\Tool\Image\DataCollectorRead".
             strPath = Application.ExecutablePath;
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\DataCollectorRead";
 
             // Image.FromFile keeps each file open until the image is disposed. A missing file
             // throws here, and the constructor fails with it.
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgLR5092.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgLR5092.png");
 
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
 
-            m_ImageThree = Image.FromFile(strFilePaht + "\\imgTable_x32.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgTable_x32.png");
 
-            m_ImageFour = Image.FromFile(strFilePaht + "\\imgLR5092_ONx32.png");
+            m_ImageFour = ImageFile.FromFile(strFilePaht + "\\imgLR5092_ONx32.png");
 
-            m_ImageFive = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageFive = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
 
             this.m_ShowImageTwoLabel.Image = m_ImageOne;
 
@@ -305,7 +303,7 @@ namespace Daltedor
             // LocalUserAppDataPath ends in a version folder. Cutting off the last segment keeps
             // the REC files in one place across builds, e.g. "...\Company\Product\<version>"
             // becomes "...\Company\Product".
-            string strHomeFile = strRule.Substring(0, strRule.LastIndexOf("\\"));
+            string strHomeFile = strRule.Substring(0, strRule.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 
             string strRECFilePath = strHomeFile + "\\LR5000Setings";
             strRECFilePath += "\\Module";

@@ -95,12 +95,12 @@ namespace Daltedor
         {
             string strPath = Application.ExecutablePath;
             // Keeps the folder of the executable. For example, "C:\App\Util.exe" becomes "C:\App".
-            string strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            string strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht = strFilePaht + "\\Image\\DataCollectorRead";
 
-            m_ImageOne   = System.Drawing.Image.FromFile(strFilePaht + "\\imgLR5092.png");
-            m_ImageTwo   = System.Drawing.Image.FromFile(strFilePaht + "\\imgLR5092_01x32.png");
-            m_ImageThree = System.Drawing.Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne   = ImageFile.FromFile(strFilePaht + "\\imgLR5092.png");
+            m_ImageTwo   = ImageFile.FromFile(strFilePaht + "\\imgLR5092_01x32.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
 
             m_ShowImageTwoLabel.Image = m_ImageOne;
             m_DataCollectorReadSaveMethodStartButton.ImageAlign = System.Drawing.ContentAlignment.MiddleCenter;
@@ -838,7 +838,7 @@ namespace Daltedor
         /// <param name="opt"></param>
         /// <param name="fileStruct"></param>
         /// <returns></returns>
-        private string DataCollectorReadSaveMethodEditNameOption(int opt, DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadDataAbstractStruct fileStruct)
+        internal static string DataCollectorReadSaveMethodEditNameOption(int opt, DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadDataAbstractStruct fileStruct)
         {
             // Maps a naming index to the recording's value, prefixed with "_" when non-empty.
             // Indexes 0 to 5 must match the item order of the naming combo boxes. Index 6 ("not
@@ -878,7 +878,7 @@ namespace Daltedor
         /// Builds the sub-folder name from two fields joined by "_". Cases 0 to 3 must match the
         /// items inserted into the save-folder combo box. Any other index returns "".
         /// </summary>
-        private string DataCollectorReadSaveMethodEditSubFolderName(int opt, DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadDataAbstractStruct fileStruct)
+        internal static string DataCollectorReadSaveMethodEditSubFolderName(int opt, DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadDataAbstractStruct fileStruct)
         {
             string strOption = "";
             switch (opt)

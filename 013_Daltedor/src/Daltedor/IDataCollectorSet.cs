@@ -9,7 +9,6 @@ using DataStructFile;
 using Brilavel.LR5000.Lib;
 using LR5092;
 using Brilavel.LR5000Utility;
-using LR5000DataAccessLayer;
 using Daltedor.LRCheckInput;
 
 
@@ -119,19 +118,19 @@ namespace Daltedor
             // The image folder is found beside the executable: everything before its last
             // backslash, plus Image\DataCollectorSeting.
             strPath = Application.ExecutablePath;//获取上级文件夹路径
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += @"\Image\DataCollectorSeting";
             // Image.FromFile throws if a file is missing, which makes the whole constructor fail.
             // The loaded files stay locked while the images are alive.
-            m_ImageOne = Image.FromFile(strFilePaht + @"\imgAdd_x16.png");//获得图象
-            m_ImageTwo = Image.FromFile(strFilePaht + @"\imgEdit_x16.png");//获得图象
-            m_ImageThree = Image.FromFile(strFilePaht + @"\imgDelete_x16.png");//获得图象
-            m_ImageFour = Image.FromFile(strFilePaht + @"\imgLR5092_01x22.png");//获得图象
-            m_ImageFive = Image.FromFile(strFilePaht + @"\imgLR5092_02x32.png");//获得图象
+            m_ImageOne = ImageFile.FromFile(strFilePaht + @"\imgAdd_x16.png");//获得图象
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + @"\imgEdit_x16.png");//获得图象
+            m_ImageThree = ImageFile.FromFile(strFilePaht + @"\imgDelete_x16.png");//获得图象
+            m_ImageFour = ImageFile.FromFile(strFilePaht + @"\imgLR5092_01x22.png");//获得图象
+            m_ImageFive = ImageFile.FromFile(strFilePaht + @"\imgLR5092_02x32.png");//获得图象
             // The send and send-all buttons show the same picture file.
-            m_ImageSix = Image.FromFile(strFilePaht + @"\imgLR5092_02x32.png");//获得图象
-            m_ImageSeven = Image.FromFile(strFilePaht + @"\imgLR5092_02x22.png");//获得图象
-            m_ImageEight = Image.FromFile(strFilePaht + @"\imgHome_x16.png");//获得图象
+            m_ImageSix = ImageFile.FromFile(strFilePaht + @"\imgLR5092_02x32.png");//获得图象
+            m_ImageSeven = ImageFile.FromFile(strFilePaht + @"\imgLR5092_02x22.png");//获得图象
+            m_ImageEight = ImageFile.FromFile(strFilePaht + @"\imgHome_x16.png");//获得图象
             BtnReadSeting.ImageAlign = ContentAlignment.MiddleLeft;
             BtnReadSeting.Image = m_ImageFour;
             BtnReadSeting.TextImageRelation = TextImageRelation.ImageBeforeText;

@@ -3,7 +3,6 @@ using System.Globalization;
 using System.Resources;
 using System.Text;
 using System.Windows.Forms;
-using LibLR5000Comm;
 using LR5092;
 
 namespace Daltedor

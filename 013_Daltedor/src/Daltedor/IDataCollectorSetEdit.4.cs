@@ -2,7 +2,7 @@ using System;
 using System.Windows.Forms;
 using Brilavel.LR5000.Comm.ClassLR5000Info;
 using LR5092;
-using ReadOrWriteConfFile.ReadWriteConf;
+using static ReadOrWriteConfFile.ReadWriteConf;
 
 
 namespace Daltedor
@@ -257,7 +257,7 @@ namespace Daltedor
                     // when the status is OK.
                     MinitypeDataMeterSetDataStruct MyStruct = new MinitypeDataMeterSetDataStruct();
                     LR5092XmlSerializer<MinitypeDataMeterSetDataStruct> MySaveTool = new LR5092XmlSerializer<MinitypeDataMeterSetDataStruct>();
-                    if (LR5092Status.OK == MySaveTool.DesFormatterSDCardSetData(strPath, ref MyStruct))
+                    if (LR5092Status.OK == MySaveTool.DesFormatterSDCardSetData(strPath, out MyStruct))
                     {
                         // The settings object is chosen by the model stored in the file, not by
                         // the model selected in the combo.

@@ -106,13 +106,13 @@ namespace Daltedor
                                 // outside them, is skipped, which avoids the exception
                                 // DateTimePicker.Value throws for out-of-range dates and leaves
                                 // the picker at its current value.
-                                DateTime datetime_LR5001StartTime = PublicClass.ToDate(LR5092CollectorSet.LR5092Settings.LR5000Settings.RecStartTime);
+                                DateTime datetime_LR5001StartTime = PublicClass.ToDate((uint)LR5092CollectorSet.LR5092Settings.LR5000Settings.RecStartTime);
                                 if ((datetime_LR5001StartTime > this.DtpStartTime.MinDate) && (datetime_LR5001StartTime < this.DtpStartTime.MaxDate))
                                 {
                                     this.DtpStartTime.Value = datetime_LR5001StartTime;
                                 }
                                 this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5092Settings.LR5000Settings.RecStopMethod;
-                                DateTime datetime_LR5001StopTime = PublicClass.ToDate(LR5092CollectorSet.LR5092Settings.LR5000Settings.RecStopTime);
+                                DateTime datetime_LR5001StopTime = PublicClass.ToDate((uint)LR5092CollectorSet.LR5092Settings.LR5000Settings.RecStopTime);
 
                                 if ((datetime_LR5001StopTime > this.DtpStopTime.MinDate) && (datetime_LR5001StopTime < this.DtpStopTime.MaxDate))
                                 {
@@ -464,7 +464,7 @@ namespace Daltedor
                             this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].AutoDispOff;
                             this.CboInterval.SelectedValue = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].IntervalSec;
                             this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStartMethod;
-                            DateTime datetime_LR5001StartTime = PublicClass.ToDate(LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStartTime);
+                            DateTime datetime_LR5001StartTime = PublicClass.ToDate((uint)LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStartTime);
                             // As in the other branch, a time is applied only when it lies strictly
                             // between the picker's MinDate and MaxDate.
                             if ((datetime_LR5001StartTime > this.DtpStartTime.MinDate) && (datetime_LR5001StartTime < this.DtpStartTime.MaxDate))
@@ -472,7 +472,7 @@ namespace Daltedor
                                 this.DtpStartTime.Value = datetime_LR5001StartTime;
                             }
                             this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStopMethod;
-                            DateTime datetime_LR5001StopTime = PublicClass.ToDate(LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStopTime);
+                            DateTime datetime_LR5001StopTime = PublicClass.ToDate((uint)LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].RecStopTime);
 
                             if ((datetime_LR5001StopTime > this.DtpStopTime.MinDate) && (datetime_LR5001StopTime < this.DtpStopTime.MaxDate))
                             {

@@ -86,14 +86,14 @@ namespace Daltedor
         {
             strPath = Application.ExecutablePath;
             // Cuts off the executable name to leave its folder.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\MinitypeDataMeterRead";
 
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgLR5000.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
-            m_ImageThree = Image.FromFile(strFilePaht + "\\imgTable_x32.png");
-            m_ImageFour = Image.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
-            m_ImageFive = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgLR5000.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgTable_x32.png");
+            m_ImageFour = ImageFile.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
+            m_ImageFive = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
 
             m_ShowImageTwoLabel.Image = m_ImageOne;
             SetButtonImage(m_MinitypeDataMeterReadEndGraphButton, m_ImageTwo);
@@ -327,9 +327,9 @@ namespace Daltedor
         public void WriteREC()
         {
             string appDataPath = Application.LocalUserAppDataPath;
-            // LocalUserAppDataPath ends in a version folder. Cutting at the last backslash drops
+            // LocalUserAppDataPath ends in a version folder. Cutting at the last separator drops
             // that folder, so the settings path stays the same across versions.
-            string settingsPath = appDataPath.Substring(0, appDataPath.LastIndexOf("\\"));
+            string settingsPath = appDataPath.Substring(0, appDataPath.LastIndexOf(Path.DirectorySeparatorChar));
             settingsPath += "\\LR5000Setings";
             settingsPath += "\\Module";
             string modulePath = settingsPath + "\\LR5000";

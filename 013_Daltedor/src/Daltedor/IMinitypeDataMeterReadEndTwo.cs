@@ -44,15 +44,15 @@ namespace Daltedor
             strPath = Application.ExecutablePath;
             // The image folder sits beside the executable; everything after the last backslash,
             // the exe name, is dropped.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\MinitypeDataMeterRead";
             // Image.FromFile throws if any of these five files is missing, which makes the
             // constructor fail.
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgLR5000.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
-            m_ImageThree = Image.FromFile(strFilePaht + "\\imgTable_x32.png");
-            m_ImageFour = Image.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
-            m_ImageFive = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgLR5000.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgTable_x32.png");
+            m_ImageFour = ImageFile.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
+            m_ImageFive = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
             m_ShowImageTwoLabel.Image = m_ImageOne;
 
             m_MinitypeDataMeterReadEndTwoGraphButton.ImageAlign = ContentAlignment.MiddleCenter;
@@ -218,7 +218,7 @@ namespace Daltedor
         public void WriteREC()
         {
             String pPathKai = Application.LocalUserAppDataPath;
-            String pCombinePath = pPathKai.Substring(0, pPathKai.LastIndexOf("\\"));
+            String pCombinePath = pPathKai.Substring(0, pPathKai.LastIndexOf(Path.DirectorySeparatorChar));
             pCombinePath += "\\LR5000Setings"; 
             pCombinePath += "\\Module";
             String pFilePath = pCombinePath + "\\" + "LR5000";
@@ -243,31 +243,31 @@ namespace Daltedor
                 // whatever value it held before.
                 switch (MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.recSetting.ModuleKind)
                 {
-                    case (int)(RecSetting.ModelEnum.LR5001):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5001):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5001";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5011):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5011):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5011";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5021):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5021):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5021";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5031):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5031):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5031";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5041):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5041):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5041";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5042):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5042):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5042";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5043):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5043):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5043";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5051):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5051):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5051";
                         break;
-                    case (int)(RecSetting.ModelEnum.LR5061):
+                    case (int)(Brilavel.LR5000.Lib.Define.enumLR5000ModuleKind.LR5061):
                         DataStructFile.DataStruct.MinitypeDataMeterReadNullXmlDataStruct.m_strEquipmentSetModelName = "LR5061";
                         break;
                 }

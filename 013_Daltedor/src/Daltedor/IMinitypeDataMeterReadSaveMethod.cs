@@ -140,13 +140,13 @@ namespace Daltedor
             strPath = System.Windows.Forms.Application.ExecutablePath;
             // This is the folder of the executable, everything before the last backslash. Example:
             // C:\App\tool.exe gives C:\App.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += @"\Image\MinitypeDataMeterRead";
 
             //写真の読み込み
-            m_ImageOne = Image.FromFile(strFilePaht + @"\imgLR5000_02x32.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + @"\imgHome_x16.png");
-            m_ImageThree = Image.FromFile(strFilePaht + @"\imgLR5000.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + @"\imgLR5000_02x32.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + @"\imgHome_x16.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + @"\imgLR5000.png");
 
             //写真の表示
             m_ShowImageTwoLabel.Image = m_ImageThree;

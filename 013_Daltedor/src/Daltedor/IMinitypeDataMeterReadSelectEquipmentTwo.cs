@@ -90,12 +90,12 @@ namespace Daltedor
 		{
 			strPath = Application.ExecutablePath;
 			// Cuts the path at the last backslash to get the executable's folder.
-			strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+			strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			strFilePaht += "\\Image\\MinitypeDataMeterRead";
 			// Image.FromFile throws when the file is missing, so the control cannot be built
 			// without these images.
-			m_ImageOne = System.Drawing.Image.FromFile(strFilePaht + "\\imgHome_x16.png");
-			m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht + "\\imgLR5000.png");
+			m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
+			m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgLR5000.png");
 			m_ShowImageTwoLabel.Image = m_ImageTwo;
 			m_MinitypeDataMeterReadReturnButton.ImageAlign = System.Drawing.ContentAlignment.MiddleCenter;
 			m_MinitypeDataMeterReadReturnButton.Image = m_ImageOne;
@@ -175,7 +175,7 @@ namespace Daltedor
 
 			m_MinitypeDataMeterReadAgainCheckBox.Checked = false;
 
-			m_MinitypeDataMeterReadPictureBox.Image = Image.FromFile(Application.StartupPath + "\\Image\\MinitypeDataMeterRead\\imgInfo_x44.png");
+			m_MinitypeDataMeterReadPictureBox.Image = ImageFile.FromFile(Application.StartupPath + "\\Image\\MinitypeDataMeterRead\\imgInfo_x44.png");
 			m_MinitypeDataMeterReadPictureBox.Visible = false;
 			m_MinitypeDataMeterReadAlarmLabel1.Visible = false;
 			m_MinitypeDataMeterReadAlarmLabel2.Visible = false;
@@ -676,7 +676,7 @@ namespace Daltedor
 			string strPath = Application.LocalUserAppDataPath;
 			// LocalUserAppDataPath ends in a version folder. Dropping the last path segment keeps
 			// the settings folder the same across versions.
-			string strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+			string strFilePaht = strPath.Substring(0, strPath.LastIndexOf(Path.DirectorySeparatorChar));
 			strFilePaht += "\\LR5000Setings";
 			strFilePaht += "\\Module";
 			string strFilePathLR5000 = strFilePaht + "\\LR5000";

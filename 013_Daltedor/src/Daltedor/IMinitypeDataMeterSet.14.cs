@@ -1,8 +1,5 @@
 using System;
 using System.Windows.Forms;
-using LibLR5000;
-using LibLR5000Comm;
-using LR5092Comm;
 using System.Security.Cryptography;
 using System.Security.Permissions;
 using System.Media;

@@ -1,8 +1,5 @@
 using System;
 using System.Windows.Forms;
-using CommonClassFileNameSpace;
-using GlobularVar;
-using Communication;
 namespace Daltedor
 {
     public partial class IMinitypeDataMeterSet : System.Windows.Forms.UserControl

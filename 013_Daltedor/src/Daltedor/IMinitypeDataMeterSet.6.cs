@@ -1,5 +1,3 @@
-using LibLR5000Comm.Response;
-using Daltedor.Mini;
 using System;
 using System.Windows.Forms;
 

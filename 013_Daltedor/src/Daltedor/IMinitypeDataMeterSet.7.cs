@@ -7,7 +7,6 @@ using SerialCommunication;
 using System.Drawing.Imaging;
 using System.Drawing.Design;
 using System.Data;
-using clsLR5000functions;
 using System.Xml.XPath;
 
 namespace Daltedor

@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using System.IO.Ports;
-using LR5000Comm;
 
 namespace Daltedor
 {

@@ -43,14 +43,14 @@ namespace Daltedor
             strPath = Application.ExecutablePath;
             // Cuts the file name off the executable path to leave its folder. The images are read
             // from Image\MinitypeDataMeterSeting beside the executable.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(@"\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += @"\Image\MinitypeDataMeterSeting" ;
 
             // Image.FromFile throws if a file is missing, and keeps each file open while its image
             // is alive.
-            m_ImageOne = Image.FromFile(strFilePaht + @"\imgInfo_x44.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + @"\imgLR5000x500.png");
-            m_ImageThree = Image.FromFile(strFilePaht + @"\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + @"\imgInfo_x44.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + @"\imgLR5000x500.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + @"\imgHome_x16.png");
             m_ShowImageOneLabel.Image = m_ImageOne;
             m_ShowImageTwoLabel.Image = m_ImageTwo;
 

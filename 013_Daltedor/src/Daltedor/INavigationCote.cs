@@ -290,32 +290,32 @@ namespace Daltedor
             // Cuts the executable name at the last backslash, so "D:\Tool\App.exe" becomes
             // "D:\Tool". The icon folder is then "D:\Tool\Image\Navigation fence". A path with no
             // backslash would make LastIndexOf return -1 and Substring throw.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\Navigation fence";
 
             // Image.FromFile throws when a file is missing or is not a valid image, so one absent
             // icon stops the control from being built. GDI+ also keeps each file locked while its
             // Image object is alive.
-            m_ImageOneOne = Image.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
-            m_ImageOneTwo = Image.FromFile(strFilePaht + "\\imgLR5000_OFFx32.png");
-            m_ImageTwoOne = Image.FromFile(strFilePaht + "\\imgLR5092_ONx32.png");
-            m_ImageTwoTwo = Image.FromFile(strFilePaht + "\\imgLR5092_OFFx32.png");
-            m_ImageThreeOne = Image.FromFile(strFilePaht + "\\imgSD_ONx32.png");
-            m_ImageThreeTwo = Image.FromFile(strFilePaht + "\\imgSD_OFFx32.png");
-            m_ImageROneOne = Image.FromFile(strFilePaht + "\\imgLR5000d_ONx32.png");
-            m_ImageROneTwo = Image.FromFile(strFilePaht + "\\imgLR5000d_OFFx32.png");
-            m_ImageRTwoOne = Image.FromFile(strFilePaht + "\\imgLR5092d_ONx32.png");
-            m_ImageRTwoTwo = Image.FromFile(strFilePaht + "\\imgLR5092d_OFFx32.png");
-            m_ImageRThreeOne = Image.FromFile(strFilePaht + "\\imgSDd_ONx32.png");
-            m_ImageRThreeTwo = Image.FromFile(strFilePaht + "\\imgSDd_OFFx32.png");
-            m_ImageFourOne = Image.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
-            m_ImageFourTwo = Image.FromFile(strFilePaht + "\\imgGraph_OFFx32.png");
-            m_ImageFiveOne = Image.FromFile(strFilePaht + "\\imgFolder_ONx32.png");
-            m_ImageFiveTwo = Image.FromFile(strFilePaht + "\\imgFolder_OFFx32.png");
-            m_ImageSixOne = Image.FromFile(strFilePaht + "\\imgOption_ONx32.png");
-            m_ImageSixTwo = Image.FromFile(strFilePaht + "\\imgOption_OFFx32.png");
-            m_ImageSevenOne = Image.FromFile(strFilePaht + "\\imgHelp_ONx32.png");
-            m_ImageSevenTwo = Image.FromFile(strFilePaht + "\\imgHelp_OFFx32.png");
+            m_ImageOneOne = ImageFile.FromFile(strFilePaht + "\\imgLR5000_ONx32.png");
+            m_ImageOneTwo = ImageFile.FromFile(strFilePaht + "\\imgLR5000_OFFx32.png");
+            m_ImageTwoOne = ImageFile.FromFile(strFilePaht + "\\imgLR5092_ONx32.png");
+            m_ImageTwoTwo = ImageFile.FromFile(strFilePaht + "\\imgLR5092_OFFx32.png");
+            m_ImageThreeOne = ImageFile.FromFile(strFilePaht + "\\imgSD_ONx32.png");
+            m_ImageThreeTwo = ImageFile.FromFile(strFilePaht + "\\imgSD_OFFx32.png");
+            m_ImageROneOne = ImageFile.FromFile(strFilePaht + "\\imgLR5000d_ONx32.png");
+            m_ImageROneTwo = ImageFile.FromFile(strFilePaht + "\\imgLR5000d_OFFx32.png");
+            m_ImageRTwoOne = ImageFile.FromFile(strFilePaht + "\\imgLR5092d_ONx32.png");
+            m_ImageRTwoTwo = ImageFile.FromFile(strFilePaht + "\\imgLR5092d_OFFx32.png");
+            m_ImageRThreeOne = ImageFile.FromFile(strFilePaht + "\\imgSDd_ONx32.png");
+            m_ImageRThreeTwo = ImageFile.FromFile(strFilePaht + "\\imgSDd_OFFx32.png");
+            m_ImageFourOne = ImageFile.FromFile(strFilePaht + "\\imgGraph_ONx32.png");
+            m_ImageFourTwo = ImageFile.FromFile(strFilePaht + "\\imgGraph_OFFx32.png");
+            m_ImageFiveOne = ImageFile.FromFile(strFilePaht + "\\imgFolder_ONx32.png");
+            m_ImageFiveTwo = ImageFile.FromFile(strFilePaht + "\\imgFolder_OFFx32.png");
+            m_ImageSixOne = ImageFile.FromFile(strFilePaht + "\\imgOption_ONx32.png");
+            m_ImageSixTwo = ImageFile.FromFile(strFilePaht + "\\imgOption_OFFx32.png");
+            m_ImageSevenOne = ImageFile.FromFile(strFilePaht + "\\imgHelp_ONx32.png");
+            m_ImageSevenTwo = ImageFile.FromFile(strFilePaht + "\\imgHelp_OFFx32.png");
 
             NMinitypeDataMeterSet.ImageAlign = ContentAlignment.MiddleLeft;
             // At start every button shows its "One" image, which is the same state as

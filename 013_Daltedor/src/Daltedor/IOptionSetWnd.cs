@@ -177,20 +177,20 @@ namespace Daltedor
 			strPath = System.Windows.Forms.Application.ExecutablePath;
 			// Keeps everything before the last backslash of the exe path, e.g. C:\App\Tool.exe
 			// gives C:\App, and then appends \Image\OptionSeting.
-			strFilePaht = strPath.Substring(0,strPath.LastIndexOf("\\"));
+			strFilePaht = strPath.Substring(0,strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			strFilePaht += "\\Image\\OptionSeting";
             // Image.FromFile keeps the file open while the image exists. A missing file throws
             // FileNotFoundException, which fails the constructor.
-            m_ImageOne = System.Drawing.Image.FromFile(strFilePaht + "\\imgSave_x16.png");	
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgSave_x16.png");	
 			m_OptionSaveButton.ImageAlign = ContentAlignment.MiddleCenter;
 			m_OptionSaveButton.Image = m_ImageOne;
 			m_OptionSaveButton.TextImageRelation = TextImageRelation.ImageBeforeText;
 
 			/// 戻るボタンの画像
 			strPath = System.Windows.Forms.Application.ExecutablePath;
-			strFilePaht = strPath.Substring(0,strPath.LastIndexOf("\\"));
+			strFilePaht = strPath.Substring(0,strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			strFilePaht += "\\Image\\OptionSeting";
-            m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht + "\\imgHome_x16.png");	
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");	
 			
 			m_OptionReturnButton.ImageAlign = ContentAlignment.MiddleCenter;
 			m_OptionReturnButton.Image = m_ImageTwo;
@@ -1228,49 +1228,49 @@ namespace Daltedor
 			// reference.
 			if(DataStruct.OptionSetParticularSetingDataStruct.m_bIsAllAlongStakeoutNotifyIcon)
 			{
-				((Brilavel.LR5000Utility.MainWindow)ParentForm).SetNotifyIconAndTaskbarIconShow();
+				((MainWindow)ParentForm).SetNotifyIconAndTaskbarIconShow();
 			}
 			else
 			{
-				((Brilavel.LR5000Utility.MainWindow)ParentForm).SetNotifyIconAndTaskbarIconShow();
+				((MainWindow)ParentForm).SetNotifyIconAndTaskbarIconShow();
 			}
 			// These values come from DataStruct, not the controls, so monitoring follows what was
 			// last stored.
 			if(DataStruct.OptionSetParticularSetingDataStruct.m_bIsAutoJumpStartCU)
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.AutoStart391x = true;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.AutoStart391x = true;
 			}
 			else
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.AutoStart391x = false;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.AutoStart391x = false;
 			}
 			if(DataStruct.OptionSetParticularSetingDataStruct.m_bStakeoutUSB)
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.Watch391xUSBEnabled = true;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.Watch391xUSBEnabled = true;
 			}
 			else
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.Watch391xUSBEnabled = false;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.Watch391xUSBEnabled = false;
 			}
 			// COM_Number is one-based: combo index 0 gives 1, index 9 gives 10. It is set in both
 			// branches, so the port number stays current even while COM watching is off.
 			if(DataStruct.OptionSetParticularSetingDataStruct.m_bStakeoutCOM)
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.WatchCOMPortEnabled = true;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.WatchCOMPortEnabled = true;
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.COM_Number = (DataStruct.OptionSetParticularSetingDataStruct.m_iCOM+1);
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.COM_Number = (DataStruct.OptionSetParticularSetingDataStruct.m_iCOM+1);
 			}
 			else
 			{
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.WatchCOMPortEnabled = false;
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.WatchCOMPortEnabled = false;
 				((SerialCommunication.SerialCommunicationClass)
-                    ((Brilavel.LR5000Utility.MainWindow)ParentForm).GetCommunicationObject()).CommManager.COM_Number = (DataStruct.OptionSetParticularSetingDataStruct.m_iCOM+1);
+                    ((MainWindow)ParentForm).GetCommunicationObject()).CommManager.COM_Number = (DataStruct.OptionSetParticularSetingDataStruct.m_iCOM+1);
 			}
 		}
 
@@ -1279,7 +1279,7 @@ namespace Daltedor
 		/// </summary>
 		private void OptionReturnButton_Click(object sender, System.EventArgs e)
 		{
-			((Brilavel.LR5000Utility.MainWindow)ParentForm).ShowOrHideChildWindow(ConstValue.MainViewWindowFlagIndex.IMainViewIndex);
+			((MainWindow)ParentForm).ShowOrHideChildWindow(ConstValue.MainViewWindowFlagIndex.IMainViewIndex);
 		}
 
 		/// <summary>

@@ -316,11 +316,11 @@ namespace Daltedor
 		private void InavalidShowImage()
 		{
 			strPath = System.Windows.Forms.Application.ExecutablePath;
-			strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+			strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			strFilePaht += "\\Image\\SDCardRead";
-			m_ImageOne = System.Drawing.Image.FromFile(strFilePaht + "\\imgSD.png");
-			m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht + "\\imgSD_02x32.png");
-			m_ImageThree = System.Drawing.Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+			m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgSD.png");
+			m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgSD_02x32.png");
+			m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
 			this.m_ShowImageLabel.Image = m_ImageOne;
 			this.m_ISDCRReadSelectedDataButton.ImageAlign = ContentAlignment.MiddleCenter;
 			this.m_ISDCRReadSelectedDataButton.Image = m_ImageTwo;
@@ -649,7 +649,7 @@ namespace Daltedor
 			try
 			{
 				strPath = System.Windows.Forms.Application.LocalUserAppDataPath;
-				strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+				strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 				strFilePaht += "\\LR5000Setings";
 				strFilePaht += "\\" + "Module";
 				strFilePaht += "\\SD";

@@ -55,10 +55,10 @@ namespace Daltedor
         {
             strPath = Application.ExecutablePath;
             // Cuts the file name off the executable path to get its folder.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\SDCardRead";
-            m_ImageOne = Image.FromFile(strFilePaht + "\\" + "imgSD.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\" + "imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\" + "imgSD.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\" + "imgHome_x16.png");
             m_ShowImageLabel.Image = this.m_ImageOne;
             m_ISDCRTwoBackToMainFormButton.ImageAlign = ContentAlignment.MiddleCenter;
             m_ISDCRTwoBackToMainFormButton.Image = m_ImageTwo;
@@ -479,7 +479,7 @@ namespace Daltedor
                 // LocalUserAppDataPath ends in the product version folder; dropping that last
                 // segment keeps REC.ini in one place for every version.
                 string s = Application.LocalUserAppDataPath;
-                string CurrentFilePath = s.Substring(0, s.LastIndexOf("\\"));
+                string CurrentFilePath = s.Substring(0, s.LastIndexOf(Path.DirectorySeparatorChar));
                 CurrentFilePath += "\\LR5000Setings";
                 CurrentFilePath += @"\Module";
 

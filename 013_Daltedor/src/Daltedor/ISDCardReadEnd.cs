@@ -284,16 +284,16 @@ namespace Daltedor
 			strPath = Application.ExecutablePath;
 			// Strips the executable's file name and keeps its folder, e.g. "D\App\tool.exe" gives
 			// "D\App", then "\Image\SDCardRead" is appended.
-			strFilePaht = strPath.Substring(0,strPath.LastIndexOf(@"\"));
+			strFilePaht = strPath.Substring(0,strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			strFilePaht += @"\Image\SDCardRead";
 			
 			// Image.FromFile throws if any of these files is missing, so the control cannot be
 			// constructed without all five images in place.
-			m_ImageOne = System.Drawing.Image.FromFile(strFilePaht+@"\imgSD.png");
-			m_ImageTwo = System.Drawing.Image.FromFile(strFilePaht+@"\imgGraph_ONx32.png");
-			m_ImageThree = System.Drawing.Image.FromFile(strFilePaht+@"\imgTable_x32.png");
-			m_ImageFour = System.Drawing.Image.FromFile(strFilePaht+@"\imgFolder_ONx32.png");
-			m_ImageFive = System.Drawing.Image.FromFile(strFilePaht+@"\imgHome_x16.png");
+			m_ImageOne = ImageFile.FromFile(strFilePaht+@"\imgSD.png");
+			m_ImageTwo = ImageFile.FromFile(strFilePaht+@"\imgGraph_ONx32.png");
+			m_ImageThree = ImageFile.FromFile(strFilePaht+@"\imgTable_x32.png");
+			m_ImageFour = ImageFile.FromFile(strFilePaht+@"\imgFolder_ONx32.png");
+			m_ImageFive = ImageFile.FromFile(strFilePaht+@"\imgHome_x16.png");
 
 			m_ShowImageLabel.Image = m_ImageOne;
 			this.m_SDCREndCreateCurveButton.ImageAlign = System.Drawing.ContentAlignment.MiddleCenter;
@@ -424,7 +424,7 @@ namespace Daltedor
 			
 			// LocalUserAppDataPath ends in a product version folder; dropping that last segment
 			// makes the settings folder the same for every version.
-			string PreviousPath = LocalPath.Substring(0,LocalPath.LastIndexOf(@"\"));
+			string PreviousPath = LocalPath.Substring(0,LocalPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
 			
 			PreviousPath += @"\LR5000Setings";
 			PreviousPath += @"\Module";

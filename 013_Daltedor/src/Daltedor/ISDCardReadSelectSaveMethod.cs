@@ -89,11 +89,11 @@ namespace Daltedor
             // Image.FromFile throw out of the constructor. GDI+ keeps these files open for as long
             // as the images exist.
             strPath = Application.ExecutablePath;
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf("\\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\SDCardRead";
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgSD.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\imgSD_02x32.png");
-            m_ImageThree = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgSD.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\imgSD_02x32.png");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
 
             m_ShowImageLabel.Image = m_ImageOne;
             m_ISDCREndReadDataButton.ImageAlign = ContentAlignment.MiddleCenter;

@@ -2,8 +2,6 @@ using System;
 using System.Text;
 using System.Windows.Forms;
 using System.Data;
-using LR4000Utility;
-using PAC.Collections;
 using LR5092;
 using System.Resources;
 

@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using System.Data;
 using System.Resources;
 using Microsoft.Win32;
-using LibLR5000;
 using ReadOrWriteConfFile;
 using System.Text;
 
@@ -44,7 +43,7 @@ namespace Daltedor
 					// Values are copied only when the deserializer reports success. Any other
 					// status leaves LRSettings and the controls as they were and shows the
 					// open-error dialog.
-					if (LR5092.LR5092Status.LR5092_SUCCESS == formater.DesFormatterSDCardSetData(this.strPath, ref MDMSDS))//反序列化成功
+					if (LR5092.LR5092Status.LR5092_SUCCESS == formater.DesFormatterSDCardSetData(this.strPath, out MDMSDS))//反序列化成功
 					{
                         LR5092.LR5092CollectorSet.LRSettings.ModuleKind = MDMSDS.iEquipmentModelName;
                         // The serial number is stored as text. int.Parse throws on empty,
@@ -503,7 +502,7 @@ namespace Daltedor
 						IMinitypeDataMeterSetOpenConfFileError OpenConfFileError = new IMinitypeDataMeterSetOpenConfFileError();
 						// The model name comes from whatever the deserializer left in the
 						// structure after a failed read.
-						OpenConfFileError.m_ModeNmaeLabel.Text = this.ShowEquipmentModelNameIntToStrong(MDMSDS.iEquipmentModelName);
+						OpenConfFileError.m_ModeNmaeLabel.Text = ReadOrWriteConfFile.ReadWriteConf.ShowEquipmentModelNameIntToStrong(MDMSDS.iEquipmentModelName);
 						OpenConfFileError.ShowDialog();
 					}
 				}

@@ -3,9 +3,7 @@ using System.Data;
 using System.Text;
 using System.Windows.Forms;
 using System.Xml.Serialization;
-using LR5000;
 using LR5092;
-using LR5000Comm;
 
 namespace Daltedor
 {

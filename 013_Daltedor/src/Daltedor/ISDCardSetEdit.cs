@@ -515,8 +515,8 @@ namespace Daltedor
 
                 #region LR5051
 
-                // LR5051 also uses the LR504XCH1 panel, including its warm-up time combo.
-                case LR500ModelKind.LR5051:
+                // LR5043 also uses the LR504XCH1 panel, including its warm-up time combo.
+                case LR500ModelKind.LR5043:
 
                     // This model comment is read from resoManger with key Res_Str6, not from
                     // resoMangert like the other models.

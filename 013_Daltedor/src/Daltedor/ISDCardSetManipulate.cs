@@ -84,6 +84,8 @@ namespace Daltedor
         public ISDCardSetManipulate()
         {
             InitializeComponent();
+            DataGridViewCellsReplace.Attach(m_SDCSoureDateDataGridView);
+            DataGridViewCellsReplace.Attach(m_SDCPurposeDataDataGridView);
             // show Image
             InavalidShowImage();
             InvalidDataGridControl();
@@ -101,16 +103,16 @@ namespace Daltedor
             strPath = Application.ExecutablePath;
             // Cuts the path at its last backslash, leaving only the folder that holds the
             // executable.
-            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(@"\"));
+            strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht = strFilePaht + "\\Image\\SDCardSeting";
 
-            m_ImageOne = Image.FromFile(strFilePaht + "\\imgAdd_x16.png");
-            m_ImageTwo = Image.FromFile(strFilePaht + "\\2.JPG");
-            m_ImageThree = Image.FromFile(strFilePaht + "\\imgL2.png");
-            m_ImageFour = Image.FromFile(strFilePaht + "\\imgR2.png");
-            m_ImageFive = Image.FromFile(strFilePaht + "\\imgSDx66.png");
-            m_ImageSix = Image.FromFile(strFilePaht + "\\laptopx62.png");
-            m_ImageSeven = Image.FromFile(strFilePaht + "\\imgHome_x16.png");
+            m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgAdd_x16.png");
+            m_ImageTwo = ImageFile.FromFile(strFilePaht + "\\2.JPG");
+            m_ImageThree = ImageFile.FromFile(strFilePaht + "\\imgL2.png");
+            m_ImageFour = ImageFile.FromFile(strFilePaht + "\\imgR2.png");
+            m_ImageFive = ImageFile.FromFile(strFilePaht + "\\imgSDx66.png");
+            m_ImageSix = ImageFile.FromFile(strFilePaht + "\\laptopx62.png");
+            m_ImageSeven = ImageFile.FromFile(strFilePaht + "\\imgHome_x16.png");
             // set Image
 
             m_SDCAdditionalSoureButton.ImageAlign = ContentAlignment.MiddleCenter;

@@ -1,7 +1,6 @@
 using System.Data.OleDb;
 using System.Net.Sockets;
 using System.Windows.Forms;
-using LibLR5000;
 using System.Drawing.Drawing2D;
 
 namespace Daltedor

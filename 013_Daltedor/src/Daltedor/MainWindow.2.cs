@@ -4,7 +4,7 @@ using System.Windows.Forms;
 using System.Resources;
 
 using NotifyIconStructFile;
-using DataStructFile.DataStruct;
+using static DataStructFile.DataStruct;
 
 namespace Daltedor
 {
@@ -50,7 +50,7 @@ namespace Daltedor
             string strFilePath = Application.ExecutablePath;
             // Folder of the running executable. The icon files must sit in its Image subfolder, or
             // the Icon constructor throws and the tray is not built.
-            string strFileDir = strFilePath.Substring(0, strFilePath.LastIndexOf("\\"));
+            string strFileDir = strFilePath.Substring(0, strFilePath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             // Three separate Icon objects load the same file: one for the normal state, one for
             // the communicating state, and one for the window, so they can be swapped
             // independently.

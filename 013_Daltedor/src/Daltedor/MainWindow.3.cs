@@ -40,10 +40,9 @@ namespace Daltedor
             /// 根據檔案是否來自剛剛開啟的目錄, 來下決定要哪種儲存 RecentlyOpened
             if (m_ClearUpCopy.m_ClearUpCopyDisplayFolderNameLeftTreeView.SelectedNode == null)
             {
-                // No folder is selected in the tree, so the first two characters of the drive box
-                // are used as the path, e.g. "C:". This throws if the box holds fewer than two
-                // characters.
-                strRecentlyPathLeft = m_ClearUpCopy.m_ClearUpCopyDriveNameLeftComboBox.Text.ToString().Substring(0, 2);
+                // No folder is selected in the tree, so the drive chosen is used as the path,
+                // e.g. "C:" (its root without the trailing backslash).
+                strRecentlyPathLeft = m_ClearUpCopy.m_ClearUpCopyDriveNameLeftComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -52,7 +51,7 @@ namespace Daltedor
 
             if (m_ClearUpCopy.m_ClearUpCopyDisplayFolderNameRightTreeView.SelectedNode == null)
             {
-                strRecentlyPathRight = m_ClearUpCopy.m_ClearUpCopyDriveNameRightComboBox.Text.ToString().Substring(0, 2);
+                strRecentlyPathRight = m_ClearUpCopy.m_ClearUpCopyDriveNameRightComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -194,7 +193,7 @@ namespace Daltedor
                     {
                         // Each path is compared from its last backslash onward, so "\A.hrp2"
                         // matches in any two folders.
-                        if (dataRowSelect[i]["FilePathName"].ToString().Substring(dataRowSelect[i]["FilePathName"].ToString().LastIndexOf("\\")) == dtRight.Rows[j]["FilePathName"].ToString().Substring(dtRight.Rows[j]["FilePathName"].ToString().LastIndexOf("\\")))
+                        if (dataRowSelect[i]["FilePathName"].ToString().Substring(dataRowSelect[i]["FilePathName"].ToString().LastIndexOfAny(new char[] { '\\', '/' })) == dtRight.Rows[j]["FilePathName"].ToString().Substring(dtRight.Rows[j]["FilePathName"].ToString().LastIndexOfAny(new char[] { '\\', '/' })))
                         {
                             bKill = false;
                             break;
@@ -309,9 +308,9 @@ namespace Daltedor
 
             if (m_ClearUpDelete.m_ClearUpDeleteDisplayFolderNameTreeView.SelectedNode == null)
             {
-                // The first two characters of the drive box give a drive path such as "D:" when no
-                // folder node is selected.
-                strRecentlyPath = m_ClearUpDelete.m_ClearUpDeleteDriveNameComboBox.Text.ToString().Substring(0, 2);
+                // The drive chosen gives a drive path such as "D:" when no folder node is
+                // selected.
+                strRecentlyPath = m_ClearUpDelete.m_ClearUpDeleteDriveNameComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -427,9 +426,8 @@ namespace Daltedor
             /// 根據檔案是否來自剛剛開啟的目錄, 來下決定要哪種儲存 RecentlyOpened
             if (m_ClearUpMove.m_ClearUpMoveDisplayFolderNameLeftTreeView.SelectedNode == null)
             {
-                // The drive path used for the left side is the first two characters of the drive
-                // box, e.g. "E:".
-                strRecentlyPathLeft = m_ClearUpMove.m_ClearUpMoveDriveNameLeftComboBox.Text.ToString().Substring(0, 2);
+                // The drive path used for the left side is the drive chosen, e.g. "E:".
+                strRecentlyPathLeft = m_ClearUpMove.m_ClearUpMoveDriveNameLeftComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -438,7 +436,7 @@ namespace Daltedor
 
             if (m_ClearUpMove.m_ClearUpMoveDisplayFolderNameRightTreeView.SelectedNode == null)
             {
-                strRecentlyPathRight = m_ClearUpMove.m_ClearUpMoveDriveNameRightComboBox.Text.ToString().Substring(0, 2);
+                strRecentlyPathRight = m_ClearUpMove.m_ClearUpMoveDriveNameRightComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -578,8 +576,8 @@ namespace Daltedor
                     {
                         // Names are compared from the last backslash onward, including the
                         // extension.
-                        if (dataRowSelect[i]["FilePathName"].ToString().Substring(dataRowSelect[i]["FilePathName"].ToString().LastIndexOf("\\"))
-                            == dtRight.Rows[j]["FilePathName"].ToString().Substring(dtRight.Rows[j]["FilePathName"].ToString().LastIndexOf("\\")))
+                        if (dataRowSelect[i]["FilePathName"].ToString().Substring(dataRowSelect[i]["FilePathName"].ToString().LastIndexOfAny(new char[] { '\\', '/' }))
+                            == dtRight.Rows[j]["FilePathName"].ToString().Substring(dtRight.Rows[j]["FilePathName"].ToString().LastIndexOfAny(new char[] { '\\', '/' })))
                         {
                             bKill = false;
                             break;

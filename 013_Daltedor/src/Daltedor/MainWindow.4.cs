@@ -27,10 +27,9 @@ namespace Daltedor
             string strPath = null;
             if (m_ClearUpCut.m_ClearUpCutDisplayFolderNameTreeView.SelectedNode == null)
             {
-                // With no folder selected, the first two characters of the drive combo text are
-                // used as the drive path, for example "C:". SaveRecentlyOpenFolder adds the
-                // trailing backslash.
-                strPath = m_ClearUpCut.m_ClearUpCutDriveNameComboBox.Text.ToString().Substring(0, 2);
+                // With no folder selected, the drive chosen is used as the drive path, for
+                // example "C:". SaveRecentlyOpenFolder adds the trailing backslash.
+                strPath = m_ClearUpCut.m_ClearUpCutDriveNameComboBox.SelectedValue.ToString().TrimEnd('\\');
             }
             else
             {
@@ -560,7 +559,7 @@ namespace Daltedor
             // Deserialization runs before the existence check, so a missing SET.xml still reaches
             // DeserializeSDCardSetData. A missing file returns early with the grid already cleared
             // and LRSettingsXML left unchanged.
-            xs1.DeserializeSDCardSetData(PublicClass.GetApplicationPath("SD") + @"\SET.xml", ref pcSettingsSet);
+            xs1.DeserializeSDCardSetData(PublicClass.GetApplicationPath("SD") + @"\SET.xml", out pcSettingsSet);
 
             // ファイルあるかどうかをチェックする
             if (File.Exists(PublicClass.GetApplicationPath("SD") + @"\SET.xml"))

@@ -7,7 +7,6 @@ using System.IO;
 using Microsoft.VisualBasic.Devices;
 using System.Runtime.InteropServices;
 using System.Threading;
-using LibLR5000Comm;
 
 
 namespace Daltedor
@@ -64,7 +63,9 @@ namespace Daltedor
                     m_SDSetXml.ModuleComment = mxmlset.ModuleComment;
                     m_SDSetXml.AutoDispOff = mxmlset.AutoDispOff;
                     m_SDSetXml.Recstar = mxmlset.Recstar;
+                    m_SDSetXml.RecstartTime = mxmlset.RecstartTime;
                     m_SDSetXml.Recstop = mxmlset.Recstop;
+                    m_SDSetXml.RecstopTime = mxmlset.RecstopTime;
                     m_SDSetXml.RecMode = mxmlset.RecMode;
                     m_SDSetXml.IntervalSec = mxmlset.IntervalSec;
                     m_SDSetXml.LR5092_SendComment = mxmlset.LR5092_SendComment;
@@ -678,8 +679,8 @@ namespace Daltedor
 
                 ThreadStart threadStart = new ThreadStart(AddLR5092SetFrom5092);
                 Thread th = new Thread(threadStart);
-                th.Start();
                 th.Priority = ThreadPriority.Highest;
+                th.Start();
 
                 ThreadStart threadStart1 = new ThreadStart(BindDgvDataSource);
                 new Thread(threadStart1).Start();

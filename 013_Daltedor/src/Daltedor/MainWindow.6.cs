@@ -15,20 +15,9 @@ namespace Daltedor
 {
     public partial class MainWindow : System.Windows.Forms.Form
     {
-        /// <summary>保存先SDカード位置</summary>
-        private ClassLR5000Info.enumSDCardStatus SDCardStatus;
-        /// <summary>シリアル通信クラス</summary>
-        private SerialCommunicationClass SerialCommunication;  //通讯类
 
         #region winform definition
 
-        /// <summary>
-        /// The form, read panel and progress window are the UI targets the methods below write
-        /// into. They must be set before any bind or read runs.
-        /// </summary>
-        private IDataCollectorSet m_DataCollectorSet;           //database collector set
-        private IDataCollectorSetReadToPC objSetReadToPc;       //set read to pc
-        private IDataCollectorSetProgress frm_Progress;         //set progress bar
 
         public void BindSDDataSource()
         {         

@@ -7,9 +7,6 @@ namespace Daltedor
 {
     public partial class MainWindow : Form
     {
-		SerialCommunication.SerialCommunicationClass SerialCommunication;
-		private IDataCollectorSetEquipmentShow m_DataCollectorSetEquipmentShow;
-		private IDataCollectorSet m_DataCollectorSet;
 
 		/// <summary>
 		/// Returns false when no equipment row is selected, when the device rejects the comment or

@@ -4,10 +4,7 @@ using System.Windows.Forms;
 using System.Xml.Serialization;
 using Brilavel.LR5000.Comm;
 using System.Data.OleDb;
-using MyControl;
 using LR5092;
-using Maintenance;
-using xmlData;
 
 namespace Daltedor
 {

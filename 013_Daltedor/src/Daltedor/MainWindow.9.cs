@@ -7,13 +7,7 @@ using System.Data;
 using System.Threading;
 using Daltedor.LibLRBuss;
 using Brilavel.LR5000.Comm;
-using Daltedor.LibLRComm;
-using Daltedor.LibLRSetting;
-using DataStructFile = Daltedor.LibLRComm.DataStructFile;
-using DisposeFile = Daltedor.LibLRComm.DisposeFile;
-using IDataCollectorSetOpenClose = Daltedor.LibLRComm.IDataCollectorSetOpenClose;
 using LR5092;
-using LR5092.Frms;
 
 namespace Daltedor
 {
@@ -24,8 +18,6 @@ namespace Daltedor
 		#region 方法
 
 		public static int flag = 1;
-
-		public static int m_iCurrentShowID = -1;
 
 		/// <summary>
 		/// 发送所有参数到Pc（读取）

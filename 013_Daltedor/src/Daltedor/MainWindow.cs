@@ -12,7 +12,7 @@ using Microsoft.Win32;
 using System.Runtime.InteropServices;
 
 using System.IO;
-using PublicClass_CSharp;
+using ShareMemoryWrapper;
 
 
 
@@ -164,7 +164,7 @@ namespace Daltedor
             strSetPath = Application.ExecutablePath;
             // Passes the folder of the running executable, without the trailing backslash, to the
             // communication layer.
-            string strFilePath0 = strSetPath.Substring(0, strSetPath.LastIndexOf("\\"));
+            string strFilePath0 = strSetPath.Substring(0, strSetPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             this.SerialCommunication = new SerialCommunicationClass(strFilePath0);
             // Connect and remove handlers are attached once here; both are raised with a list of
             // units, and either list may hold several.
@@ -195,7 +195,7 @@ namespace Daltedor
             DataStructFile.DataStruct.m_ArrayListMinitypeDataMeterSetConnectToComputerData.Clear();
             for (int i = 0; i < infoLR5000.Count; i++)
             {
-                DataStructFile.DataStruct.MinitypeDataMeterSetConnectToComputerDataStruct minitypeDataMeterSetConnectToComputerDataStruct = new Daltedor.DataStructFile.DataStruct.MinitypeDataMeterSetConnectToComputerDataStruct();
+                DataStructFile.DataStruct.MinitypeDataMeterSetConnectToComputerDataStruct minitypeDataMeterSetConnectToComputerDataStruct = new DataStructFile.DataStruct.MinitypeDataMeterSetConnectToComputerDataStruct();
                 MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadEquipmentConnectDataStruct minitypeDataMeterReadEquipmentConnectDataStruct = new MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadEquipmentConnectDataStruct();
                 AutoRead.AutoReadEquipmentConnectDataStruct autoReadEquipmentConnectDataStruct = new Daltedor.AutoRead.AutoReadEquipmentConnectDataStruct();
                 ClassLR5000Info.InfoLR5000Base m_InfoLr5000 = infoLR5000[i];
@@ -262,7 +262,7 @@ namespace Daltedor
                     {
                         string strRecvMessage=null;
                         //接收LR5092的comment(即messge)
-                       int iReValue1=this.SerialCommunication.CommManager.Recv_LR5092Comment(m_InfoLr5000.SerialNumber, ref strRecvMessage);
+                       int iReValue1=(int)this.SerialCommunication.CommManager.Recv_LR5092Comment(m_InfoLr5000.SerialNumber, ref strRecvMessage);
                         LR5092.LR5092EquipmentShowStatus statusDtdgvMessageAdd= objLR5092EquipmentShow.DtdgvMessageAdd(m_InfoLr5000, strRecvMessage);
                         if (statusDtdgvMessageAdd == LR5092.LR5092EquipmentShowStatus._0x04000000_1602FromBack)
                         {
@@ -316,7 +316,7 @@ namespace Daltedor
                                           // A child window already open blocks switching the main
                                           // window to the data collector setup screen, so a
                                           // connect never pulls focus away from it.
-                                          if (!Daltedor.DataStructFile.DataStruct.subWindowOn)//检验 子窗口角启动的标志。
+                                          if (!DataStructFile.DataStruct.subWindowOn)//检验 子窗口角启动的标志。
                                           {
                                               if (LR5092.LR5092EquipmentShow.DtdgvMessage.Rows.Count == 1)
                                               {
@@ -363,7 +363,7 @@ namespace Daltedor
                     {
                         if (!AutoRead.IsHaveNoReadData(m_InfoLr5000, autoReadEquipmentConnectDataStruct, this.SerialCommunication))
                         {
-                            if (!Daltedor.DataStructFile.DataStruct.subWindowOn)//检验 子窗口角启动的标志。
+                            if (!DataStructFile.DataStruct.subWindowOn)//检验 子窗口角启动的标志。
                             {
                                 NoReadDataShowMinitypeDataMeterSetWnd();
                                 // When screen 1 was already showing, the setup view was filled
@@ -421,7 +421,7 @@ namespace Daltedor
             DataStructFile.DataStruct.m_ArrayListMinitypeDataMeterSetAndComputerCut.Clear();
             for (int i = 0; i < infoLR5000.Count; i++)
             {
-                DataStructFile.DataStruct.MinitypeDataMeterSetAndComputerCutDataStruct minitypeDataMeterSetConnectToComputerDataStruct = new Daltedor.DataStructFile.DataStruct.MinitypeDataMeterSetAndComputerCutDataStruct();
+                DataStructFile.DataStruct.MinitypeDataMeterSetAndComputerCutDataStruct minitypeDataMeterSetConnectToComputerDataStruct = new DataStructFile.DataStruct.MinitypeDataMeterSetAndComputerCutDataStruct();
                 MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadEquipmentConnectDataStruct minitypeDataMeterReadEquipmentConnectDataStruct = new MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadEquipmentConnectDataStruct();
                 AutoRead.AutoReadEquipmentConnectDataStruct autoReadEquipmentConnectDataStruct = new Daltedor.AutoRead.AutoReadEquipmentConnectDataStruct();
                 ClassLR5000Info.InfoLR5000Base m_InfoLr5000 = infoLR5000[i];

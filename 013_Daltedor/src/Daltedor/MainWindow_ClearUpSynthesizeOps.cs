@@ -178,10 +178,10 @@ namespace Daltedor
 				}
 				if (this.m_ClearUpSynthesize.m_ClearUpSynthesizeDisplayFolderNameTreeView.SelectedNode == null)
 				{
-					// Without a selected tree node, the drive letter is taken from the combo box
-					// text, for example "C:" from "C:\ (Local Disk)". This folder is later saved
-					// as the recently opened folder.
-					rootDirName = m_ClearUpSynthesize.m_ClearUpSynthesizeDriveNameComboBox.Text.Substring(0, 2);
+					// Without a selected tree node, the drive chosen in the combo box is taken,
+					// for example "C:" from "C:\". This folder is later saved as the recently
+					// opened folder.
+					rootDirName = m_ClearUpSynthesize.m_ClearUpSynthesizeDriveNameComboBox.SelectedValue.ToString().TrimEnd('\\');
 				}
 				else
 				{
@@ -239,8 +239,8 @@ namespace Daltedor
 
                                     // Per-module files are named module_number with the number
                                     // padded to three digits. For example, module "A" with number
-                                    // "5" becomes A_005.ini under set\module.
-                                    string iniTmpFile = hrpPath1.Replace(".hrp2", "") + "\\set\\module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
+                                    // "5" becomes A_005.ini under SET\Module.
+                                    string iniTmpFile = hrpPath1.Replace(".hrp2", "") + "\\SET\\Module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
                                     byte[]  iniBuf= null;
                                     if (File.Exists(iniTmpFile))
                                     {
@@ -334,7 +334,7 @@ namespace Daltedor
                                         osa.CreateNewRepresentativeFile(dstDirName, values, dstBinfilelist);
 
 
-                                        string iniTmpFile2 = dstDirName.Replace(".hrp2", "") + "\\set\\module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
+                                        string iniTmpFile2 = dstDirName.Replace(".hrp2", "") + "\\SET\\Module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
 
                                         
                                         // File.Copy without overwrite throws if this ini already
@@ -878,7 +878,7 @@ namespace Daltedor
 															// record was appended successfully.
 															if (osa.AppenOneRepresentativeMessage(tmpHrppath1, okNewMsgRecd.ToString(), values[0]))
 															{
-																string iniTmpFile1 = ssRootPath.Replace(".hrp2", "") + "\\set\\module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
+																string iniTmpFile1 = ssRootPath.Replace(".hrp2", "") + "\\SET\\Module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
 
 																// File.Copy without overwrite throws if an ini with
 																// the new number already exists.
@@ -945,7 +945,7 @@ namespace Daltedor
 														
 														if (osa.AppenOneRepresentativeMessage(tmpHrppath1, okNewMsgRecd.ToString(), values[0]))
 														{
-															string iniTmpFile1 = ssRootPath.Replace(".hrp2", "") + "\\set\\module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
+															string iniTmpFile1 = ssRootPath.Replace(".hrp2", "") + "\\SET\\Module\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".ini";
 
 															File.Copy(iniTmpFile, iniTmpFile1);
 

@@ -5,11 +5,8 @@ using System.Reflection; // AssemblyクラスやAssemblyNameを使用
 using System.Runtime.InteropServices;
 using DataStructFile;
 using NotifyIconStructFile;
-using NotifyIconClassFile;
 using ReadOrWriteXmlFile;
-using WindowsExplorerSupportonOperaingDataStruct;
 using ShareMemoryWrapper;
-using AdditionalExpansionConfig;
 
 namespace Daltedor
 {
@@ -26,7 +23,7 @@ namespace Daltedor
         /// session is not blocked.
         /// </summary>
         private static string mutexName = @"Local\" + ProcessName;
-        private static System.Threading.Mutex mutex = null;
+        private static NamedMutex mutex = null;
         private static IntPtr mainWindowHandle = IntPtr.Zero;
         private static MemoryMappedFile sharedMemory;
         [DllImport("User32.dll")]
@@ -40,7 +37,7 @@ namespace Daltedor
             try
             {
                 // Mutex の作成
-                mutex = new System.Threading.Mutex(false, mutexName);
+                mutex = new NamedMutex(false, mutexName);
             }
             catch
             {

@@ -34,6 +34,23 @@ namespace DataStructFile
         /// </summary>
         public static bool dataMiniReading = false;
 
+        /// <summary>
+        /// 【表示対象：LR5000】 － 画面番号（MainWindow.m_iCurrentShowID、ShowOrHideChildWindow）
+        /// </summary>
+        public enum AllWindow
+        {
+            DefaultShowWindow = 0,
+            MinitypeDataMeterSet = 1,
+            DataCollectorSet = 2,
+            SDCardSetSelect = 3,
+            MinitypeDataMeterRead = 4,
+            DataCollectorRead = 5,
+            SDCardReadAppintFile = 6,
+            SeeDataWnd = 7,
+            ClearUpOperateCaput = 8,
+            OptionSetWnd = 9,
+        }
+
         #endregion
 
         #region オプション設定データ

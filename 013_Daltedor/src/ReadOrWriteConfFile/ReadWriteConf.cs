@@ -2054,7 +2054,7 @@ namespace ReadOrWriteConfFile
         /*                                  CN ：机种名转换                            */
         /*                                  EN ：EquipmentMachineGenusName                */
         /***********************************************************************/
-        private static String ShowEquipmentModelNameIntToStrong(int iModelName)
+        internal static String ShowEquipmentModelNameIntToStrong(int iModelName)
         {
             // Long display names, used only in the model mismatch warning.
             String strAssistantUnit = "";

@@ -7,8 +7,7 @@ using ReadOrWriteIniFile;
 using System.Globalization;
 
 using Daltedor;
-using Daltedor.AutoRead;
-using Daltedor.Communication.IO.SDCard;
+using static Daltedor.AutoRead;
 
 using Brilavel.LR5000.Lib;
 using Brilavel.LR5000.Comm;
@@ -18,8 +17,6 @@ using DataCollectorReadDataStructFile;
 using DataStructFile;
 using MinitypeDataMeterReadDataStructFile;
 using SDCardReadDataAndISeeDataWndStructFile;
-using SendISeeDataFile;
-using ConfigurationTool;
 
 namespace ReadOrWriteIniFile
 {
@@ -46,7 +43,7 @@ namespace ReadOrWriteIniFile
             // Application.LocalUserAppDataPath ends in a version folder. Dropping that last
             // segment keeps LR5000Setings in the parent folder, so every version of the program
             // reads the same settings.
-            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf("\\"));
+            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf(Path.DirectorySeparatorChar));
             prevFolderPath += "\\LR5000Setings";
             string iniFolderPathString = prevFolderPath + "\\Module\\LR5000";
             string iniFileName = "REC_" + serialNumber + ".ini";
@@ -92,7 +89,7 @@ namespace ReadOrWriteIniFile
         {
             string foldPath = "";
             string useLocalFileFolderPathString = Application.LocalUserAppDataPath;
-            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf("\\"));
+            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf(Path.DirectorySeparatorChar));
             prevFolderPath += "\\LR5000Setings";
             string iniFolderPathString = prevFolderPath + "\\Module\\LR5000";
             string iniFileName = "REC_" + serialNumber + ".ini";
@@ -127,7 +124,7 @@ namespace ReadOrWriteIniFile
         {
             string foldPath = "";
             string useLocalFileFolderPathString = Application.LocalUserAppDataPath;
-            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf("\\"));
+            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf(Path.DirectorySeparatorChar));
             prevFolderPath += "\\LR5000Setings";
             // Same layout as the LR5000 lookup, but files live under Module\LR5092, so the two
             // device families never share a REC file.
@@ -160,7 +157,7 @@ namespace ReadOrWriteIniFile
         {
             string foldPath = "";
             string useLocalFileFolderPathString = Application.LocalUserAppDataPath;
-            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf("\\"));
+            string prevFolderPath = useLocalFileFolderPathString.Substring(0, useLocalFileFolderPathString.LastIndexOf(Path.DirectorySeparatorChar));
             prevFolderPath += "\\LR5000Setings";
             string iniFolderPathString = prevFolderPath + "\\Module\\LR5000";
             string iniFileName = "REC_" + serialNumber + ".ini";

@@ -17,10 +17,10 @@ namespace ReadOrWriteXmlFile
         {
             #region 创建保存目录
             // Application.LocalUserAppDataPath ends in a version folder; cutting at the last
-            // backslash drops it, so settings are shared by every version of the program instead
+            // separator drops it, so settings are shared by every version of the program instead
             // of being tied to one build.
             string strFileDirectory = Application.LocalUserAppDataPath;
-            string strUseFileDirectory = strFileDirectory.Substring(0, strFileDirectory.LastIndexOf("\\"));
+            string strUseFileDirectory = strFileDirectory.Substring(0, strFileDirectory.LastIndexOf(Path.DirectorySeparatorChar));
             strUseFileDirectory += "\\LR5000Setings\\Module\\LR5000";
             if (!System.IO.Directory.Exists(strUseFileDirectory))
             {

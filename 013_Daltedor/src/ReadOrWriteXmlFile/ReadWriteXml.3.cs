@@ -18,11 +18,11 @@ namespace ReadOrWriteXmlFile
         public static bool ReadMinitypeDataMenterSetXmlFile(bool bIsConnect)
         {
 
-            // LocalUserAppDataPath ends in a version folder. Cutting at the last backslash climbs
+            // LocalUserAppDataPath ends in a version folder. Cutting at the last separator climbs
             // one level, so settings are shared across versions of the program.
             string rootdir = Application.LocalUserAppDataPath;
             string configpath = rootdir.Substring(0, rootdir.LastIndexOf(
-                "\\"));
+                Path.DirectorySeparatorChar));
             configpath += "\\LR5000Setings\\Module\\LR5000";
 
 

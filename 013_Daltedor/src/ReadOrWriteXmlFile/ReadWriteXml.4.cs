@@ -19,10 +19,10 @@ namespace ReadOrWriteXmlFile
 			// matches, the list stays empty and false is returned.
 			DataCollectorDataStructFile.DataCollectorDataStruct.m_CollectorSetShowConsultMDMStructArray.Clear();
 			string sPathSettingsFolder = System.Windows.Forms.Application.LocalUserAppDataPath;
-			// LocalUserAppDataPath ends in a version folder. Cutting at the last backslash moves
+			// LocalUserAppDataPath ends in a version folder. Cutting at the last separator moves
 			// up to the product folder, so the settings location does not change when the version
 			// does.
-			string sTempInformation = sPathSettingsFolder.Substring(0, sPathSettingsFolder.LastIndexOf("\\"));
+			string sTempInformation = sPathSettingsFolder.Substring(0, sPathSettingsFolder.LastIndexOf(Path.DirectorySeparatorChar));
 			sTempInformation = sTempInformation + "\\" + ("LR5000Setings") + "\\" + ("Module") + "\\" + "LR5000";
 			bool bGetFileSuccessful = false;
 

@@ -18,9 +18,9 @@ namespace ReadOrWriteXmlFile
 		{
 			string strFolder =System.Windows.Forms.Application.LocalUserAppDataPath;
 			// Cuts the path back to the parent of LocalUserAppDataPath by dropping everything from
-			// the last backslash. If the path held no backslash, LastIndexOf would give -1 and
+			// the last separator. If the path held no separator, LastIndexOf would give -1 and
 			// Substring would throw.
-			string str=strFolder.Substring(0, strFolder.LastIndexOf("\x005c"));
+			string str=strFolder.Substring(0, strFolder.LastIndexOf(Path.DirectorySeparatorChar));
 			// The settings tree sits beside the per-version folder rather than inside it, so files
 			// saved under any application version land in the same place.
 			str += "\\LR5000Setings\\Module\\LR5092";

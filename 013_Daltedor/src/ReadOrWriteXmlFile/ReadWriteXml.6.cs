@@ -28,9 +28,9 @@ namespace ReadOrWriteXmlFile
             
 
             string appcationPath = Application.LocalUserAppDataPath;
-            // LocalUserAppDataPath ends in a version folder, so cutting at the last backslash
+            // LocalUserAppDataPath ends in a version folder, so cutting at the last separator
             // gives its parent folder, and the settings tree is built under that.
-            string desktoppath = appcationPath.Substring(0, appcationPath.LastIndexOf("\\"));
+            string desktoppath = appcationPath.Substring(0, appcationPath.LastIndexOf(Path.DirectorySeparatorChar));
             // Every settings file this method reads lives in this one folder. A change here moves
             // both the connected and the stored lookup.
             string desktopDataBasePath = desktoppath + "\\LR5000Setings\\Module\\LR5092";

@@ -76,9 +76,9 @@ namespace ReadOrWriteXmlFile
         {
             //检查本地存放设置的文件夹
             string m_strSetUrl = System.Windows.Forms.Application.LocalUserAppDataPath;
-            // LocalUserAppDataPath ends in a version folder. Cutting at the last backslash drops
+            // LocalUserAppDataPath ends in a version folder. Cutting at the last separator drops
             // that folder, so every version of the program shares one settings folder.
-            string m_strLocalUserAppDataPath = m_strSetUrl.Substring(0, m_strSetUrl.LastIndexOf("\\"));
+            string m_strLocalUserAppDataPath = m_strSetUrl.Substring(0, m_strSetUrl.LastIndexOf(Path.DirectorySeparatorChar));
             // Together with the next line this builds ...\LR5000Setings\Module\LR5000.
             // FindSetXmlFileIsExist builds the same path, so the two must change together.
             m_strLocalUserAppDataPath += "\\LR5000Setings";
@@ -397,7 +397,7 @@ namespace ReadOrWriteXmlFile
             string m_strSetUrl = System.Windows.Forms.Application.LocalUserAppDataPath;
             // This must build the same path as the writer above, or a saved file will not be
             // found.
-            string m_strLocalUserAppDataPath = m_strSetUrl.Substring(0, m_strSetUrl.LastIndexOf("\\"));
+            string m_strLocalUserAppDataPath = m_strSetUrl.Substring(0, m_strSetUrl.LastIndexOf(Path.DirectorySeparatorChar));
             m_strLocalUserAppDataPath += "\\LR5000Setings";
             m_strLocalUserAppDataPath += "\\Module\\LR5000";
             m_strLocalUserAppDataPath += "\\SET_" + strSerialNumber + ".xml";

@@ -14,7 +14,7 @@ using DataStructFile;
 namespace ReadOrWriteXmlFile 
 {
 	//读写XML文件类。 
-	internal class ReadWriteXml
+	internal partial class ReadWriteXml
 	{
 
 		private const int CSIDL_PERSONAL = 0x0005;      // My Documents
@@ -27,7 +27,7 @@ namespace ReadOrWriteXmlFile
 		{
 
 			string strControlPanelPath = Application.LocalUserAppDataPath;
-			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(@"\"));
+			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(Path.DirectorySeparatorChar));
 			strControlPanelFilePath = strControlPanelFilePath + @"\LR5000Setings";
 
 			//探测文件夹是否存在
@@ -173,7 +173,7 @@ namespace ReadOrWriteXmlFile
 			string strControlPanelPath = Application.LocalUserAppDataPath;
 			// The same parent-folder trim as in the writer, so reads and writes resolve to one
 			// common.xml.
-			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(@"\"));
+			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(Path.DirectorySeparatorChar));
 			strControlPanelFilePath = strControlPanelFilePath + @"\LR5000Setings\common.xml";
 
 			
@@ -371,7 +371,7 @@ namespace ReadOrWriteXmlFile
 			string strControlPanelPath = Application.LocalUserAppDataPath;
 			// Per-device files sit under the same version-independent parent as common.xml, in
 			// Module\LR5000.
-			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(@"\"));
+			string strControlPanelFilePath = strControlPanelPath.Substring(0, strControlPanelPath.LastIndexOf(Path.DirectorySeparatorChar));
 			strControlPanelFilePath = strControlPanelFilePath + @"\LR5000Setings\Module\LR5000";
 
 			//先生成文件名的公共部分

@@ -244,7 +244,7 @@ namespace Daltedor.ClearUpPublic
                         ComboBoxDataSource Cds = new ComboBoxDataSource();
                         // Display text looks like "C:(System)". The value keeps the full root
                         // "C:\", which is what SelectedValue must match.
-                        Cds.Text = dInfo.Name.Substring(0, 2) + "(" + dInfo.VolumeLabel + ")";
+                        Cds.Text = dInfo.Name.TrimEnd('\\') + "(" + dInfo.VolumeLabel + ")";
                         Cds.Value = dInfo.Name;
                         listDataSource.Add(Cds);
                     }
@@ -257,15 +257,15 @@ namespace Daltedor.ClearUpPublic
                     if (DefaultFileNamePath != null && Directory.Exists(DefaultFileNamePath.ToString()) == true)
                     {
                         // Turns the default path into a drive root that matches a Value. "D:"
-                        // becomes "D:\", and "D:\Data\Run1" becomes "D:\" from its first 3
-                        // characters.
+                        // becomes "D:\", and "D:\Data\Run1" becomes its root "D:\" ("/" for
+                        // a path under Linux's root).
                         if (DefaultFileNamePath.ToString().Length == 2)
                         {
                             cb.SelectedValue = DefaultFileNamePath.ToString().Substring(0, 2) + "\\";
                         }
                         else
                         {
-                            cb.SelectedValue = DefaultFileNamePath.ToString().Substring(0, 3);
+                            cb.SelectedValue = Path.GetPathRoot(DefaultFileNamePath.ToString());
                         }
                     }
                 }
@@ -537,9 +537,16 @@ namespace Daltedor.ClearUpPublic
                         if (dr[i]["FilePathName"].ToString().Equals(dv.Rows[j].Cells["FilePathName"].Value.ToString()) && !Path.GetDirectoryName(dr[i]["FilePathName"].ToString()).Equals(sFilePath))
                         {
                             // Binding is suspended around the change because WinForms will not
-                            // hide the row at the current position while binding is active.
+                            // hide the row at the current position while binding is active. Mono's
+                            // refuses it even then, and that row stays shown.
                             dv.BindingContext[dv.DataSource].SuspendBinding();
-                            dv.Rows[j].Visible = false;
+                            try
+                            {
+                                dv.Rows[j].Visible = false;
+                            }
+                            catch (InvalidOperationException)
+                            {
+                            }
                             dv.BindingContext[dv.DataSource].ResumeBinding();
                         }
                     }

@@ -274,7 +274,7 @@ namespace Daltedor.DataClearUp
                 if (strsource.Length == 7)
                 {
                     //取得arg文件的名字
-                    string strtempname = FilePath.Substring(0, FilePath.LastIndexOf('.')) + "\\set\\module\\" + strsource[0] + "_" + strsource[1].PadLeft(3, '0') + ".ini";
+                    string strtempname = FilePath.Substring(0, FilePath.LastIndexOf('.')) + "\\SET\\Module\\" + strsource[0] + "_" + strsource[1].PadLeft(3, '0') + ".ini";
                     string strfilename = "";
                     if (File.Exists(strtempname))
                     {

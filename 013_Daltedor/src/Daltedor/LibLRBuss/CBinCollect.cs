@@ -90,7 +90,7 @@ namespace Daltedor.LibLRBuss
         private void ConverIniCHToByte(byte[] buf,
             ref int offset,
             UInt16 CHNumber,
-            CHSetting ch,
+            ClassLR5000Info.CHSetting ch,
             string CHComment,
             int RecoverMode)
         {

@@ -101,9 +101,9 @@ namespace Daltedor.OperationRecorder
         public bool CreateNewRepresentativeFile(string HrpFileName, LR5000Settings lr5000settings, InfoRecBase inforecbase)
         {
             bool isSuccess = false;
-            // Everything before the last backslash is the folder; everything before the last dot
+            // Everything before the last separator is the folder; everything before the last dot
             // is the per-recording data folder next to the hrp file.
-            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOf('\\'));
+            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOfAny(new char[] { '\\', '/' }));
             string strHrpFileNameWithoutEX = HrpFileName.Substring(0, HrpFileName.LastIndexOf('.'));
 
             if (CreateNewRepresentativeFolder(StrMainFolderBreakLine))
@@ -183,7 +183,7 @@ namespace Daltedor.OperationRecorder
         public bool CreateNewRepresentativeFile(string HrpFileName, string SerialNumber, string ModuleKind, string CHCount, string ModuleComment, string RecordID, uint StartTime, uint FDateTime, uint LDateTime)
         {
             bool isSuccess = false;
-            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOf('\\'));
+            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOfAny(new char[] { '\\', '/' }));
             string strHrpFileNameWithoutEX = HrpFileName.Substring(0, HrpFileName.LastIndexOf('.'));
 
             if (CreateNewRepresentativeFolder(StrMainFolderBreakLine))
@@ -253,7 +253,7 @@ namespace Daltedor.OperationRecorder
         public bool CreateNewRepresentativeFile(string HrpFileName, string[] arrHrp, List<string> list)
         {
             bool isSuccess = false;
-            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOf('\\'));
+            string StrMainFolderBreakLine = HrpFileName.Substring(0, HrpFileName.LastIndexOfAny(new char[] { '\\', '/' }));
             string strHrpFileNameWithoutEX = HrpFileName.Substring(0, HrpFileName.LastIndexOf('.'));
 
             if (CreateNewRepresentativeFolder(StrMainFolderBreakLine))

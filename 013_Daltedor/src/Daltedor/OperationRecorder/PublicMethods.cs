@@ -138,7 +138,8 @@ namespace Daltedor.OperationRecorder
                     }
                 }
             }
-            else
+            // A full path of a system without drive letters ("/data/x.hrp2") is kept as it is.
+            else if (fullPath[0] != Path.DirectorySeparatorChar || Path.DirectorySeparatorChar == '\\')
             {
                 int h = 0;
                 for (int i = 0; i < fullPath.Length; i++)
@@ -404,7 +405,7 @@ namespace Daltedor.OperationRecorder
                     // C:\a\p.hrp2 is copied to C:\a\p\p.hrp2. File.Copy fails if that folder does
                     // not exist, and the method then returns false.
                     string dirPath = HrpFileName.Substring(0, HrpFileName.LastIndexOf('.'));
-                    string newName = dirPath + "\\" + HrpFileName.Substring(HrpFileName.LastIndexOf('\\') + 1);
+                    string newName = dirPath + "\\" + HrpFileName.Substring(HrpFileName.LastIndexOfAny(new char[] { '\\', '/' }) + 1);
                     File.Copy(HrpFileName, newName, true);
                     return true;
                 }

@@ -1,0 +1,78 @@
+Option Strict On
+Option Explicit On
+
+Imports System
+
+Namespace My.Resources
+
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "2.0.0.0"),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Public Class Res_ClassPartsOnGraph
+
+        Private Shared resourceMan As Global.System.Resources.ResourceManager
+
+        Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend Sub New()
+            MyBase.New
+        End Sub
+
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Brilavel.SmartSite.Graph.Res_ClassPartsOnGraph", GetType(Res_ClassPartsOnGraph).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+        Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+            Get
+                Return resourceCulture
+            End Get
+            Set
+                resourceCulture = value
+            End Set
+        End Property
+
+        Public Shared ReadOnly Property Res_Alarm() As String
+            Get
+                Return ResourceManager.GetString("Res_Alarm", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Res_DispList() As String
+            Get
+                Return ResourceManager.GetString("Res_DispList", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Res_DispWaveData() As String
+            Get
+                Return ResourceManager.GetString("Res_DispWaveData", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Res_EventDate() As String
+            Get
+                Return ResourceManager.GetString("Res_EventDate", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Res_Ken() As String
+            Get
+                Return ResourceManager.GetString("Res_Ken", resourceCulture)
+            End Get
+        End Property
+
+        Public Shared ReadOnly Property Res_Wave() As String
+            Get
+                Return ResourceManager.GetString("Res_Wave", resourceCulture)
+            End Get
+        End Property
+    End Class
+End Namespace

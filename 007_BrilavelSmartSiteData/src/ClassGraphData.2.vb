@@ -32,6 +32,8 @@ Partial Public Class ClassGraphData
             ElseIf IsRelativeMode Then
                 ToRelativeTime_WithoutSuspend(MeasCHList(ch), ScheduleDate)
             End If
+            ' Each channel's statistics (CalcData), which the Y axis range and the statistics read.
+            MeasCHList(ch).UpdateCalcData(IsCompareMode, If(ch < MeasCHList.Count \ 2, SourceStartDate, DestinationStartDate))
         Next
         Call MakeDateList()
 

@@ -118,7 +118,8 @@ Public Class FormAlarm
             .SelectionMode = DataGridViewSelectionMode.FullRowSelect
 
             .ForeColor = Color.Black
-            .RowTemplate.Height = 16
+            ' 19, not 16: Mono draws no text in a 16-pixel row with its substitute font.
+            .RowTemplate.Height = 19
             '行ヘッダーの表示をOFF
             .RowHeadersVisible = False
 

@@ -560,11 +560,15 @@ not_first:
             If Module9768Option.IsAppForLR5000() Then
                 .WindowState = FormWindowState.Maximized
             End If
+            ' Beside a maximized child Windows shows every MDI child maximized. Mono keeps only the active
+            ' one maximized and gives the others their normal bounds, so the child is made normal at the
+            ' MDI area's size first and maximized after. Docking a maximized child as well makes Mono's
+            ' MDI layout and the graph's sizing resize each other without end.
+            Dim fMaximized As Boolean = .WindowState = FormWindowState.Maximized OrElse Array.Exists(Me.MdiChildren, Function(c) c.WindowState = FormWindowState.Maximized)
+            .WindowState = FormWindowState.Normal
+            .Size = Me.Controls.OfType(Of MdiClient)().First().ClientSize
             .MdiParent = Me
-            ' A maximized child, and any child beside one, is shown maximized and fills the MDI area;
-            ' docking it as well makes Mono's MDI layout and the graph's sizing resize each other
-            ' without end.
-            If Not Array.Exists(Me.MdiChildren, Function(c) c.WindowState = FormWindowState.Maximized) Then .Dock = DockStyle.Fill
+            If fMaximized Then .WindowState = FormWindowState.Maximized Else .Dock = DockStyle.Fill
             .ControlBox = False
             .Show()
         End With

@@ -542,6 +542,9 @@ Partial Friend Class FormMain
     Private Sub ToolStrip_SelectWindow1_SelectedOneWindow(ByVal strTag As String) Handles ToolStripLR5000SelectWindow.SelectedOneWindow, ToolStripSSVSelectWindow.SelectedOneWindow
 
         Dim FormList() As Form = Me.MdiChildren
+        ' Windows activates the chosen child and keeps it maximized while the MDI area is; Mono does
+        ' neither on BringToFront and restores the children it leaves, so both are done here.
+        Dim fMaximized As Boolean = Array.Exists(FormList, Function(f) f.WindowState = FormWindowState.Maximized)
         Dim CheckFlag As Boolean = False
 
         For i As Integer = 0 To FormList.Length - 1
@@ -557,9 +560,8 @@ Partial Friend Class FormMain
                     CheckFlag = True
                     FormList(i).Visible = True
                     FormList(i).BringToFront()
-                    ' Activating the child also shows it maximized when the MDI area is; Mono does not do
-                    ' that on BringToFront alone.
                     FormList(i).Activate()
+                    If fMaximized Then FormList(i).WindowState = FormWindowState.Maximized
                     Exit Sub
                 End If
                 ' Every child ahead of the match is hidden. Later children keep their state.

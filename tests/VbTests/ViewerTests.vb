@@ -167,8 +167,9 @@ Public Class ViewerTests
         Run(Main, "Event_DataCellDoubleClick", At)
         Assert.Same(Child("graph"), Main.ActiveMdiChild)
         Dim Builder As Brilavel.SmartSite.Graph.AwGraphBuilder = CType(Value(Main, "Builder"), Brilavel.SmartSite.Graph.AwGraphBuilder)
-        Dim Middle As Date = Builder.DrawMinTime.AddTicks((Builder.DrawMaxTime - Builder.DrawMinTime).Ticks \ 2)
-        Assert.InRange((Middle - At).TotalMinutes, -10, 10)
+        Dim Span As TimeSpan = Builder.DrawMaxTime - Builder.DrawMinTime
+        ' Centred to within a few pixels of the plot.
+        Assert.InRange((Builder.DrawMinTime.AddTicks(Span.Ticks \ 2) - At).Ticks, -Span.Ticks \ 50, Span.Ticks \ 50)
     End Sub
 
     <Fact>

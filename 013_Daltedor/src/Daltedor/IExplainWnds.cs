@@ -65,13 +65,6 @@ namespace Daltedor
             : base(new Size(712, 474), ResClass.GetResourceManager("JalvoZa.Res_MiniMachine.Res_IMDMSNullEquipmentWnd").GetString("Res_btnRtn")) { }
     }
 
-    /// <summary>See data: the records read before.</summary>
-    public class ISeeDataWnd : IExplainWnd
-    {
-        public ISeeDataWnd()
-            : base(new Size(932, 474), ResClass.GetResourceManager("JalvoZa.Res_SeeDataWnd.Res_SeeDataWnd").GetString("Rec_btnBackToMain1")) { }
-    }
-
     /// <summary>
     /// Reading a small data meter: the records of the chosen meter. The same screen as
     /// IMinitypeDataMeterReadSelectEquipmentTwo, shown when the records are saved as the options

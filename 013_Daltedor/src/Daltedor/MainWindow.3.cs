@@ -59,6 +59,9 @@ namespace Daltedor
             }
 
             /// 表示清單中無檔案被勾選
+            // The tick of the current row is still an edit of it (Mono); Select reads the rows
+            // as they are after it.
+            m_ClearUpCopy.m_ClearUpCopyDisplayDataFileNameLeftDataGridView.BindingContext[dtLeft].EndCurrentEdit();
             if (dtLeft.Select("ClearUpCheckBox='True'").Length == 0)
             {
                 strWord = rm.GetString("Res_OCUCopyWindows1").Replace("\\r\\n", "\r\n");
@@ -318,7 +321,9 @@ namespace Daltedor
             }
 
             // The array is separate from dt.Rows, so removing rows from dt inside the loop does
-            // not disturb the foreach.
+            // not disturb the foreach. The tick of the current row is still an edit of it (Mono);
+            // Select reads the rows as they are after it.
+            m_ClearUpDelete.m_ClearUpDeleteDataFileNameDataGridView.BindingContext[dt].EndCurrentEdit();
             DataRow[] dataRowSelect = dt.Select("ClearUpCheckBox='True'");
 
             if (dataRowSelect.Length == 0)
@@ -444,6 +449,9 @@ namespace Daltedor
             }
 
             /// 表示清單中無檔案被勾選
+            // The tick of the current row is still an edit of it (Mono); Select reads the rows
+            // as they are after it.
+            m_ClearUpMove.m_ClearUpMoveDisplayDataFileNameLeftDataGridView.BindingContext[dtLeft].EndCurrentEdit();
             if (dtLeft.Select("ClearUpCheckBox='True'").Length == 0)
             {
                 strWord = rm.GetString("Res_OCUMoveWindows1").Replace("\\r\\n", "\r\n");

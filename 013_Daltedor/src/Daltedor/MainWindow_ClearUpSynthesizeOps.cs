@@ -272,7 +272,7 @@ namespace Daltedor
                                     { return; }
                                     for (int k = 0; k < binFilelist.Count; k++)
                                     { 
-                                        String binTmpFile = hrpPath1.Replace(".hrp2", "") + binFilelist[k] + "\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
+                                        String binTmpFile = hrpPath1.Replace(".hrp2", "") + binFilelist[k] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
 
                                         if (File.Exists(binTmpFile))
                                         {
@@ -348,9 +348,9 @@ namespace Daltedor
 
                                         for (int j = 0; j < dstBinfilelist.Count; j++)
                                         {
-                                            String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[j] + "\\" + values[0] + "_" + (tmpValues.PadLeft(3, '0')) + ".bin";
+                                            String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[j] + values[0] + "_" + (tmpValues.PadLeft(3, '0')) + ".bin";
 
-                                            String binTmpDstFile2 = dstDirName.Replace(".hrp2", "") + dstBinfilelist[j] + "\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
+                                            String binTmpDstFile2 = dstDirName.Replace(".hrp2", "") + dstBinfilelist[j] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
 
                                             if (File.Exists(binTmpDstFile1))
                                             {
@@ -427,9 +427,9 @@ namespace Daltedor
 
 														for (int k = 0; k < dstBinfilelist.Count; k++)
 														{
-															String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[k] + "\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
+															String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[k] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
 
-															String binTmpDstFile2 = standardParentDir1 + dstBinfilelist[k] + "\\" + values[0] + "_" + (values2[1].PadLeft(3, '0')) + ".bin";
+															String binTmpDstFile2 = standardParentDir1 + dstBinfilelist[k] + values[0] + "_" + (values2[1].PadLeft(3, '0')) + ".bin";
 
 															if (File.Exists(binTmpDstFile1))
 															{
@@ -888,9 +888,9 @@ namespace Daltedor
 																#region バイナリファイルの一時ファイル作成
 																for (int ss = 0; ss < dstBinfilelist.Count; ss++)
 																{
-																	String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[ss] + "\\" + values[0] + "_" + (tmpDese1.PadLeft(3, '0')) + ".bin";
+																	String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[ss] + values[0] + "_" + (tmpDese1.PadLeft(3, '0')) + ".bin";
 
-																	String binTmpDstFile4 = ssRootPath.Replace(".hrp2", "") + dstBinfilelist[ss] + "\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
+																	String binTmpDstFile4 = ssRootPath.Replace(".hrp2", "") + dstBinfilelist[ss] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
 
 
 																	if (File.Exists(binTmpDstFile1))
@@ -951,13 +951,13 @@ namespace Daltedor
 
 															for (int ss = 0; ss < dstBinfilelist.Count; ss++)
 															{
-																String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[ss] + "\\" + values[0] + "_" + (tmpFilePath1.PadLeft(3, '0')) + ".bin";
+																String binTmpDstFile1 = hrpPath1.Replace(".hrp2", "") + dstBinfilelist[ss] + values[0] + "_" + (tmpFilePath1.PadLeft(3, '0')) + ".bin";
 
 																// This is the folder part of the bin path, created
 																// before the copy so that File.Copy has somewhere to
 																// write.
 																string ssRootPath1 = ssRootPath.Replace(".hrp2", "") + dstBinfilelist[ss].Substring(0, dstBinfilelist[ss].LastIndexOf("\\"));
-																String binTmpDstFile5 = ssRootPath.Replace(".hrp2", "") + dstBinfilelist[ss] + "\\" + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
+																String binTmpDstFile5 = ssRootPath.Replace(".hrp2", "") + dstBinfilelist[ss] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
 
 
 																if (File.Exists(binTmpDstFile1))

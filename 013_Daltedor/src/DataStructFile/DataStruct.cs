@@ -899,7 +899,7 @@ namespace DataStructFile
             /// <summary>
                 /// 【表示対象：LR5000】 － 機種名
                 /// </summary>
-            public static string m_strInputEquipmentSetModelName;
+            public static string m_strInputEquipmentSetModelName = "";
             /// <summary>  
             /// 【表示対象：LR5000】 － シリアルナンバー
             /// </summary>

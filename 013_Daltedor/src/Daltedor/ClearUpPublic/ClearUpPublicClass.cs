@@ -372,12 +372,13 @@ namespace Daltedor.ClearUpPublic
             sFolderPath = objFolderPath.ToString();
             if (Directory.Exists(sFolderPath) == true)
             {
-                // "D:\A\B" splits into "D:", "A" and "B". The top-level node key is then "D:\A",
-                // and each later level adds one more part, for example "D:\A\B".
-                string []sFolderPathSplit = sFolderPath.Split('\\');
+                // "D:\A\B" splits into "D:", "A" and "B" ("/A/B" into "", "A" and "B"). The
+                // top-level node key is then "D:\A", and each later level adds one more part, for
+                // example "D:\A\B".
+                string []sFolderPathSplit = sFolderPath.Split(Path.DirectorySeparatorChar);
                 StringBuilder sFolderPathSplitSub = new StringBuilder();
                 tv.CollapseAll();
-                // A path with no backslash, such as "D:", has no folder level to find, so the
+                // A path with no separator, such as "D:", has no folder level to find, so the
                 // drive's root folders are rebound instead.
                 if (sFolderPathSplit.Length < 2)
                 {
@@ -385,7 +386,7 @@ namespace Daltedor.ClearUpPublic
                     return;
                 }
                 sFolderPathSplitSub.Append(sFolderPathSplit[0]);
-                sFolderPathSplitSub.Append("\\");
+                sFolderPathSplitSub.Append(Path.DirectorySeparatorChar);
                 sFolderPathSplitSub.Append(sFolderPathSplit[1]);
                 // Lookup by the node key, which is the full path. A path that differs in letter
                 // case or has a trailing backslash can miss and give null.
@@ -398,7 +399,7 @@ namespace Daltedor.ClearUpPublic
                     if (ParentTreeNodes != null)
                     {
                         AddFolderChildWithTreeView(ParentTreeNodes);
-                        sFolderPathSplitSub.Append("\\");
+                        sFolderPathSplitSub.Append(Path.DirectorySeparatorChar);
                         sFolderPathSplitSub.Append(sFolderPathSplit[i]);
                         ParentTreeNodes = ParentTreeNodes.Nodes[sFolderPathSplitSub.ToString()];
                     }

@@ -1,0 +1,321 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Reflection;
+using System.Threading;
+using System.Windows.Forms;
+using Brilavel.LR5000.Comm;
+using Brilavel.LR5000.Comm.ClassLR5000Info;
+using Brilavel.LR5000.Lib;
+using Daltedor;
+using Xunit;
+
+namespace CsTests
+{
+    /// <summary>
+    /// Daltedor's jobs with a data logger: each job runs in the program's main window, in a
+    /// process of its own, with the simulated devices of a devices file (DaltedorDeviceJobs); the
+    /// test then looks at what the job left: the record files, the settings files, the devices.
+    /// </summary>
+    public class DaltedorDeviceJobsTests : IDisposable
+    {
+        private const string Meter = "<Device Model=\"LR5001\" Serial=\"500100001\" Comment=\"Room\"><Record Start=\"2024-05-01T00:00:00\" Stop=\"2024-05-01T06:00:00\" /></Device>";
+        private const string Collector = "<Device Model=\"LR5092\" Serial=\"509200001\" Comment=\"Hall\" Card=\"OK\" CardFolder=\"{0}\"><Logger Model=\"LR5011\" Serial=\"501100001\"><Record Start=\"2024-05-02T00:00:00\" Stop=\"2024-05-02T03:00:00\" /></Logger></Device>";
+
+        private readonly string m_Folder = Path.Combine(Path.GetTempPath(), "DaltedorJobs" + Guid.NewGuid().ToString("N"));
+
+        public DaltedorDeviceJobsTests()
+        {
+            Directory.CreateDirectory(m_Folder);
+            File.WriteAllText(Path.Combine(m_Folder, "viewer.sh"), "#!/bin/sh\necho \"$@\" >> '" + Path.Combine(m_Folder, "viewer.txt") + "'\n");
+            Process.Start("chmod", "+x " + Path.Combine(m_Folder, "viewer.sh")).WaitForExit();
+        }
+
+        public void Dispose()
+        {
+            Directory.Delete(m_Folder, true);
+        }
+
+        private string DataFolder
+        {
+            get { return Path.Combine(m_Folder, "DataMini"); }
+        }
+
+        private string DevicesFile
+        {
+            get { return Path.Combine(m_Folder, "devices.xml"); }
+        }
+
+        /// <summary>P, the program's settings folder: LR5000Setings beside the folder of LocalUserAppDataPath.</summary>
+        private string SettingsFolder
+        {
+            get { return Directory.GetDirectories(Path.Combine(m_Folder, "data"), "LR5000Setings", SearchOption.AllDirectories)[0]; }
+        }
+
+        private void WriteDevices(params string[] devices)
+        {
+            File.WriteAllText(DevicesFile, "<SimulatedDevices>" + string.Join("", devices) + "</SimulatedDevices>");
+        }
+
+        /// <summary>
+        /// Runs a job of DaltedorDeviceJobs in a process of its own (DaltedorJobsDriver.exe, made
+        /// beside Daltedor.exe, so that the program finds its images and files as when it runs).
+        /// </summary>
+        private void RunJob(string strJob, bool bAutoRead = false)
+        {
+            string strDriver = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DaltedorJobsDriver.exe");
+            lock (typeof(DaltedorDeviceJobsTests))
+            {
+                if (!File.Exists(strDriver))
+                {
+                    System.CodeDom.Compiler.CompilerParameters parameters = new System.CodeDom.Compiler.CompilerParameters(new[] { "System.dll", typeof(DaltedorDeviceJobs).Assembly.Location }, strDriver, false);
+                    parameters.GenerateExecutable = true;
+                    System.CodeDom.Compiler.CompilerResults results = new Microsoft.CSharp.CSharpCodeProvider().CompileAssemblyFromSource(parameters,
+                        "static class DaltedorJobsDriver { [System.STAThread] static int Main(string[] args) { return CsTests.DaltedorDeviceJobs.Run(args); } }");
+                    Assert.Empty(results.Errors);
+                }
+            }
+            ProcessStartInfo info = new ProcessStartInfo("mono", "--debug \"" + strDriver + "\" " + strJob + " \"" + DataFolder + "\" " + bAutoRead);
+            info.UseShellExecute = false;
+            info.RedirectStandardOutput = true;
+            info.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory;
+            info.EnvironmentVariables["MONO_IOMAP"] = "all";
+            info.EnvironmentVariables["TMPDIR"] = m_Folder;
+            info.EnvironmentVariables["XDG_DATA_HOME"] = Path.Combine(m_Folder, "data");
+            info.EnvironmentVariables["LR5000_DEVICES"] = DevicesFile;
+            info.EnvironmentVariables["LR5000_VIEWER"] = Path.Combine(m_Folder, "viewer.sh");
+            using (Process process = Process.Start(info))
+            {
+                string strOutput = process.StandardOutput.ReadToEnd();
+                Assert.True(process.WaitForExit(120000), strJob + " did not end");
+                Assert.True(process.ExitCode == 0, strJob + " failed: " + strOutput);
+            }
+        }
+
+        /// <summary>The values (one float per item and sample) of the day files of a module of a .hrp2 record (JOBS.md §1.2).</summary>
+        private static List<float> RecordValues(string strHrp2, string strSerial)
+        {
+            List<float> values = new List<float>();
+            List<string> days = new List<string>(Directory.GetFiles(strHrp2.Substring(0, strHrp2.Length - ".hrp2".Length), "D*_" + strSerial.PadLeft(9, '0') + "_000.bin", SearchOption.AllDirectories));
+            days.Sort();
+            foreach (string strDay in days)
+            {
+                using (BinaryReader reader = new BinaryReader(File.OpenRead(strDay)))
+                {
+                    Assert.Equal(100, reader.ReadInt16());
+                    Assert.Equal(24, reader.ReadInt16());
+                    reader.BaseStream.Position = 24;
+                    while (reader.BaseStream.Position < reader.BaseStream.Length)
+                    {
+                        values.Add(reader.ReadSingle());
+                    }
+                }
+            }
+            return values;
+        }
+
+        /// <summary>What a device answers for a record: its A/D values, turned into measured values by the record's channels.</summary>
+        private List<float> DeviceValues(int iSerial, int iRecordID, int iLoggerSerial = 0)
+        {
+            Environment.SetEnvironmentVariable(ClassCommManager.DevicesFileVariable, DevicesFile);
+            ClassCommManager device = new ClassCommManager(".", false);
+            List<short> ad = new List<short>();
+            ManualResetEvent done = new ManualResetEvent(false);
+            ClassCommManager.Delegate_CommCompleted callback = delegate(ClassCommManager.CommStatus status, object args)
+            {
+                ClassCommManager.CommStatus analyzed = ClassCommManager.CommStatus.OK;
+                if (args != null)
+                {
+                    ad.AddRange(((ClassRecvedRecordData)device.AnalyzeRecDataQuery(args, false, ref analyzed)).RecordData);
+                }
+                if (status != ClassCommManager.CommStatus.NG)
+                {
+                    done.Set();
+                }
+            };
+            device.StartManager();
+            Thread.Sleep(1200);
+            LR5000Settings setting = new LR5000Settings();
+            if (iLoggerSerial != 0)
+            {
+                List<InfoLR5092RecData> records = new List<InfoLR5092RecData>();
+                device.Recv_LR5092RecordDataInfo(iSerial, true, true, delegate(ClassCommManager.CommStatus status, object args) { if (args != null) records.Add((InfoLR5092RecData)args); }, null);
+                setting = records.Find(r => r.SerialNumber == iLoggerSerial && r.RecordID == iRecordID).Setting;
+                device.Recv_LR5092RecordData(iSerial, true, setting.ModuleKind, iLoggerSerial, iRecordID, DateTime.MinValue, DateTime.MinValue, callback, null);
+            }
+            else
+            {
+                device.Recv_LR5000RecordDataSetting(iSerial, iRecordID, ref setting, true, null);
+                device.Recv_LR5000RecoadData(iSerial, iRecordID, DateTime.MinValue, DateTime.MinValue, false, callback, null);
+            }
+            Assert.True(done.WaitOne(10000));
+            device.StopManager();
+            List<float> values = new List<float>();
+            Define.MEAS_DATA_STATUS measStatus = Define.MEAS_DATA_STATUS.Normal;
+            for (int i = 0; i < ad.Count; i++)
+            {
+                CHSetting ch = setting.CH1.Enabled && (!setting.CH2.Enabled || i % 2 == 0) ? setting.CH1 : setting.CH2;
+                values.Add(ch.ConvADData2MeasSingle(ad[i], ref measStatus));
+            }
+            return values;
+        }
+
+        /// <summary>The command lines the viewer was started with.</summary>
+        private string ViewerCalls()
+        {
+            string strFile = Path.Combine(m_Folder, "viewer.txt");
+            return File.Exists(strFile) ? File.ReadAllText(strFile).Replace('\\', '/') : "";
+        }
+
+        [Fact]
+        public void SmallMeterReadWritesTheRecordsValuesIntoAnHrp2AndTheGraphButtonOpensIt()
+        {
+            WriteDevices(Meter);
+            RunJob("ReadSmallMeterAndShowGraph");
+            string strHrp2 = Path.Combine(DataFolder, "LR5001_500100001_20240501.hrp2");
+            Assert.Equal(new[] { "BRILAVEL Record Project File2,1,1", "500100001,0,100,2,\"Room\",1,2024-05-01 00:00:00" }, File.ReadAllLines(strHrp2));
+            List<float> values = RecordValues(strHrp2, "500100001");
+            Assert.Equal(2 * 361, values.Count);
+            Assert.Equal(DeviceValues(500100001, 1), values);
+            Assert.Contains("FileName=" + strHrp2.Substring(0, strHrp2.Length - 5), File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5000", "REC_500100001.ini")).Replace('\\', '/'));
+            Assert.Equal(strHrp2 + " /all /allspan\n", ViewerCalls());
+        }
+    }
+
+    /// <summary>
+    /// The user's actions of each job, run by DaltedorDeviceJobsTests in a process of its own:
+    /// the options are set (common.xml), the main window starts on a UI thread, the devices of the
+    /// devices file attach, then the job's screens are shown and their buttons pressed (their Click
+    /// handlers called), and the program's prompts are answered with OK.
+    /// </summary>
+    public static class DaltedorDeviceJobs
+    {
+        private static MainWindow m_Main;
+
+        /// <param name="args">The job (a method of this class), the data folder, whether auto-read on connect is on.</param>
+        public static int Run(string[] args)
+        {
+            try
+            {
+                string strSettings = Path.Combine(Path.GetDirectoryName(Application.LocalUserAppDataPath), "LR5000Setings");
+                Directory.CreateDirectory(strSettings);
+                File.WriteAllText(Path.Combine(strSettings, "common.xml"),
+                    "<OptionSetXml><PaperFilePath>" + args[1] + "</PaperFilePath><iFileNameOne>0</iFileNameOne><iFileNameTwo>1</iFileNameTwo><iFileNameThree>3</iFileNameThree>"
+                    + "<bMinitypeIsAutoReadData>" + args[2].ToLowerInvariant() + "</bMinitypeIsAutoReadData><bReadDataIsAutoShowGraph>true</bReadDataIsAutoShowGraph>"
+                    + "<bIsAllAlongStakeoutNotifyIcon>false</bIsAllAlongStakeoutNotifyIcon><bStakeoutUSB>true</bStakeoutUSB></OptionSetXml>");
+                MethodInfo job = typeof(DaltedorDeviceJobs).GetMethod(args[0], BindingFlags.NonPublic | BindingFlags.Static);
+                RunInMainWindow(delegate { job.Invoke(null, null); });
+                return 0;
+            }
+            catch (Exception ex)
+            {
+                Console.WriteLine(ex);
+                return 1;
+            }
+        }
+
+        private static void RunInMainWindow(Action job)
+        {
+            Exception failure = null;
+            Thread ui = new Thread(delegate()
+            {
+                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                System.Windows.Forms.Timer answerTimer = new System.Windows.Forms.Timer();
+                answerTimer.Interval = 100;
+                answerTimer.Tick += delegate { AnswerPrompts(); };
+                answerTimer.Start();
+                try
+                {
+                    m_Main = new MainWindow(ShareMemoryWrapper.MemoryMappedFile.CreateMMF("Localfile://DaltedorJobs", ShareMemoryWrapper.MemoryMappedFile.FileAccess.ReadWrite, 8));
+                    m_Main.Show();
+                    WaitFor(() => Communication.CommManager.DeviceList.Count > 0, 20000);
+                    WaitFor(() => false, 1500);
+                    WaitFor(() => !DataStructFile.DataStruct.subWindowOn, 20000);
+                    job();
+                }
+                catch (Exception ex)
+                {
+                    failure = ex;
+                }
+                answerTimer.Dispose();
+                Communication.CommManager.StopManager();
+            });
+            ui.SetApartmentState(ApartmentState.STA);
+            ui.Start();
+            if (!ui.Join(100000))
+            {
+                throw new TimeoutException("the job did not end");
+            }
+            if (failure != null)
+            {
+                throw new Exception("job failed", failure);
+            }
+        }
+
+        private static SerialCommunication.SerialCommunicationClass Communication
+        {
+            get { return (SerialCommunication.SerialCommunicationClass)m_Main.GetCommunicationObject(); }
+        }
+
+        /// <summary>Runs the window's messages until the condition holds (or the time is up).</summary>
+        private static void WaitFor(Func<bool> condition, int iMilliseconds)
+        {
+            Stopwatch watch = Stopwatch.StartNew();
+            while (!condition() && watch.ElapsedMilliseconds < iMilliseconds)
+            {
+                Application.DoEvents();
+                Thread.Sleep(20);
+            }
+        }
+
+        /// <summary>Presses OK (or the only button) of the program's prompt windows shown modally.</summary>
+        private static void AnswerPrompts()
+        {
+            List<Form> forms = new List<Form>();
+            foreach (Form form in Application.OpenForms)
+            {
+                forms.Add(form);
+            }
+            foreach (Form form in forms)
+            {
+                if (form is IPromptWnd && form.Visible && form.Modal)
+                {
+                    form.DialogResult = DialogResult.OK;
+                }
+            }
+        }
+
+        /// <summary>A screen of the main window (a private field of it).</summary>
+        private static object Screen(string strField)
+        {
+            return typeof(MainWindow).GetField(strField, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(m_Main);
+        }
+
+        /// <summary>Presses a button of a screen: calls its Click handler as the button does.</summary>
+        private static void Click(string strScreen, string strHandler)
+        {
+            object screen = Screen(strScreen);
+            Type type = screen.GetType();
+            while (type.GetMethod(strHandler, BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Public | BindingFlags.DeclaredOnly) == null)
+            {
+                type = type.BaseType;
+            }
+            type.GetMethod(strHandler, BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Public | BindingFlags.DeclaredOnly).Invoke(screen, new object[] { null, EventArgs.Empty });
+        }
+
+        private static void ReadSmallMeterAndShowGraph()
+        {
+            m_Main.ShowOrHideChildWindow(4);
+            Click("m_MinitypeDataMeterReadSelectEquipment", "MinitypeDataMeterReadNextButton_Click");
+            Click("m_MinitypeDataMeterReadSaveMethod", "MinitypeDataMeterReadSaveMethodStartButton_Click");
+            if (!((Control)Screen("m_MinitypeDataMeterReadEnd")).Visible)
+            {
+                throw new InvalidOperationException("the read did not end");
+            }
+            File.Delete(Environment.GetEnvironmentVariable("LR5000_VIEWER").Replace("viewer.sh", "viewer.txt"));
+            Click("m_MinitypeDataMeterReadEnd", "m_MinitypeDataMeterReadEndGraphButton_Click");
+            WaitFor(() => false, 1000);
+        }
+    }
+}

@@ -34,7 +34,7 @@ Namespace Brilavel.SmartSite.Table
                 .ForeColor = Color.Black
 
                 ' Set on the template, so it applies to rows created after this point.
-                .RowTemplate.Height = 16 ' 行高さの設定
+                .RowTemplate.Height = 19 ' 行高さの設定
 
                 'Font設定
                 .Font = FontSetting(.Font.Name, .Font.SizeInPoints, .Font.Style)

@@ -111,8 +111,8 @@ Public Module ModuleValue
             Return 0
         End If
         ' Dividing by the divisor before multiplying keeps the intermediate value small. For
-        ' example, 4 and 6 give 4 \ 2 * 6 = 12.
-        Return CInt(m \ GreatestCommonDivisor(m, n) * n)
+        ' example, 4 and 6 give (4 \ 2) * 6 = 12.
+        Return CInt((m \ GreatestCommonDivisor(m, n)) * n)
     End Function
 
     ''' <summary>指数部を秘める倍率の実数表現テーブル</summary>

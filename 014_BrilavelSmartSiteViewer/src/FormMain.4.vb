@@ -606,6 +606,18 @@ Partial Friend Class FormMain
 
     End Sub
 
+    Private Sub ToolStripSSVView_ClickButtonEvent() Handles ToolStripSSVView.ClickButtonEvent
+
+        ' The view manager saves the current display of the open record as a named view, or
+        ' deletes one; the selector's list and shown name follow it.
+        Dim Dlg As New DialogViewSetting(View, ReaderList(0), Builder, DispMember, DispSpan, DispFrom)
+        AddHandler Dlg.Event_UpdateViewList, AddressOf ToolStrip_SelectView_UpdateViewListEvent
+        AddHandler Dlg.Event_DisplayViewName, AddressOf ToolStripSSVViewSelect.DisplayViewName
+        Dlg.ShowDialog()
+        Dlg.Dispose()
+
+    End Sub
+
 #Region "最近開いたファイルを更新する"
 
     Private Sub CreateRectntHrpMenu()

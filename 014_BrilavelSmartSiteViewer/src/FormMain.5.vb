@@ -612,6 +612,8 @@ Partial Friend Class FormMain
         ' Nothing is ignored. Any other member is added and the data is reread at once.
         If r Is Nothing Then Exit Sub
         DispMember.Add(r)
+        ' The new channel is drawn on the active axis.
+        If Builder IsNot Nothing Then Builder.Axis(Builder.ActiveAxisIndex).CHVisible(DispMember.Count - 1) = True
         ReReadData(True)
     End Sub
 

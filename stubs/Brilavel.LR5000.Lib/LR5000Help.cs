@@ -1,6 +1,6 @@
 // Stand-in for Brilavel.LR5000.Lib.LR5000Help of the maker's helper library (not in the tree):
-// opens the help file LR5000J.chm of the program folder for a screen, through the system's
-// handler for the file (the help viewer is a host program outside the tree).
+// opens the help file LR5000J.chm of the program folder for a screen in the help viewer hh.exe
+// (a host program; its stand-in is stubs/HelpViewer, beside the program).
 using System;
 using System.Diagnostics;
 using System.IO;
@@ -38,15 +38,20 @@ namespace Brilavel.LR5000.Lib
             m_strHelpFilePath = Path.Combine(appPath.TrimEnd('\\', '/'), HelpFileName);
         }
 
-        /// <summary>Opens the help file for the screen; throws FileNotFoundException when it is not there.</summary>
+        /// <summary>Opens the help file for the screen; tells the user the file's name when it is not there.</summary>
         public void ShowHelp(UtilityScreenKind screenKind)
         {
             if (!File.Exists(m_strHelpFilePath))
             {
-                throw new FileNotFoundException(m_strHelpFilePath + " (" + screenKind + ")", m_strHelpFilePath);
+                System.Windows.Forms.MessageBox.Show(m_strHelpFilePath + " (" + screenKind + ")", HelpFileName,
+                    System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Warning);
+                return;
             }
-            ProcessStartInfo info = new ProcessStartInfo(m_strHelpFilePath);
-            info.UseShellExecute = true;
+            // Windows opens a .chm in its help viewer hh.exe; here the viewer's stand-in (stubs/HelpViewer)
+            // beside the program, with the screen as the topic's map id.
+            ProcessStartInfo info = new ProcessStartInfo(Path.Combine(Path.GetDirectoryName(m_strHelpFilePath), "hh.exe"),
+                "-mapid " + (int)screenKind + " \"" + m_strHelpFilePath + "\"");
+            info.UseShellExecute = false;
             Process.Start(info);
         }
     }

@@ -21,7 +21,7 @@ namespace CsTests
     public class DaltedorDeviceJobsTests : IDisposable
     {
         private const string Meter = "<Device Model=\"LR5001\" Serial=\"500100001\" Comment=\"Room\"><Record Start=\"2024-05-01T00:00:00\" Stop=\"2024-05-01T06:00:00\" /></Device>";
-        private const string Collector = "<Device Model=\"LR5092\" Serial=\"509200001\" Comment=\"Hall\" Card=\"OK\" CardFolder=\"{0}\"><Logger Model=\"LR5011\" Serial=\"501100001\"><Record Start=\"2024-05-02T00:00:00\" Stop=\"2024-05-02T03:00:00\" /></Logger></Device>";
+        private const string Collector = "<Device Model=\"LR5092\" Serial=\"509200001\" Comment=\"Hall\" Card=\"OK\" CardFolder=\"{0}\"><CardSets><Set /></CardSets><Logger Model=\"LR5011\" Serial=\"501100001\"><Record Start=\"2024-05-02T00:00:00\" Stop=\"2024-05-02T03:00:00\" /></Logger></Device>";
 
         private readonly string m_Folder = Path.Combine(Path.GetTempPath(), "DaltedorJobs" + Guid.NewGuid().ToString("N"));
 
@@ -181,13 +181,90 @@ namespace CsTests
             Assert.Contains("FileName=" + strHrp2.Substring(0, strHrp2.Length - 5), File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5000", "REC_500100001.ini")).Replace('\\', '/'));
             Assert.Equal(strHrp2 + " /all /allspan\n", ViewerCalls());
         }
+
+        [Fact]
+        public void CollectorReadWritesTheLoggersRecordFromTheCollectorAndTheTableButtonOpensItAndItIsNotOfferedAgain()
+        {
+            WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")));
+            RunJob("ReadCollectorAndShowTable");
+            string strHrp2 = Path.Combine(DataFolder, "LR5011_501100001_20240502.hrp2");
+            Assert.Equal("501100001,0,101,1,\"LR5011\",1,2024-05-02 00:00:00", File.ReadAllLines(strHrp2)[1]);
+            List<float> values = RecordValues(strHrp2, "501100001");
+            Assert.Equal(181, values.Count);
+            Assert.Equal(DeviceValues(509200001, 1, 501100001), values);
+            Assert.True(File.Exists(Path.Combine(SettingsFolder, "Module", "LR5000", "REC_501100001.ini")));
+            Assert.Contains("Last FileName=" + strHrp2.Substring(0, strHrp2.Length - 5), File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "REC_509200001.ini")).Replace('\\', '/'));
+            Assert.Equal(strHrp2 + " /all /allspan /table\n", ViewerCalls());
+        }
+
+        [Fact]
+        public void SdCardReadWritesTheCardsRecordFiles()
+        {
+            WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")));
+            RunJob("ReadSdCard");
+            string strHrp2 = Path.Combine(DataFolder, "LR5011_501100001_20240502.hrp2");
+            Assert.Equal(DeviceValues(509200001, 1, 501100001), RecordValues(strHrp2, "501100001"));
+            Assert.True(File.Exists(Path.Combine(SettingsFolder, "Module", "SD", "REC.ini")));
+        }
+
+        [Fact]
+        public void AttachedMetersAndCollectorsAreReadAtOnceWhenTheOptionSaysSo()
+        {
+            WriteDevices(Meter, string.Format(Collector, Path.Combine(m_Folder, "card")));
+            RunJob("WaitForAutoRead", true);
+            Assert.Equal(2 * 361, RecordValues(Path.Combine(DataFolder, "LR5001_500100001_20240501.hrp2"), "500100001").Count);
+            Assert.Equal(181, RecordValues(Path.Combine(DataFolder, "LR5011_501100001_20240502.hrp2"), "501100001").Count);
+            Assert.Contains("[1]", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5000", "REC_500100001.ini")));
+            Assert.Contains("LR5001_500100001_20240501.hrp2 /all /allspan", ViewerCalls());
+        }
+
+        [Fact]
+        public void SmallMeterSettingsSentAreReadBackEqualAndKeptInItsSetFileWhichShowsItWhenNotConnected()
+        {
+            WriteDevices(Meter);
+            RunJob("SendAndReadSmallMeterSettings");
+            Assert.Contains("<ModuleComment>Office</ModuleComment>", File.ReadAllText(DevicesFile));
+            Assert.Contains("<EquipmentMachineGenusComment>Office</EquipmentMachineGenusComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5000", "SET_500100001.xml")));
+            WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")));
+            RunJob("ShowNotConnectedMeters");
+        }
+
+        [Fact]
+        public void SmallMeterSettingsAreCopiedToAnotherMeterAndSavedAndOpenedAsConf()
+        {
+            WriteDevices(Meter, Meter.Replace("500100001", "500100002").Replace("Room", "Store"));
+            RunJob("CopyPasteSaveOpenSmallMeterSettings");
+            Assert.True(File.Exists(Path.Combine(m_Folder, "Room.conf")));
+        }
+
+        [Fact]
+        public void SmallMeterClockIsSetAndItsRecordsDeleted()
+        {
+            WriteDevices(Meter.Replace("Comment=", "ClockOffset=\"3600\" Comment="));
+            RunJob("SendClockAndDeleteSmallMeterData");
+            string strDevices = File.ReadAllText(DevicesFile);
+            Assert.Matches("ClockOffset=\"-?[0-2]\"", strDevices);
+            Assert.DoesNotContain("<Record", strDevices);
+        }
+
+        [Fact]
+        public void CollectorSettingsAreSentOnlyWithAValidCommentWithTheCardSetsAndItsClockIsSet()
+        {
+            WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")).Replace("Card=", "ClockOffset=\"-7200\" Card="));
+            RunJob("SendCollectorSettingsAndClock");
+            string strDevices = File.ReadAllText(DevicesFile);
+            Assert.Contains("Comment=\"Lab 2\"", strDevices);
+            Assert.Contains("<CardSets />", strDevices);
+            Assert.Matches("ClockOffset=\"-?[0-2]\"", strDevices);
+            Assert.Contains("<ModuleComment>Lab 2</ModuleComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml")));
+        }
     }
 
     /// <summary>
     /// The user's actions of each job, run by DaltedorDeviceJobsTests in a process of its own:
-    /// the options are set (common.xml), the main window starts on a UI thread, the devices of the
+    /// the options are set (common.xml), the program starts (Program.Main), the devices of the
     /// devices file attach, then the job's screens are shown and their buttons pressed (their Click
-    /// handlers called), and the program's prompts are answered with OK.
+    /// handlers called), the program's prompts answered with OK; the process ends with the job.
     /// </summary>
     public static class DaltedorDeviceJobs
     {
@@ -196,61 +273,49 @@ namespace CsTests
         /// <param name="args">The job (a method of this class), the data folder, whether auto-read on connect is on.</param>
         public static int Run(string[] args)
         {
+            string strSettings = Path.Combine(Path.GetDirectoryName(Application.LocalUserAppDataPath), "LR5000Setings");
+            Directory.CreateDirectory(strSettings);
+            File.WriteAllText(Path.Combine(strSettings, "common.xml"),
+                "<OptionSetXml><PaperFilePath>" + args[1] + "</PaperFilePath><iFileNameOne>0</iFileNameOne><iFileNameTwo>1</iFileNameTwo><iFileNameThree>3</iFileNameThree>"
+                + "<bMinitypeIsAutoReadData>" + args[2].ToLowerInvariant() + "</bMinitypeIsAutoReadData><bReadDataIsAutoShowGraph>true</bReadDataIsAutoShowGraph>"
+                + "<bIsAllAlongStakeoutNotifyIcon>false</bIsAllAlongStakeoutNotifyIcon><bStakeoutUSB>true</bStakeoutUSB></OptionSetXml>");
+            MethodInfo job = typeof(DaltedorDeviceJobs).GetMethod(args[0], BindingFlags.NonPublic | BindingFlags.Static);
+            Application.Idle += delegate
+            {
+                foreach (Form form in Application.OpenForms)
+                {
+                    if (m_Main == null && form is MainWindow && form.Visible)
+                    {
+                        m_Main = (MainWindow)form;
+                        RunJob(job);
+                    }
+                }
+            };
+            typeof(MainWindow).Assembly.GetType("Daltedor.Program").GetMethod("Main", BindingFlags.NonPublic | BindingFlags.Public | BindingFlags.Static).Invoke(null, new object[] { new string[0] });
+            return 1;
+        }
+
+        /// <summary>Waits until the devices are attached, runs the job and ends the process: 0 when the job went through.</summary>
+        private static void RunJob(MethodInfo job)
+        {
+            System.Windows.Forms.Timer answerTimer = new System.Windows.Forms.Timer();
+            answerTimer.Interval = 100;
+            answerTimer.Tick += delegate { AnswerPrompts(); };
+            answerTimer.Start();
+            int iExitCode = 0;
             try
             {
-                string strSettings = Path.Combine(Path.GetDirectoryName(Application.LocalUserAppDataPath), "LR5000Setings");
-                Directory.CreateDirectory(strSettings);
-                File.WriteAllText(Path.Combine(strSettings, "common.xml"),
-                    "<OptionSetXml><PaperFilePath>" + args[1] + "</PaperFilePath><iFileNameOne>0</iFileNameOne><iFileNameTwo>1</iFileNameTwo><iFileNameThree>3</iFileNameThree>"
-                    + "<bMinitypeIsAutoReadData>" + args[2].ToLowerInvariant() + "</bMinitypeIsAutoReadData><bReadDataIsAutoShowGraph>true</bReadDataIsAutoShowGraph>"
-                    + "<bIsAllAlongStakeoutNotifyIcon>false</bIsAllAlongStakeoutNotifyIcon><bStakeoutUSB>true</bStakeoutUSB></OptionSetXml>");
-                MethodInfo job = typeof(DaltedorDeviceJobs).GetMethod(args[0], BindingFlags.NonPublic | BindingFlags.Static);
-                RunInMainWindow(delegate { job.Invoke(null, null); });
-                return 0;
+                WaitFor(() => Communication.CommManager.DeviceList.Count > 0, 20000);
+                WaitFor(() => false, 1500);
+                WaitFor(() => !DataStructFile.DataStruct.subWindowOn, 20000);
+                job.Invoke(null, null);
             }
             catch (Exception ex)
             {
                 Console.WriteLine(ex);
-                return 1;
+                iExitCode = 1;
             }
-        }
-
-        private static void RunInMainWindow(Action job)
-        {
-            Exception failure = null;
-            Thread ui = new Thread(delegate()
-            {
-                SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
-                System.Windows.Forms.Timer answerTimer = new System.Windows.Forms.Timer();
-                answerTimer.Interval = 100;
-                answerTimer.Tick += delegate { AnswerPrompts(); };
-                answerTimer.Start();
-                try
-                {
-                    m_Main = new MainWindow(ShareMemoryWrapper.MemoryMappedFile.CreateMMF("Localfile://DaltedorJobs", ShareMemoryWrapper.MemoryMappedFile.FileAccess.ReadWrite, 8));
-                    m_Main.Show();
-                    WaitFor(() => Communication.CommManager.DeviceList.Count > 0, 20000);
-                    WaitFor(() => false, 1500);
-                    WaitFor(() => !DataStructFile.DataStruct.subWindowOn, 20000);
-                    job();
-                }
-                catch (Exception ex)
-                {
-                    failure = ex;
-                }
-                answerTimer.Dispose();
-                Communication.CommManager.StopManager();
-            });
-            ui.SetApartmentState(ApartmentState.STA);
-            ui.Start();
-            if (!ui.Join(100000))
-            {
-                throw new TimeoutException("the job did not end");
-            }
-            if (failure != null)
-            {
-                throw new Exception("job failed", failure);
-            }
+            Environment.Exit(iExitCode);
         }
 
         private static SerialCommunication.SerialCommunicationClass Communication
@@ -269,9 +334,20 @@ namespace CsTests
             }
         }
 
-        /// <summary>Presses OK (or the only button) of the program's prompt windows shown modally.</summary>
+        /// <summary>A file dialog of the program that waits for the file the user picks, and that file.</summary>
+        private static FileDialog m_FileDialog;
+        private static string m_strFileDialogAnswer;
+
+        /// <summary>Presses OK of the program's prompt windows and message boxes shown modally; the messages go to the output.</summary>
         private static void AnswerPrompts()
         {
+            if (m_FileDialog != null && Control<Form>(m_FileDialog, "form").Visible)
+            {
+                FileDialog fileDialog = m_FileDialog;
+                m_FileDialog = null;
+                Control<ComboBox>(fileDialog, "fileNameComboBox").Text = m_strFileDialogAnswer;
+                Control<Button>(fileDialog, "openSaveButton").PerformClick();
+            }
             List<Form> forms = new List<Form>();
             foreach (Form form in Application.OpenForms)
             {
@@ -279,8 +355,9 @@ namespace CsTests
             }
             foreach (Form form in forms)
             {
-                if (form is IPromptWnd && form.Visible && form.Modal)
+                if ((form is IPromptWnd || form.GetType().Name == "MessageBoxForm") && form.Visible && form.Modal)
                 {
+                    Console.WriteLine(form.GetType().Name + ": " + form.Text);
                     form.DialogResult = DialogResult.OK;
                 }
             }
@@ -290,6 +367,20 @@ namespace CsTests
         private static object Screen(string strField)
         {
             return typeof(MainWindow).GetField(strField, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(m_Main);
+        }
+
+        /// <summary>A control of a screen (a private field of it).</summary>
+        private static T Control<T>(object screen, string strField)
+        {
+            for (Type type = screen.GetType(); type != null; type = type.BaseType)
+            {
+                FieldInfo field = type.GetField(strField, BindingFlags.NonPublic | BindingFlags.Instance | BindingFlags.Public | BindingFlags.DeclaredOnly);
+                if (field != null)
+                {
+                    return (T)field.GetValue(screen);
+                }
+            }
+            throw new MissingFieldException(screen.GetType().Name, strField);
         }
 
         /// <summary>Presses a button of a screen: calls its Click handler as the button does.</summary>
@@ -308,14 +399,153 @@ namespace CsTests
         {
             m_Main.ShowOrHideChildWindow(4);
             Click("m_MinitypeDataMeterReadSelectEquipment", "MinitypeDataMeterReadNextButton_Click");
+            Control<CheckBox>(Screen("m_MinitypeDataMeterReadSaveMethod"), "m_MinitypeDataMeterReadSaveMethodGraphCheckBox").Checked = false;
             Click("m_MinitypeDataMeterReadSaveMethod", "MinitypeDataMeterReadSaveMethodStartButton_Click");
             if (!((Control)Screen("m_MinitypeDataMeterReadEnd")).Visible)
             {
                 throw new InvalidOperationException("the read did not end");
             }
-            File.Delete(Environment.GetEnvironmentVariable("LR5000_VIEWER").Replace("viewer.sh", "viewer.txt"));
             Click("m_MinitypeDataMeterReadEnd", "m_MinitypeDataMeterReadEndGraphButton_Click");
             WaitFor(() => false, 1000);
+        }
+    
+        private static void Fail(string strWhy)
+        {
+            throw new InvalidOperationException(strWhy);
+        }
+
+        private static void ReadCollectorAndShowTable()
+        {
+            m_Main.ShowOrHideChildWindow(5);
+            DataGridView records = Control<DataGridView>(Screen("m_DataCollectorReadSelectEquipment"), "m_DataCollectorReadSelectDataGridView");
+            if (records.Rows.Count != 1 || !Convert.ToBoolean(records.Rows[0].Cells[0].Value))
+            {
+                Fail("the collector's unread record is not offered");
+            }
+            DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadOldDeploy.m_bGraphShow = false;
+            Click("m_DataCollectorReadSelectEquipment", "NextButton_Click");
+            if (!((Control)Screen("m_DataCollectorReadEnd")).Visible)
+            {
+                Fail("the read did not end");
+            }
+            Click("m_DataCollectorReadEnd", "m_DataCollectorReadEndTableButton_Click");
+            WaitFor(() => false, 1000);
+            Click("m_DataCollectorReadEnd", "DataCollectorReadEndAgainButton_Click");
+            if (records.Rows.Count != 0)
+            {
+                Fail("a record read whole is offered again");
+            }
+        }
+
+        private static void ReadSdCard()
+        {
+            m_Main.ShowOrHideChildWindow(6);
+            Control<TextBox>(Screen("m_SDCardReadAppintFile"), "m_ISDCRFolderTextBox").Text = Path.Combine(Path.GetDirectoryName(Environment.GetEnvironmentVariable("LR5000_DEVICES")), "card");
+            Click("m_SDCardReadAppintFile", "ISDCRNextFormButton_Click");
+            DataGridView records = Control<DataGridView>(Screen("m_SDCardReadDataSelect"), "m_ISDCRDataGridView");
+            if (records.Rows.Count != 1)
+            {
+                Fail("the card's record is not offered");
+            }
+            records.Rows[0].Cells[0].Value = true;
+            SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_bSDCReadGraphShow = false;
+            Click("m_SDCardReadDataSelect", "ISDCRReadSelectedDataButton_Click");
+            if (!((Control)Screen("m_SDCardReadEnd")).Visible)
+            {
+                Fail("the read did not end");
+            }
+        }
+
+        private static void WaitForAutoRead()
+        {
+            string strDataFolder = Path.Combine(Path.GetDirectoryName(Environment.GetEnvironmentVariable("LR5000_DEVICES")), "DataMini");
+            WaitFor(() => Directory.Exists(strDataFolder) && Directory.GetFiles(strDataFolder, "*.hrp2").Length == 2 && !DataStructFile.DataStruct.dataMiniReading, 30000);
+            WaitFor(() => false, 1000);
+        }
+
+        private static void SendAndReadSmallMeterSettings()
+        {
+            TextBox comment = Control<TextBox>(Screen("m_MinitypeDataMeterSet"), "m_MinitypeDataMeterSetEngineGenusRemarkEdit");
+            if (comment.Text != "Room")
+            {
+                Fail("the meter's settings are not shown: " + comment.Text);
+            }
+            comment.Text = "Office";
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetSendSetingButton_Click");
+            comment.Text = "Hall";
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetSetingRead_Click");
+            if (comment.Text != "Office")
+            {
+                Fail("the settings read back are not the ones sent: " + comment.Text);
+            }
+            m_Main.ShowOrHideChildWindow(0);
+        }
+
+        private static void ShowNotConnectedMeters()
+        {
+            m_Main.ShowOrHideChildWindow(1);
+            Control<CheckBox>(Screen("m_MinitypeDataMeterSetEquipmentShow"), "m_MinitypeDataMeterSetShowNoConnectwEquipmentRadioButton").Checked = true;
+            DataGridView meters = Control<DataGridView>(Screen("m_MinitypeDataMeterSetEquipmentShow"), "m_MinitypeDataMeterSetShowEquipmentDataGridView");
+            if (meters.Rows.Count != 1 || !meters.Rows[0].Cells[0].Value.ToString().Contains("500100001") || meters.Rows[0].Cells[1].Value.ToString() != "Office")
+            {
+                Fail("the meter of the SET file is not listed");
+            }
+        }
+
+        private static void SendClockAndDeleteSmallMeterData()
+        {
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetSendMachineryTimeButton_Click");
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetDeltedDataButton_Click");
+        }
+
+        private static void SendCollectorSettingsAndClock()
+        {
+            TextBox comment = Control<TextBox>(Screen("m_DataCollectorSet"), "TxtModelComment");
+            comment.Text = "Lab,2";
+            Click("m_DataCollectorSet", "BtnSendSeting_Click");
+            string strComment = null;
+            Communication.CommManager.Recv_LR5092Comment(509200001, ref strComment);
+            if (strComment != "Hall")
+            {
+                Fail("a comment with a comma was sent: " + strComment);
+            }
+            comment.Text = "Lab 2";
+            Click("m_DataCollectorSet", "BtnSendSeting_Click");
+            Click("m_DataCollectorSet", "BtnSendAllSeting_Click");
+            Click("m_DataCollectorSet", "BtnSendSystemTime_Click");
+            WaitFor(() => false, 1000);
+        }
+
+        private static void CopyPasteSaveOpenSmallMeterSettings()
+        {
+            IMinitypeDataMeterSetEquipmentShow meters = (IMinitypeDataMeterSetEquipmentShow)Screen("m_MinitypeDataMeterSetEquipmentShow");
+            TextBox comment = Control<TextBox>(Screen("m_MinitypeDataMeterSet"), "m_MinitypeDataMeterSetEngineGenusRemarkEdit");
+            meters.ShowConnectionMinitypeDataMenterEquipmentSeting("LR5001", "500100001");
+            if (comment.Text != "Room")
+            {
+                Fail("meter 500100001 is not shown: " + comment.Text);
+            }
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetCopySetingButton_Click");
+            m_FileDialog = Control<FileDialog>(Screen("m_MinitypeDataMeterSet"), "m_MDMSetSaveFileDialog");
+            m_strFileDialogAnswer = Path.Combine(Path.GetDirectoryName(Environment.GetEnvironmentVariable("LR5000_DEVICES")), "Room.conf");
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetSaveSetingButton_Click");
+            meters.ShowConnectionMinitypeDataMenterEquipmentSeting("LR5001", "500100002");
+            if (comment.Text != "Store")
+            {
+                Fail("meter 500100002 is not shown: " + comment.Text);
+            }
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetAffixSetingButton_Click");
+            if (comment.Text != "Room" || DataStructFile.DataStruct.MinitypeDataMeterSetCurrentInputDataStruct.m_strInputEquipmentSetSerialNumber != "500100002")
+            {
+                Fail("the copied settings are not pasted on meter 500100002: " + comment.Text);
+            }
+            comment.Text = "Store";
+            m_FileDialog = Control<FileDialog>(Screen("m_MinitypeDataMeterSet"), "m_MDMSetOpenFileDialog");
+            Click("m_MinitypeDataMeterSet", "MinitypeDataMeterSetOpenSetingButton_Click");
+            if (comment.Text != "Room")
+            {
+                Fail("the settings of the .conf are not opened: " + comment.Text);
+            }
         }
     }
 }

@@ -74,7 +74,7 @@ namespace Daltedor.OperationRecorder
         {
             StringBuilder fullPath = new StringBuilder(tb.Text.Trim());
             if (fullPath.ToString() == "") return "";
-            int slashNum = fullPath.ToString().LastIndexOf("\\");
+            int slashNum = fullPath.ToString().LastIndexOfAny(new char[] { '\\', '/' });
             string nameStr;
             if (slashNum < 0) nameStr = fullPath.ToString();
             else nameStr = fullPath.ToString().Substring(slashNum + 1);//没有斜杠

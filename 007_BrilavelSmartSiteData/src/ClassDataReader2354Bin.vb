@@ -2348,6 +2348,7 @@ Public Class ClassDataReader2354Bin
                 End If
 
                 If Alarm.AlarmType = Module2300Alarm.Enum2300Alarm.WaveTrigger Then
+                    Alarm.WaveFile = GetWaveFile(WaveFolder, Alarm.AlarmDate)
                     .AnyData = Alarm.WaveFile
                 End If
 
@@ -2448,6 +2449,18 @@ Public Class ClassDataReader2354Bin
 
     Private Shared Function GetWaveFolder(ByVal Folder As String, ByVal d As Date) As String
         Return IO.Path.Combine(Folder, String.Format("Wave\Y{0}_{1}", d.Year.ToString("0000"), d.Month.ToString("00")))
+    End Function
+
+    ''' <summary>
+    ''' The wave file of a trigger: the first file, by name, in the month's wave folder whose name
+    ''' holds the trigger time as yyyyMMddHHmmss (the milliseconds end the name). Empty if none.
+    ''' </summary>
+    Private Shared Function GetWaveFile(ByVal WaveFolder As String, ByVal d As Date) As String
+        If Not IO.Directory.Exists(WaveFolder) Then Return String.Empty
+        Dim Files() As String = IO.Directory.GetFiles(WaveFolder, "*" & d.ToString("yyyyMMddHHmmss") & "*")
+        If Files.Length = 0 Then Return String.Empty
+        Array.Sort(Files)
+        Return Files(0)
     End Function
 
 #End Region

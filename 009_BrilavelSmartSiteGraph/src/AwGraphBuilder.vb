@@ -298,6 +298,13 @@ Public Class AwGraphBuilder
     Public Sub Update(ByVal mode As EnumUpdateAxis)
         If GraphData Is Nothing OrElse AxisList.Count = 0 Then Exit Sub
         For Each ax As ClassAxis In AxisList
+            ' In compare mode each comparison channel takes its channel's place on the axis (the
+            ' setter mirrors the first half into the second).
+            If GraphData.IsCompareMode Then
+                For ch As Integer = 0 To GraphData.ChNum \ 2 - 1
+                    ax.CHVisible(ch) = ax.CHVisible(ch)
+                Next
+            End If
             ax.Set_AxisAllMinMaxValue(GraphData.DispStartDate, GraphData.AllDataMaxTime, GraphData.TimeBase)
         Next
         If mode <> EnumUpdateAxis.NotChange Then AutoTimeAxis()

@@ -475,6 +475,9 @@ Public Class ControlCHSettingTab
                 ' The comparison grid's Bar cells only mirror the standard grid. This exit also
                 ' stops the change made further down from being handled a second time.
                 If fSecondDivision = True Then Exit Sub
+                ' Mono raises this while InitAll adds the rows (Windows does not, and the second grid
+                ' has no rows yet); the value is the builder's own.
+                If isInitialProcess Then Exit Sub
                 Dim check As Boolean = CBool(div.Rows(e.RowIndex).Cells(e.ColumnIndex).EditedFormattedValue)
                 _graphBuilder.IsBarGraph(ch_index) = check
                 ' In compare mode a standard channel and its comparison channel share the bar

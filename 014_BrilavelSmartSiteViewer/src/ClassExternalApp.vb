@@ -41,12 +41,15 @@ Public Class ClassExternalApp
 
 		hProcess = New Process	'-- Generate Process
 
+		' Windows finds the program in the working folder; Mono takes neither the folder's closing
+		' "\" nor a program name relative to it, so the folder is trimmed and the path given whole.
+		Dim Folder As String = AppPath.TrimEnd("\"c)
 		With hProcess.StartInfo
-			.FileName = AppName
+			.FileName = System.IO.Path.Combine(Folder, AppName)
 			.CreateNoWindow = True
 			.Arguments = strCommanLine
 			.ErrorDialog = False
-			.WorkingDirectory = AppPath
+			.WorkingDirectory = Folder
 			.WindowStyle = ProcessWindowStyle.Normal
 		End With
 

@@ -180,13 +180,18 @@ Partial Friend Class FormMain
         Dim Area_L, Area_T As Integer
         Dim PageSize As Size
 
+        ' Mono leaves PrintableArea empty; the whole paper is taken then, in portrait as Windows
+        ' gives the printable area here.
+        Dim PrintableArea As RectangleF = printDoc.DefaultPageSettings.PrintableArea
+        If PrintableArea.IsEmpty Then PrintableArea = New RectangleF(0, 0, printDoc.DefaultPageSettings.PaperSize.Width, printDoc.DefaultPageSettings.PaperSize.Height)
+
         ' Both values are one less than the printable width and height. Area_L and Area_T below
         ' start one unit inside the printable origin.
-        oldArea_W = CInt(printDoc.DefaultPageSettings.PrintableArea.Width) - 1
-        oldW_Size = CInt(printDoc.DefaultPageSettings.PrintableArea.Height) - 1
+        oldArea_W = CInt(PrintableArea.Width) - 1
+        oldW_Size = CInt(PrintableArea.Height) - 1
 
-        Area_L = 1 + CInt(printDoc.DefaultPageSettings.PrintableArea.X)
-        Area_T = 1 + CInt(printDoc.DefaultPageSettings.PrintableArea.Y)
+        Area_L = 1 + CInt(PrintableArea.X)
+        Area_T = 1 + CInt(PrintableArea.Y)
 
         '--------------------------------------------------------
         '-- 印刷情報
@@ -227,7 +232,7 @@ Partial Friend Class FormMain
         Builder.Print(p, Area_W2, Area_L2, PageSize, _
                  New Size(W_Size, H_Size))
 
-        p.Dispose()
+        ' The page's Graphics belongs to the print controller, which ends the page with it.
     End Sub
 
     Private Function mm2inch(ByVal mm As Single) As Integer

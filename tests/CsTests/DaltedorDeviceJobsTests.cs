@@ -21,7 +21,7 @@ namespace CsTests
     public class DaltedorDeviceJobsTests : IDisposable
     {
         private const string Meter = "<Device Model=\"LR5001\" Serial=\"500100001\" Comment=\"Room\"><Record Start=\"2024-05-01T00:00:00\" Stop=\"2024-05-01T06:00:00\" /></Device>";
-        private const string Collector = "<Device Model=\"LR5092\" Serial=\"509200001\" Comment=\"Hall\" Card=\"OK\" CardFolder=\"{0}\"><CardSets><Set /></CardSets><Logger Model=\"LR5011\" Serial=\"501100001\"><Record Start=\"2024-05-02T00:00:00\" Stop=\"2024-05-02T03:00:00\" /></Logger></Device>";
+        private const string Collector = "<Device Model=\"LR5092\" Serial=\"509200001\" Comment=\"Hall\" Card=\"OK\" CardFolder=\"{0}\"><CardSets><Set><ModuleKind>100</ModuleKind><ModuleComment>Card1</ModuleComment></Set></CardSets><Logger Model=\"LR5011\" Serial=\"501100001\"><Record Start=\"2024-05-02T00:00:00\" Stop=\"2024-05-02T03:00:00\" /></Logger></Device>";
 
         private readonly string m_Folder = Path.Combine(Path.GetTempPath(), "DaltedorJobs" + Guid.NewGuid().ToString("N"));
 
@@ -87,9 +87,13 @@ namespace CsTests
             info.EnvironmentVariables["LR5000_VIEWER"] = Path.Combine(m_Folder, "viewer.sh");
             using (Process process = Process.Start(info))
             {
-                string strOutput = process.StandardOutput.ReadToEnd();
-                Assert.True(process.WaitForExit(120000), strJob + " did not end");
-                Assert.True(process.ExitCode == 0, strJob + " failed: " + strOutput);
+                System.Threading.Tasks.Task<string> output = process.StandardOutput.ReadToEndAsync();
+                if (!process.WaitForExit(120000))
+                {
+                    process.Kill();
+                    Assert.Fail(strJob + " did not end: " + output.Result);
+                }
+                Assert.True(process.ExitCode == 0, strJob + " failed: " + output.Result);
             }
         }
 
@@ -254,7 +258,8 @@ namespace CsTests
             RunJob("SendCollectorSettingsAndClock");
             string strDevices = File.ReadAllText(DevicesFile);
             Assert.Contains("Comment=\"Lab 2\"", strDevices);
-            Assert.Contains("<CardSets />", strDevices);
+            int iCardSets = strDevices.IndexOf("<CardSets>");
+            Assert.Contains("<ModuleComment>Card1</ModuleComment>", strDevices.Substring(iCardSets, strDevices.IndexOf("</CardSets>") - iCardSets));
             Assert.Matches("ClockOffset=\"-?[0-2]\"", strDevices);
             Assert.Contains("<ModuleComment>Lab 2</ModuleComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml")));
         }
@@ -303,6 +308,14 @@ namespace CsTests
             answerTimer.Tick += delegate { AnswerPrompts(); };
             answerTimer.Start();
             int iExitCode = 0;
+            System.Threading.Timer watchdog = new System.Threading.Timer(delegate
+            {
+                foreach (Form form in Application.OpenForms)
+                {
+                    Console.WriteLine("open: " + form.GetType().FullName + " " + form.Visible);
+                }
+                Environment.Exit(2);
+            }, null, 90000, Timeout.Infinite);
             try
             {
                 WaitFor(() => Communication.CommManager.DeviceList.Count > 0, 20000);

@@ -111,8 +111,8 @@ namespace Brilavel.LR5000.Comm.ClassLR5000Info
         }
 
         /// <summary>
-        /// A recorded A/D value to the measured value: raw / 10^DispDP_Point, then A × value + B when scaling
-        /// is on. No data gives NaN.
+        /// A recorded A/D value to the measured value in base units: raw / 10^DispDP_Point, then A × value + B
+        /// when scaling is on, times 10^exp of the unit prefix. No data gives NaN.
         /// </summary>
         public float ConvADData2MeasSingle(short adData, ref Define.MEAS_DATA_STATUS status)
         {
@@ -131,12 +131,14 @@ namespace Brilavel.LR5000.Comm.ClassLR5000Info
                 status = Define.MEAS_DATA_STATUS.UnderRange;
                 return float.NaN;
             }
+            // The record files hold base units: the viewer divides by 10^exp of the item (DispExp, or the
+            // scaling's Exp when scaling is on) to show the value with its unit prefix.
             double value = adData / Math.Pow(10, DispDP_Point);
             if (Scaling.Enabeled)
             {
-                value = Scaling.A * value + Scaling.B;
+                return (float)((Scaling.A * value + Scaling.B) * Math.Pow(10, Scaling.Exp));
             }
-            return (float)value;
+            return (float)(value * Math.Pow(10, DispExp));
         }
     }
 

@@ -62,7 +62,13 @@ int SendMessage(long hWnd, unsigned int msg, unsigned int wParam, unsigned int l
     return 0;
 }
 
-/* Raises the window's top-level window and asks the window manager to activate it. */
+/* The head of Xlib's Display as its public header shows it: private4 is the resource id mask,
+ * whose complement gives the bits that name the client (the program) of a window. */
+typedef struct { void *ext_data, *private1; int fd, private2, major, minor; char *vendor; XID private3, private4; } display_head_t;
+
+/* Raises the window's top-level window and asks the window manager to activate it. The program's
+ * own top-level windows that were above it (its dialogs: Mono marks a ShowDialog window neither
+ * WM_TRANSIENT_FOR nor owned) are raised again after it, so they stay on top as owned windows do. */
 int SetForegroundWindow(long hWnd) {
     if (!x11()) return 0;
     XFN(void *, XOpenDisplay, (const char *));
@@ -73,13 +79,22 @@ int SetForegroundWindow(long hWnd) {
     void *d = XOpenDisplay(NULL);
     if (!d) return 0;
     XID w = (unsigned int) hWnd, root = 0, parent = 0, *children = NULL;
-    unsigned int n = 0;
+    unsigned int n = 0, i, above = 0;
     while (XQueryTree(d, w, &root, &parent, &children, &n)) {
         if (children) XFree(children);
         if (parent == root || parent == 0) break;
         w = parent;
     }
+    XID client = ~((display_head_t *) d)->private4;
+    children = NULL;
+    if (XQueryTree(d, root, &root, &parent, &children, &n) && children) {
+        for (i = 0; i < n && children[i] != w; i++) {}
+        for (i++; i < n; i++)
+            if ((children[i] & client) == (w & client)) children[above++] = children[i];
+    }
     XRaiseWindow(d, w);
+    for (i = 0; i < above; i++) XRaiseWindow(d, children[i]);
+    if (children) XFree(children);
     XCloseDisplay(d);
     send_client_message(root, w, "_NET_ACTIVE_WINDOW", SubstructureNotifyMask | SubstructureRedirectMask, 2, 0, 0, 0);
     return 1;

@@ -263,6 +263,14 @@ namespace CsTests
             Assert.Matches("ClockOffset=\"-?[0-2]\"", strDevices);
             Assert.Contains("<ModuleComment>Lab 2</ModuleComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml")));
         }
+
+        [Fact]
+        public void CollectorSettingsReadToPCAreKeptInItsSetFileAndShown()
+        {
+            WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")));
+            RunJob("ReadCollectorSettingsToPC");
+            Assert.Contains("<ModuleComment>Card1</ModuleComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml")));
+        }
     }
 
     /// <summary>
@@ -527,6 +535,29 @@ namespace CsTests
             Click("m_DataCollectorSet", "BtnSendAllSeting_Click");
             Click("m_DataCollectorSet", "BtnSendSystemTime_Click");
             WaitFor(() => false, 1000);
+        }
+
+        private static void ReadCollectorSettingsToPC()
+        {
+            LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment = "Old";
+            Form readToPC = (Form)Screen("objSetReadToPc");
+            System.Windows.Forms.Timer okTimer = new System.Windows.Forms.Timer();
+            okTimer.Interval = 100;
+            okTimer.Tick += delegate
+            {
+                if (readToPC.Visible)
+                {
+                    okTimer.Stop();
+                    Click("objSetReadToPc", "BtnOK_Click");
+                }
+            };
+            okTimer.Start();
+            Click("m_DataCollectorSet", "BtnReadSeting_Click");
+            WaitFor(() => !okTimer.Enabled && !readToPC.Visible, 20000);
+            if (LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment != "Card1")
+            {
+                Fail("the card set read is not shown");
+            }
         }
 
         private static void CopyPasteSaveOpenSmallMeterSettings()

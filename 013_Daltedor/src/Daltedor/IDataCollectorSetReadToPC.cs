@@ -57,7 +57,13 @@ namespace Daltedor
 
         private void BtnOK_Click(object sender, EventArgs e)
         {
+            // The settings read take the place of the shown ones (LR5092Settings), which
+            // SerializerXML keeps and the screen shows.
+            LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings.Clear();
+            LR5092.LR5092CollectorSet.SwapLR5092Settings(LR5092.LR5092CollectorSet.LR5092SettingsRead, LR5092.LR5092CollectorSet.LR5092Settings);
             ((MainWindow)this.Owner).SerializerXML(ChkBasicSet.Checked, ChkSDSet.Checked);
+            ((MainWindow)this.Owner).BindMemoryDataSource();
+            ((MainWindow)this.Owner).BindSDDataSource();
             this.DialogResult = DialogResult.OK;
         }
 

@@ -118,6 +118,7 @@ namespace Daltedor
             {
                 // Memory holds a single setting, so its number is fixed at 1. SD entries are
                 // numbered from 1 separately.
+                xml.MemerySet = new MemerySetXml();
                 xml.MemerySet.SetNum = 1;//no meaning for memory
                 xml.MemerySet.ModuleNum = LR5092CollectorSet.LR5092Settings.LR5000Settings.ModuleKind;
                 xml.MemerySet.ModuleComment = LR5092CollectorSet.LR5092Settings.LR5000Settings.ModuleComment;

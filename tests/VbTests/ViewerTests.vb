@@ -74,6 +74,9 @@ Public Class ViewerTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The window's reload timer is stopped as closing the data does; it would otherwise go on
+        ' reading the shared home folder in later tests.
+        Run(Main, "DisposeAutoReLoad")
         Main.Dispose()
     End Sub
 

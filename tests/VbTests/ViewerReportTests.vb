@@ -64,17 +64,6 @@ Public Class ViewerReportTests
         Return b
     End Function
 
-    Private Shared Function Member(ByVal Target As Object, ByVal Name As String) As MemberInfo
-        Return Target.GetType().GetMember(Name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)(0)
-    End Function
-    Private Shared Function Run(ByVal Target As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
-        Return CType(Member(Target, Name), MethodInfo).Invoke(Target, Args)
-    End Function
-    Private Shared Function Value(ByVal Target As Object, ByVal Name As String) As Object
-        Dim m As MemberInfo = Member(Target, Name)
-        If TypeOf m Is PropertyInfo Then Return CType(m, PropertyInfo).GetValue(Target)
-        Return CType(m, FieldInfo).GetValue(Target)
-    End Function
     Private Shared Function Ctl(Of T As Control)(ByVal Target As Object, ByVal Name As String) As T
         Return CType(CType(Target, Control).Controls.Find(Name, True)(0), T)
     End Function

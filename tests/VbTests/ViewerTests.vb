@@ -43,18 +43,6 @@ Public Class ViewerTests
         Return Hrp2
     End Function
 
-    Private Shared Function Member(ByVal Target As Object, ByVal Name As String) As MemberInfo
-        Dim t As Type = If(TypeOf Target Is Type, CType(Target, Type), Target.GetType())
-        Return t.GetMember(Name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)(0)
-    End Function
-    Private Shared Function Run(ByVal Target As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
-        Return CType(Member(Target, Name), MethodInfo).Invoke(If(TypeOf Target Is Type, Nothing, Target), Args)
-    End Function
-    Private Shared Function Value(ByVal Target As Object, ByVal Name As String) As Object
-        Dim m As MemberInfo = Member(Target, Name)
-        If TypeOf m Is PropertyInfo Then Return CType(m, PropertyInfo).GetValue(Target)
-        Return CType(m, FieldInfo).GetValue(Target)
-    End Function
     Private Shared Function Flags(ByVal f As Integer) As Object
         Return [Enum].ToObject(Viewer.GetType("Brilavel.SmartSiteViewer.FormMain+OpenFlags"), f)
     End Function

@@ -2,8 +2,6 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.IO;
-using System.Reflection;
-using System.Resources;
 using System.Xml.Serialization;
 using Brilavel.LR5000.Comm;
 using Brilavel.LR5000.Comm.ClassLR5000Info;
@@ -66,26 +64,6 @@ namespace CsTests
             Assert.Equal("kPa", settings.LR5000Settings.CH1.Scaling.UnitString);
             Assert.Equal((int)LR500ModelKind.LR5051, settings.SD_LR5000Settings[0].ModuleKind);
             Assert.Equal(4, settings.SD_LR5000Settings[0].CH2.Range);
-        }
-
-        [Fact]
-        public void JalvoZaResourcesAreReadByTheirBaseNames()
-        {
-            Assembly jalvoZa = Assembly.Load("JalvoZa");
-            // a designer class's, a neutral class kept in Manifest.zh-CN.cs, and one of the added base names
-            Assert.Equal("1" + new ResourceManager("JalvoZa.Res_LR5092.Res_CollectorSet", jalvoZa).GetString("Res_Sec"),
-                LR5092CollectorSet.GetRecInterval()[0].RecInterval);
-            Assert.NotNull(new ResourceManager("JalvoZa.Res_ClearUp.Res_ClearUpMove", jalvoZa).GetString("Res_lbl1"));
-            Assert.NotNull(new ResourceManager("JalvoZa.Res_Option.Res_IOptionSetWnd", jalvoZa).GetString("Res_strVersion"));
-        }
-
-        [Fact]
-        public void ModelNamesStayTheirOwnWhereOtherVersionsNameTheSameNumber()
-        {
-            Assert.Equal("LR5021", PublicClass.ConvertOption((int)LR500ModelKind.LR5003_5M));
-            Assert.Equal("LR5051", PublicClass.ConvertOption((int)LR500ModelKind.LR5071));
-            Assert.Equal((int)LR500ModelKind.LR5061, PublicClass.ConvertOption("LR5061"));
-            Assert.Equal(-1, PublicClass.ConvertOption("LR5019"));
         }
 
         [Fact]

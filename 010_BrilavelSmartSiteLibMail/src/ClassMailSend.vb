@@ -53,7 +53,12 @@ Public Class ClassMailSend
                     If Not IsNullOrEmpty(SettingCommon.UserName) Then
                         client.Credentials = New Net.NetworkCredential(SettingCommon.UserName, SettingCommon.Password)
                     End If
-                    client.Send(msg)
+                    Try
+                        client.Send(msg)
+                    Finally
+                        ' The attachments hold their files open until disposed, and Mono's MailMessage.Dispose leaves them.
+                        msg.Attachments.Dispose()
+                    End Try
                 End Using
             End Using
         Catch ex As Exception

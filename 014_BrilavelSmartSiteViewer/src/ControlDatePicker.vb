@@ -220,7 +220,7 @@ Public Class ControlDatePicker
     ''' <summary>
     ''' いずれかの表示内容が変更されたとき
     ''' </summary>
-    Private Sub Value_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEnd.TextChanged, cboBegin.TextChanged
+    Private Sub Value_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboEnd.SelectedIndexChanged, cboBegin.SelectedIndexChanged
 
         ' Also called from the SelectedDate setter with Nothing arguments.
         If EventDisable <> 0 Then Exit Sub

@@ -99,6 +99,19 @@ Public Class MailTests
         End Using
     End Sub
 
+    ''' <summary>An attached file is free again once the mail is sent, so that the next timed report can rewrite it.</summary>
+    <Fact>
+    Public Sub AnAttachedFileIsReleasedWhenTheMailIsSent()
+        Dim Book As String = Path.Combine(Hrp2Record.NewFolder(), "autoY2024M01.xlsx")
+        File.WriteAllText(Book, "book")
+        Using smtp As New SmtpTestServer()
+            Dim common As New ClassMailSettingCommon With {.SmtpServer = "127.0.0.1", .SmtpPortNo = smtp.Port, .MailMsgFrom = "logger@example.com"}
+            Dim send As New ClassMailSend(common, New ClassMailSettingIndividual With {.DataAppendFile = True})
+            Assert.True(send.SendMail(New List(Of String) From {"site@example.com"}, "auto", "report", New List(Of String) From {Book}))
+            File.Open(Book, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+        End Using
+    End Sub
+
     ''' <summary>A send that no server answers reports failure and tells why.</summary>
     <Fact>
     Public Sub SendToNoServerFailsWithTheReason()

@@ -146,6 +146,10 @@ Public Class ViewerTests
         Run(Main, "ToolStrip_ViewRange1_ChangeDateEvent", Day1, True, Brilavel.SmartSiteViewer.ModuleSpan.EnumSpan.Day2)
         Assert.Equal(Day1, Graph().AllDataMinTime)
         Assert.Equal(Day1.AddDays(1).AddMinutes(1430), Graph().AllDataMaxTime)
+        ' A choice in the span box alone rereads: its first item, one day, from 1 January.
+        Dim Picker As Control = CType(Value(Main, "ToolStrip_ViewRange1"), ToolStripControlHost).Control
+        CType(Value(Picker, "cboEnd"), ComboBox).SelectedIndex = 0
+        Assert.Equal(Day1.AddMinutes(1430), Graph().AllDataMaxTime)
     End Sub
 
     <Fact>

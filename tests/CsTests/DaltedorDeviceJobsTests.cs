@@ -269,7 +269,9 @@ namespace CsTests
         {
             WriteDevices(string.Format(Collector, Path.Combine(m_Folder, "card")));
             RunJob("ReadCollectorSettingsToPC");
-            Assert.Contains("<ModuleComment>Card1</ModuleComment>", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml")));
+            string strSet = File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml"));
+            Assert.Contains("<ModuleComment>Card1</ModuleComment>", strSet);
+            Assert.Equal("Hall", System.Xml.Linq.XDocument.Parse(strSet).Root.Element("ModuleComment").Value);
         }
     }
 
@@ -540,6 +542,10 @@ namespace CsTests
         private static void ReadCollectorSettingsToPC()
         {
             LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment = "Old";
+            // The PC's collector list and screen hold another comment than the collector's (Hall).
+            LR5092.LR5092EquipmentShow.DtdgvMessage.Rows[0]["ModuleComment"] = "Old";
+            TextBox comment = Control<TextBox>(Screen("m_DataCollectorSet"), "TxtModelComment");
+            comment.Text = "Old";
             Form readToPC = (Form)Screen("objSetReadToPc");
             System.Windows.Forms.Timer okTimer = new System.Windows.Forms.Timer();
             okTimer.Interval = 100;
@@ -557,6 +563,10 @@ namespace CsTests
             if (LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment != "Card1")
             {
                 Fail("the card set read is not shown");
+            }
+            if (comment.Text != "Hall")
+            {
+                Fail("the comment read is not shown: " + comment.Text);
             }
         }
 

@@ -81,6 +81,13 @@ namespace CsTests
             throw new TimeoutException("Daltedor showed no window");
         }
 
+        /// <summary>The processor time a process has used (utime + stime of /proc, in ticks of 1/100 s): Mono gives none for another process.</summary>
+        private static double ProcessorSeconds(Process process)
+        {
+            string[] stat = File.ReadAllText("/proc/" + process.Id + "/stat").Split(')')[1].Split(' ');
+            return (long.Parse(stat[12]) + long.Parse(stat[13])) / 100.0;
+        }
+
         private static void Stop(Process process)
         {
             if (!process.HasExited)
@@ -161,6 +168,14 @@ namespace CsTests
                 }
                 Assert.False(tray.HasExited);
                 Assert.NotEqual(0, SharedHandle());
+                // It waits for the tray without spinning, and a start without the command shows its window.
+                Thread.Sleep(2000);
+                double busy = ProcessorSeconds(tray);
+                Thread.Sleep(3000);
+                Assert.True(ProcessorSeconds(tray) - busy < 1, "the tasktray start keeps the processor busy");
+                Process second = Start("");
+                Assert.True(second.WaitForExit(60000), "the second start did not end");
+                Assert.NotEqual(0, WaitForWindow(tray));
             }
             finally
             {

@@ -61,6 +61,18 @@ namespace Daltedor
             // SerializerXML keeps and the screen shows.
             LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings.Clear();
             LR5092.LR5092CollectorSet.SwapLR5092Settings(LR5092.LR5092CollectorSet.LR5092SettingsRead, LR5092.LR5092CollectorSet.LR5092Settings);
+            // SerializerXML keeps the collector's comment of these rows: a comment read (not blank)
+            // takes the place of the one in the PC's collector list, as BindMemoryDataSource shows it.
+            if (TxtModuleComment.Text.Trim() != "")
+            {
+                foreach (DataTable dt in new DataTable[] { dtMemory, dtSD })
+                {
+                    foreach (DataRow dr in dt.Rows)
+                    {
+                        dr["CollectorModuleComment"] = TxtModuleComment.Text;
+                    }
+                }
+            }
             ((MainWindow)this.Owner).SerializerXML(ChkBasicSet.Checked, ChkSDSet.Checked);
             ((MainWindow)this.Owner).BindMemoryDataSource();
             ((MainWindow)this.Owner).BindSDDataSource();

@@ -507,12 +507,10 @@ namespace Daltedor
         private void MainWindow_Load(object sender, EventArgs e)
         {
             // When started with the tasktray command and the option to always keep the notify icon
-            // is set, the window starts hidden and out of the taskbar.
+            // is set, the window starts hidden (minimized and out of the taskbar since the constructor).
             if (NotifyIconStructFile.NotifyIconStruct.NotifyIconCommand.m_bIsHaveTasktrayCommand &&
                   DataStruct.OptionSetParticularSetingDataStruct.m_bIsAllAlongStakeoutNotifyIcon)
             {
-                this.WindowState = FormWindowState.Minimized;
-                this.ShowInTaskbar = false;
                 this.Hide();
             }
         }

@@ -78,6 +78,14 @@ namespace Daltedor
             // may read it.
             rm = Brilavel.LR5000Utility.ResClass.GetResourceManager("JalvoZa.Res_MainWindow.Res_MainWindow");
             InitializeComponent();
+            // A tray start keeps the window minimized and out of the taskbar from the first, since
+            // changing these once it is shown makes Mono recreate the window and wait for ever to map it.
+            if (NotifyIconStructFile.NotifyIconStruct.NotifyIconCommand.m_bIsHaveTasktrayCommand &&
+                  DataStructFile.DataStruct.OptionSetParticularSetingDataStruct.m_bIsAllAlongStakeoutNotifyIcon)
+            {
+                this.WindowState = FormWindowState.Minimized;
+                this.ShowInTaskbar = false;
+            }
             sharedMemory = shared;
             InvalidChildWindow();
             // Ticks once a second to refresh the clock label.

@@ -43,7 +43,7 @@ Public Class ControlDatePicker
 
         'データスパン
         ModuleSpan.SetSpanComboBoxItem(cboEnd)
-        cboEnd.SelectedValue = ModuleSpan.EnumSpan.Day1
+        cboEnd.SelectedValue = CInt(ModuleSpan.EnumSpan.Day1)
 
         SpanControlVisible = False
 
@@ -209,7 +209,8 @@ Public Class ControlDatePicker
             If DispSpan = value Then Exit Property
 
             Try
-                cboEnd.SelectedValue = value
+                ' The list's DataTable keeps the values as Integer, and Mono's ComboBox matches them by Equals.
+                cboEnd.SelectedValue = CInt(value)
             Catch ex As Exception
                 cboEnd.SelectedIndex = -1
             End Try

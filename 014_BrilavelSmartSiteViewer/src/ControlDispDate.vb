@@ -65,7 +65,7 @@ Public Class ControlDispDate
             Try
                 ' If the span cannot be selected, it falls back to no selection, which DispSpan
                 ' reads as Day1.
-                ComboSpan.SelectedValue = Span
+                ComboSpan.SelectedValue = CInt(Span)
             Catch ex As Exception
                 ComboSpan.SelectedIndex = -1
 

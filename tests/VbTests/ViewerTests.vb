@@ -147,9 +147,13 @@ Public Class ViewerTests
         Assert.Equal(Day1, Graph().AllDataMinTime)
         Assert.Equal(Day1.AddDays(1).AddMinutes(1430), Graph().AllDataMaxTime)
         ' A choice in the span box alone rereads: its first item, one day, from 1 January.
-        Dim Picker As Control = CType(Value(Main, "ToolStrip_ViewRange1"), ToolStripControlHost).Control
-        CType(Value(Picker, "cboEnd"), ComboBox).SelectedIndex = 0
+        Dim Picker As Brilavel.SmartSiteViewer.ControlDatePicker = CType(CType(Value(Main, "ToolStrip_ViewRange1"), ToolStripControlHost).Control, Brilavel.SmartSiteViewer.ControlDatePicker)
+        Dim Box As ComboBox = CType(Value(Picker, "cboEnd"), ComboBox)
+        Box.SelectedIndex = 0
         Assert.Equal(Day1.AddMinutes(1430), Graph().AllDataMaxTime)
+        ' A span that the program sets (as InitDate does after an open) is the one the box selects.
+        Picker.DispSpan = Brilavel.SmartSiteViewer.ModuleSpan.EnumSpan.Day2
+        Assert.Equal(1, Box.SelectedIndex)
     End Sub
 
     <Fact>

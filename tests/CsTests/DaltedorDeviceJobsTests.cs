@@ -271,7 +271,11 @@ namespace CsTests
             RunJob("ReadCollectorSettingsToPC");
             string strSet = File.ReadAllText(Path.Combine(SettingsFolder, "Module", "LR5092", "SET_509200001.xml"));
             Assert.Contains("<ModuleComment>Card1</ModuleComment>", strSet);
-            Assert.Equal("Hall", System.Xml.Linq.XDocument.Parse(strSet).Root.Element("ModuleComment").Value);
+            System.Xml.Linq.XElement set = System.Xml.Linq.XDocument.Parse(strSet).Root;
+            Assert.Equal("Hall", set.Element("ModuleComment").Value);
+            // CH1 is on and its alarm off, on the collector as in the file.
+            Assert.Equal("true", set.Element("MemerySet").Element("CH1").Element("Enabled").Value);
+            Assert.Equal("false", set.Element("MemerySet").Element("CH1").Element("Alarm").Element("Enabled").Value);
         }
     }
 

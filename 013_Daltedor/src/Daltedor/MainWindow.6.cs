@@ -143,9 +143,7 @@ namespace Daltedor
                 xml.MemerySet.CH1.ScalingSetting.DestinationData1 = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Scaling.DestinationData1;
                 xml.MemerySet.CH1.ScalingSetting.DestinationData2 = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Scaling.DestinationData2;
 
-                // The alarm flag is taken from the channel's Enabled value, not from the Alarm
-                // object. A reload gets whatever value is written here.
-                xml.MemerySet.CH1.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Enabled;
+                xml.MemerySet.CH1.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Alarm.Enabled;
                 xml.MemerySet.CH1.Alarm.HiLimt = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Alarm.HiLimt;
                 xml.MemerySet.CH1.Alarm.LoLimit = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Alarm.LoLimit;
                 xml.MemerySet.CH1.Alarm.Output = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH1.Alarm.Output;
@@ -170,7 +168,7 @@ namespace Daltedor
                 xml.MemerySet.CH2.ScalingSetting.DestinationData1 = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Scaling.DestinationData1;
                 xml.MemerySet.CH2.ScalingSetting.DestinationData2 = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Scaling.DestinationData2;
 
-                xml.MemerySet.CH2.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Enabled;
+                xml.MemerySet.CH2.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Alarm.Enabled;
                 xml.MemerySet.CH2.Alarm.HiLimt = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Alarm.HiLimt;
                 xml.MemerySet.CH2.Alarm.LoLimit = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Alarm.LoLimit;
                 xml.MemerySet.CH2.Alarm.Output = LR5092CollectorSet.LR5092Settings.LR5000Settings.CH2.Alarm.Output;
@@ -219,7 +217,7 @@ namespace Daltedor
                     xmltemp.CH1.ScalingSetting.DestinationData1 = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Scaling.DestinationData1;
                     xmltemp.CH1.ScalingSetting.DestinationData2 = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Scaling.DestinationData2;
 
-                    xmltemp.CH1.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Enabled;
+                    xmltemp.CH1.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Alarm.Enabled;
                     xmltemp.CH1.Alarm.HiLimt = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Alarm.HiLimt;
                     xmltemp.CH1.Alarm.LoLimit = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Alarm.LoLimit;
                     xmltemp.CH1.Alarm.Output = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH1.Alarm.Output;
@@ -244,7 +242,7 @@ namespace Daltedor
                     xmltemp.CH2.ScalingSetting.DestinationData1 = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Scaling.DestinationData1;
                     xmltemp.CH2.ScalingSetting.DestinationData2 = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Scaling.DestinationData2;
 
-                    xmltemp.CH2.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Enabled;
+                    xmltemp.CH2.Alarm.Enabled = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Alarm.Enabled;
                     xmltemp.CH2.Alarm.HiLimt = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Alarm.HiLimt;
                     xmltemp.CH2.Alarm.LoLimit = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Alarm.LoLimit;
                     xmltemp.CH2.Alarm.Output = LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[i].CH2.Alarm.Output;

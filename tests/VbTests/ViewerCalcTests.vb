@@ -34,14 +34,7 @@ Public Class ViewerCalcTests
                 Next
             End Using
         Next
-        ModuleSystem.SetHomePath(Folder)
-        ModuleSystem.SetDataPath(Folder)
-        ModuleSystem.SetSettingPath(Path.Combine(Folder, "ViewerSettings"))
-        Run(GetType(Brilavel.SmartSiteViewer.SysMain), "InitSSVSetting")
-        Main = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.FormMain"), True), Form)
-        Main.IsMdiContainer = True
-        Main.Show()
-        Application.DoEvents()
+        Main = ShowViewerMain(Folder)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

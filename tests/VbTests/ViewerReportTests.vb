@@ -70,15 +70,7 @@ Public Class ViewerReportTests
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
-        ' As SysMain.Main: home, data and setting paths, the saved settings, then the MDI main window.
-        ModuleSystem.SetHomePath(Folder)
-        ModuleSystem.SetDataPath(Folder)
-        ModuleSystem.SetSettingPath(Path.Combine(Folder, "ViewerSettings"))
-        GetType(Brilavel.SmartSiteViewer.SysMain).GetMethod("InitSSVSetting", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(Nothing, Nothing)
-        Main = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.FormMain"), True), Form)
-        Main.IsMdiContainer = True
-        Main.Show()
-        Application.DoEvents()
+        Main = ShowViewerMain(Folder)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -142,6 +134,17 @@ Public Class ViewerReportTests
                            End Sub
         t.Start()
     End Sub
+    ''' <summary>The report dialog's step: a daily report from the format file Xlt, made into Folder with the file name header, then OK.</summary>
+    Private Function DailyReport(ByVal Xlt As String, ByVal Header As String) As Action(Of Form)
+        Return Sub(f)
+                   Ctl(Of CheckBox)(f, "CheckExec").Checked = True
+                   Ctl(Of CheckBox)(f, "CheckD").Checked = True
+                   Ctl(Of TextBox)(f, "TextD").Text = Xlt
+                   Ctl(Of TextBox)(f, "TextFolder").Text = Folder
+                   Ctl(Of TextBox)(f, "TextHeader").Text = Header
+                   Ctl(Of Button)(f, "ButtonOK").PerformClick()
+               End Sub
+    End Function
     Private Shared Function WaitFor(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 20) As Boolean
         Dim Limit As Date = Now.AddSeconds(Seconds)
         Do Until Done() OrElse Now > Limit
@@ -175,14 +178,7 @@ Public Class ViewerReportTests
         ' Report > manual: Report1 makes a daily report from the format file; Make runs it and the
         ' dialog lists its messages until it is closed.
         Dim Made As Boolean = False
-        Drive(OnForm("DialogReport", Sub(f)
-                                         Ctl(Of CheckBox)(f, "CheckExec").Checked = True
-                                         Ctl(Of CheckBox)(f, "CheckD").Checked = True
-                                         Ctl(Of TextBox)(f, "TextD").Text = Xlt
-                                         Ctl(Of TextBox)(f, "TextFolder").Text = Folder
-                                         Ctl(Of TextBox)(f, "TextHeader").Text = "M"
-                                         Ctl(Of Button)(f, "ButtonOK").PerformClick()
-                                     End Sub),
+        Drive(OnForm("DialogReport", DailyReport(Xlt, "M")),
               OnForm("DialogReport", Sub(f)
                                          Made = True
                                          Ctl(Of Button)(f, "ButtonCancel").PerformClick()
@@ -207,14 +203,7 @@ Public Class ViewerReportTests
         Open(Hrp2)
         Dim Status As ToolStripItem = CType(Value(Main, "ToolStrip_ReportStatus"), ToolStripItem)
         Dim Book As String = Path.Combine(Folder, "AY2024M01.xls")
-        Drive(OnForm("DialogReport", Sub(f)
-                                         Ctl(Of CheckBox)(f, "CheckExec").Checked = True
-                                         Ctl(Of CheckBox)(f, "CheckD").Checked = True
-                                         Ctl(Of TextBox)(f, "TextD").Text = Xlt
-                                         Ctl(Of TextBox)(f, "TextFolder").Text = Folder
-                                         Ctl(Of TextBox)(f, "TextHeader").Text = "A"
-                                         Ctl(Of Button)(f, "ButtonOK").PerformClick()
-                                     End Sub))
+        Drive(OnForm("DialogReport", DailyReport(Xlt, "A")))
         Run(Main, "MenuReportAutoOpen_Click", Main, EventArgs.Empty)
         ' Starting makes a report at once; the status item shows red while it is made, blue after.
         Assert.True(Status.Visible)

@@ -50,15 +50,7 @@ Public Class ViewerTests
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
-        ' As SysMain.Main: home, data and setting paths, the saved settings, then the MDI main window.
-        ModuleSystem.SetHomePath(Folder)
-        ModuleSystem.SetDataPath(Folder)
-        ModuleSystem.SetSettingPath(Path.Combine(Folder, "ViewerSettings"))
-        Run(GetType(Brilavel.SmartSiteViewer.SysMain), "InitSSVSetting")
-        Main = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.FormMain"), True), Form)
-        Main.IsMdiContainer = True
-        Main.Show()
-        Application.DoEvents()
+        Main = ShowViewerMain(Folder)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -527,8 +527,11 @@ namespace Daltedor
             else //合并成一个文件
             {
                 // Example: "D:\Data\run.hrp2" gives the name "run" and the path "D:\Data". A bare
-                // file name gives an empty path. An empty text box makes GetDirectoryName throw
-                // ArgumentException.
+                // file name gives an empty path. An empty text box does not start a run.
+                if (this.m_DataCollectorReadSaveMethodSaveFileTextBox.Text.Trim().Length == 0)
+                {
+                    return;
+                }
                 DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadSaveFilePath.m_strNewDataName = System.IO.Path.GetFileNameWithoutExtension(this.m_DataCollectorReadSaveMethodSaveFileTextBox.Text);
                 DataCollectorReadDataStructFile.DataCollectorReadDataStruct.DataCollectorReadSaveFilePath.m_strNewDataPath = System.IO.Path.GetDirectoryName(this.m_DataCollectorReadSaveMethodSaveFileTextBox.Text);
 

@@ -29,12 +29,12 @@ namespace Daltedor
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5001.RecStartMethod;
 				// The stored start time is cast to uint before PublicClass.ToDate, so a negative
 				// stored value becomes a large unsigned number rather than staying negative. The
-				// date is turned into text with the invariant culture, so the picker has to parse
-				// that invariant format back into a date.
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5001.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				// date is turned into text with the current culture, which is the format the
+				// picker uses to parse it back into a date.
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5001.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5001.RecStopMethod;
-				// Uses the same uint cast and invariant-culture conversion as the start time.
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5001.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				// Uses the same uint cast and current-culture conversion as the start time.
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5001.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5001.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5001.RecMode;
 				// The record mode box and its label are set visible again in every branch except
@@ -48,7 +48,7 @@ namespace Daltedor
 					// The label reads "A=<A> B=<B>", then the "Res_Unit" resource text, then the
 					// exponent text from PublicClass.GetExpStr, then the unit string. A and B are
 					// formatted with plain ToString, so the decimal separator follows the current
-					// culture, unlike the invariant-culture date text.
+					// culture, as the date text does.
 					this.LR50X1CH1.LblScaling.Text = string.Concat(new string[]
 					{
 						"A=",
@@ -113,9 +113,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5011.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5011.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5011.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5011.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5011.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5011.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5011.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5011.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5011.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5011.RecMode;
 				this.CboRecMode.Visible = true;
@@ -158,9 +158,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5021.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5021.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5021.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5021.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5021.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5021.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5021.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5021.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5021.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5021.RecMode;
 				this.CboRecMode.Visible = true;
@@ -234,9 +234,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5031.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5031.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5031.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5031.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5031.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5031.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5031.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5031.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5031.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5031.RecMode;
 				this.CboRecMode.Visible = true;
@@ -277,9 +277,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5041.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5041.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5041.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5041.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5041.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5041.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5041.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5041.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5041.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5041.RecMode;
 				this.CboRecMode.Visible = true;
@@ -325,9 +325,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5042.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5042.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5042.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5042.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5042.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5042.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5042.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5042.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5042.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5042.RecMode;
 				this.CboRecMode.Visible = true;
@@ -369,9 +369,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5043.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5043.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5043.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5043.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5043.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5043.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5043.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5043.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5043.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5043.RecMode;
 				this.CboRecMode.Visible = true;
@@ -413,9 +413,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5051.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5051.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5051.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5051.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5051.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5051.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5051.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5051.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5051.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5051.RecMode;
 				this.CboRecMode.Visible = true;
@@ -489,9 +489,9 @@ namespace Daltedor
 				this.CboAutoDispOff.SelectedValue = LR5092CollectorSet.LR5061.AutoDispOff;
 				this.CboInterval.SelectedValue = LR5092CollectorSet.LR5061.IntervalSec;
 				this.CboRecStartMethod.SelectedValue = LR5092CollectorSet.LR5061.RecStartMethod;
-				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5061.RecStartTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStartTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5061.RecStartTime).ToString(CultureInfo.CurrentCulture);
 				this.CboRecStopMethod.SelectedValue = LR5092CollectorSet.LR5061.RecStopMethod;
-				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5061.RecStopTime).ToString(CultureInfo.InvariantCulture);
+				this.DtpStopTime.Text = PublicClass.ToDate((uint)LR5092CollectorSet.LR5061.RecStopTime).ToString(CultureInfo.CurrentCulture);
 				this.ChkPrecontractTime.Checked = LR5092CollectorSet.LR5061.SaveLastData;
 				this.CboRecMode.SelectedValue = LR5092CollectorSet.LR5061.RecMode;
 				// LR5061 is the only model that hides the record mode box and its label. RecMode

@@ -156,12 +156,13 @@ namespace Daltedor
                     ParameterSet.CHOneUpperLimitValue = setting.CH1.Alarm.HiLimt;
                     ParameterSet.CHOneLowerLimitValue = setting.CH1.Alarm.LoLimit;
                     ParameterSet.bCHOneAlarmInput = setting.CH1.Alarm.Output;
-                    // Channel 2 use comes from the settings, and only a visible LR5021 panel
-                    // replaces it.
+                    // Channel 2 use comes from the settings, and only a visible LR5051 or LR5021
+                    // panel replaces it.
                     ParameterSet.bCHTwoCHUser = setting.CH2.Enabled;
                     ParameterSet.CHTwoRemark = TxtCH2Comment.Text;
                     if (LR5051CH2.Visible)
                     {
+                        ParameterSet.bCHTwoCHUser = Convert.ToBoolean(LR5051CH2.CboCHIsUse.SelectedValue);
                         ParameterSet.iCHTwoMeterageArea = Convert.ToInt32(LR5051CH2.CboMeasuringRange.SelectedValue);
                         if (Convert.ToBoolean(LR5051CH2.CboFilter.SelectedValue))
                         {
@@ -214,10 +215,10 @@ namespace Daltedor
                     ParameterSet.iRegisterMode = Convert.ToInt32(CboRecMode.SelectedValue);
                     LR5092Serializer = new LR5092XmlSerializer<MinitypeDataMeterSetDataStruct>();
                     
-                    // The end dialog opens only when FormatterSDCardSetData returns a status other
-                    // than LR5092Status.OK. Any exception raised while building or writing the
+                    // The end dialog opens only when FormatterSDCardSetData returns
+                    // LR5092Status.OK. Any exception raised while building or writing the
                     // file goes to the catch below instead.
-                    if (LR5092Status.OK != LR5092Serializer.FormatterSDCardSetData(SavePath, ParameterSet))
+                    if (LR5092Status.OK == LR5092Serializer.FormatterSDCardSetData(SavePath, ParameterSet))
                     {
                         frmOk = new IMinitypeDataMeterSetSaveSetingEnd();
                         frmOk.ShowDialog();

@@ -53,9 +53,8 @@ namespace Daltedor
             CboRecMode.ValueMember = "Index";
             CboRecMode.DataSource = LR5092CollectorSet.GetRecMode();
 
-            // The model list is bound here, before either settings branch runs. The second switch
-            // casts CboModelKind.SelectedValue to LR500ModelKind, so the list must already be
-            // bound and have an item selected at that point.
+            // The model list is bound here, before either settings branch runs; each branch selects
+            // the stored model in it after filling the labels.
             CboModelKind.DisplayMember = "ModelComment";
             CboModelKind.ValueMember = "ModelKind";
             CboModelKind.DataSource = LR5092CollectorSet.GetModelKindList();    //机型  -->  可测量型号表
@@ -155,10 +154,9 @@ namespace Daltedor
                     // labels read from LR5001.
                     LR5092CollectorSet.SwapLR5000Settings(LR5092CollectorSet.LR5092Settings.LR5000Settings, LR5001);    //实施于配置文件功能
 
-                    // The labels are chosen by the model currently selected in CboModelKind, not
-                    // by the stored ModuleKind. If the two differ, the label set of one model is
-                    // filled from the channel object of the other.
-                    LR500ModelKind tLR500ModelKind = (LR500ModelKind)CboModelKind.SelectedValue;
+                    // The labels are chosen by the stored ModuleKind, so the label set matches the
+                    // channel object picked above.
+                    LR500ModelKind tLR500ModelKind = (LR500ModelKind)LR5092CollectorSet.LR5092Settings.LR5000Settings.ModuleKind;
 
                     switch (tLR500ModelKind)
                     {
@@ -513,9 +511,8 @@ namespace Daltedor
                 // labels are built.
                 LR5092CollectorSet.SwapLR5000Settings(LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1], LR5001);    //实施于配置文件功能
 
-                // The labels again follow the model selected in the list, not the slot's stored
-                // kind.
-                switch ((LR500ModelKind)CboModelKind.SelectedValue)    //机型数据  -->  00X1/0211/02X1/03X1/0411/0412/0413/0511/0611
+                // The labels again follow the slot's stored kind.
+                switch ((LR500ModelKind)LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[this._MessageID - 1].ModuleKind)    //机型数据  -->  00X1/0211/02X1/03X1/0411/0412/0413/0511/0611
                 {
                     case LR500ModelKind.LR5001:
                         {

@@ -237,12 +237,16 @@ namespace Daltedor
                     m_DataCollectorReadEndDataGridView.Rows.Add(strViewNameTemp);
                 }
             }
-            // On an empty list nothing is selected, and selectedFileName keeps its previous value.
+            // On an empty list nothing is selected, and selectedFileName is emptied.
             if (m_DataCollectorReadEndDataGridView.Rows.Count > 0)
             {
                 m_DataCollectorReadEndDataGridView.Rows[0].Cells[0].Selected = true;
                 // Set directly because CellEnter ignores changes while the screen is hidden.
                 selectedFileName = (string)m_DataCollectorReadEndDataGridView.Rows[0].Cells[0].Value;
+            }
+            else
+            {
+                selectedFileName = "";
             }
         }
 

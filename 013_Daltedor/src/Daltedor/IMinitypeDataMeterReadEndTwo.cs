@@ -183,6 +183,10 @@ namespace Daltedor
                 m_MinitypeDataMeterReadEndTwoDataABSDataGridView.Rows[0].Cells[0].Selected = true;
                 selectedFileName = (String)m_MinitypeDataMeterReadEndTwoDataABSDataGridView.Rows[0].Cells[0].Value;
             }
+            else
+            {
+                selectedFileName = "";
+            }
         }
         #endregion
 

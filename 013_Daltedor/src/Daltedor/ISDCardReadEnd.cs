@@ -409,11 +409,12 @@ namespace Daltedor
 				}
 			}
 			// The first row is selected and read here because CellEnter ignores events while the
-			// control is hidden. With no rows, selectedFileName keeps its previous value, which
-			// starts as "".
+			// control is hidden. With no rows, selectedFileName is emptied.
 			if (m_ISDCREndDataGridView.Rows.Count > 0){
 				m_ISDCREndDataGridView.Rows[0].Cells[0].Selected = true;
 				selectedFileName = (string)m_ISDCREndDataGridView.Rows[0].Cells[0].Value;
+			}else{
+				selectedFileName = "";
 			}
 		}
 		/// <summary>

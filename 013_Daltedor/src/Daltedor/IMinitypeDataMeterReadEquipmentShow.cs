@@ -25,6 +25,10 @@ namespace Daltedor
     /// This holds the last row index accepted by SelectRow and starts at 0.
     /// </summary>
     private int m_iDataGridViewCurrentSelectItem = 0;
+    /// <summary>
+    /// This is true while the refill itself moves the grid's current cell.
+    /// </summary>
+    private bool m_bRefillMovesCurrentCell = false;
 
     /// <summary>
     /// This delegate is used to marshal the refill onto the UI thread.
@@ -235,6 +239,7 @@ namespace Daltedor
 
         if (MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.m_ArrayListMinitypeDataMeterReadEquipmentConnectStruct.Count > 0)
         {
+          m_bRefillMovesCurrentCell = true;
           for (int i = 0; i < MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.m_ArrayListMinitypeDataMeterReadEquipmentConnectStruct.Count; i++)
           {
             newsdata = (MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadEquipmentConnectDataStruct)MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.m_ArrayListMinitypeDataMeterReadEquipmentConnectStruct[i];
@@ -246,6 +251,7 @@ namespace Daltedor
               ,                                                                newsdata.m_strEquipmentMachineGenusComment
               );
           }
+          m_bRefillMovesCurrentCell = false;
 
           //click 事件引起的数据信息显示
           if (MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadShowEquipmentCheckedSelectStruct.m_strMinitypeDataMeterReadSelectModeName.Length > 0
@@ -262,6 +268,9 @@ namespace Daltedor
                 0 == newsdata.m_strEquipmentSerialNumber.CompareTo(MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadShowEquipmentCheckedSelectStruct.m_strMinitypeDataMeterReadSelectSerialNumber)
                 )
               {
+                m_bRefillMovesCurrentCell = true;
+                this.m_MinitypeDataMeterReadEquipmentShowDataGridView.CurrentCell = this.m_MinitypeDataMeterReadEquipmentShowDataGridView.Rows[i].Cells[0];
+                m_bRefillMovesCurrentCell = false;
                 SelectRow(i);
 
                 // The host form must be MainWindow, because ParentForm is cast to it without a
@@ -342,9 +351,9 @@ namespace Daltedor
     //----------------------------------------------
     private void m_MinitypeDataMeterReadEquipmentShowDataGridView_CellEnter(object sender, System.Windows.Forms.DataGridViewCellEventArgs e)
     {
-      // While the panel is hidden, cell changes, including those caused by the refill, are not
-      // pushed to the main window.
-      if (false == this.Visible)
+      // While the panel is hidden, or while the refill moves the current cell, cell changes are
+      // not pushed to the main window.
+      if (false == this.Visible || m_bRefillMovesCurrentCell)
       {
         return;
       }

@@ -570,7 +570,7 @@ namespace Daltedor
 			for (int i = 0; i <= SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.m_SDCReadShowNewStructArray1.Count - 1; i++)
 			{
 				SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.ISDCardReadDataStruct readData = default(SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.ISDCardReadDataStruct);
-				readData = (SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.ISDCardReadDataStruct)SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.m_SDCReadShowNewStructArray1[i];
+				readData = (SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.ISDCardReadDataStruct)SDCardReadDataAndISeeDataWndStructFile.SDCardReadDataStruct.m_SDCReadShowNewStructArray1[(int)this.m_ISDCRDataGridView.Rows[i].Tag];
 				if (this.m_ISDCRDSCheckBox.Checked | (!this.m_ISDCRDSCheckBox.Checked & !readData.m_boolSDCReadDataIsReaded))
 				{
 					this.m_ISDCRDataGridView.Rows[i].Visible = true;

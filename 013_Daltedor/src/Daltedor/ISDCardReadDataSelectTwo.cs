@@ -378,7 +378,7 @@ namespace Daltedor
             for (int index = 0; index < SDCardReadDataStruct.m_SDCReadShowNewStructArray1.Count; index++)
             {
                 ISDCardReadDataStruct CollectionOne = new ISDCardReadDataStruct();
-                CollectionOne = (ISDCardReadDataStruct)SDCardReadDataStruct.m_SDCReadShowNewStructArray1[index];
+                CollectionOne = (ISDCardReadDataStruct)SDCardReadDataStruct.m_SDCReadShowNewStructArray1[Convert.ToInt32(m_ISDRSTwoDataGridView.Rows[index].Tag)];
                 // Visibility is rebuilt from scratch on each search: first by the read flag, then
                 // narrowed by the one active filter. The all-data mode applies only the read-flag
                 // rule.

@@ -31,8 +31,8 @@ namespace Daltedor
             if (DialogResult.OK == SfdSaveConf.ShowDialog())
             {
                 string lstrFileName = SfdSaveConf.FileName;
-                // Any exception thrown while reading settings or writing the file ends in the same
-                // dialog as a failed write, so the user sees no difference between the two.
+                // The end dialog opens only when the file was written; an exception thrown while the
+                // settings are read ends in the error dialog.
                 try
                 {
                     ReadWriteConf.MinitypeDataMeterSetDataStruct ldisdData = new ReadWriteConf.MinitypeDataMeterSetDataStruct();
@@ -81,8 +81,8 @@ namespace Daltedor
                     ldisdData.iCHTwoRadixPointPlace = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint;
                     ldisdData.dCHTwoOriginalDataA = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DestinationData1;
                     ldisdData.dCHTwoOriginalDataB = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DestinationData2;
-                    ldisdData.dCHTwoScalingResultA = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A;
-                    ldisdData.dCHTwoScalingResultB = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B;
+                    ldisdData.dCHTwoScalingResultA = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.SourceData1;
+                    ldisdData.dCHTwoScalingResultB = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.SourceData2;
                     ldisdData.bCHTwoIsUserAlarm = LR5092.LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled;
                     ldisdData.CHTwoUpperLimitValue = LR5092.LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt;
                     ldisdData.CHTwoLowerLimitValue = LR5092.LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit;
@@ -106,7 +106,7 @@ namespace Daltedor
                     // The serializer is typed to the record built above, so that record type must
                     // stay serializable.
                     var Formatter = new LR5092.LR5092XmlSerializer<ReadWriteConf.MinitypeDataMeterSetDataStruct>();
-                    if (LR5092.LR5092Status.Success != Formatter.FormatterSDCardSetData(lstrFileName, ldisdData))
+                    if (LR5092.LR5092Status.Success == Formatter.FormatterSDCardSetData(lstrFileName, ldisdData))
                     {
                         IMinitypeDataMeterSetSaveSetingEnd lDataMeterSetSaveSetingEnd = new IMinitypeDataMeterSetSaveSetingEnd();
                         lDataMeterSetSaveSetingEnd.ShowDialog();
@@ -115,8 +115,8 @@ namespace Daltedor
                 catch
                 {
                     //设置文件存储失败！
-                    IMinitypeDataMeterSetSaveSetingEnd lDataMeterSetSaveSetingEnd = new IMinitypeDataMeterSetSaveSetingEnd();
-                    lDataMeterSetSaveSetingEnd.ShowDialog();
+                    IMinitypeDataMeterSetSaveSetingError lDataMeterSetSaveSetingError = new IMinitypeDataMeterSetSaveSetingError();
+                    lDataMeterSetSaveSetingError.ShowDialog();
                 }
             }//end of if (System.Windows.Forms.DialogResult.OK == this.SfdSaveConf.ShowDialog())
         }// end of  void BtnSetSaving_Click(object sender, System.EventArgs e)

@@ -276,7 +276,7 @@ namespace Daltedor
                         switch (LR5092CollectorSet.LRSettings.ModuleKind)
                         {
                             case LR5092.ModuleKind.LR5001:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 // LR5001 writes its CH2 summary on the LR5001CH2 panel.
                                 LR5001CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
@@ -285,7 +285,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5011:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -293,7 +293,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5021:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 // LR5021 writes its CH2 summary on the LR5021CH2 panel.
                                 LR5021CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
@@ -302,7 +302,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5031:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -310,7 +310,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5041:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -318,7 +318,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5042:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -326,7 +326,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5043:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -334,7 +334,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5051:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 // LR5051 writes its CH2 summary on the LR5051CH2 panel.
                                 LR5051CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
@@ -343,7 +343,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5061:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5061CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -377,49 +377,49 @@ namespace Daltedor
                         switch (LR5092CollectorSet.LRSettings.ModuleKind)
                         {
                             case LR5092.ModuleKind.LR5001:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 // The Res_Use resource text replaces the CH2 summary on this
                                 // panel.
                                 LR5001CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5011:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5021:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5021CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5031:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5041:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5042:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5043:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5051:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5051CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5061:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5061CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
@@ -646,7 +646,7 @@ namespace Daltedor
                         switch (LR5092CollectorSet.LRSettings.ModuleKind)
                         {
                             case LR5092.ModuleKind.LR5001:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5001CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -654,7 +654,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5011:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -662,7 +662,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5021:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5021CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -670,7 +670,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5031:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -678,7 +678,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5041:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -686,7 +686,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5042:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -694,7 +694,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5043:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -702,7 +702,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5051:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5051CH2.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -710,7 +710,7 @@ namespace Daltedor
                                                         LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
                                 break;
                             case LR5092.ModuleKind.LR5061:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5061CH1.LblScaling.Text = "A=" + LR5092CollectorSet.LRSettings.CH2.Scaling.A.ToString() +
                                                         " B=" + LR5092CollectorSet.LRSettings.CH2.Scaling.B.ToString() +
@@ -740,49 +740,49 @@ namespace Daltedor
                         switch (LR5092CollectorSet.LRSettings.ModuleKind)
                         {
                             case LR5092.ModuleKind.LR5001:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 // The Res_Use resource text replaces the CH2 summary on this
                                 // panel.
                                 LR5001CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5011:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5021:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5021CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5031:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR50X1CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5041:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5042:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5043:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR504XCH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5051:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5051CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;
                             case LR5092.ModuleKind.LR5061:
-                                if (SetScalingSeting.ChkPoint.Checked == true) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
+                                if (SetScalingSeting.ChkPoint.Checked == false) { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = -1; }
                                 else { LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint = Convert.ToInt32(SetScalingSeting.CboPoint.SelectedValue); }
                                 LR5061CH1.LblScaling.Text = resoMangert.GetString("Res_Use");
                                 break;

@@ -37,14 +37,14 @@ namespace Daltedor
             // stored default time never reaches the form.
             LR5000DefaltSettings.RecStartTime = (int)PublicClass.ToTime(DateTime.Now);
             // The value goes through ToTime and back through ToDate, so the picker shows exactly
-            // what the integer holds. Formatting with "G" and InvariantCulture gives the
-            // month/day/year pattern and a 24-hour time, whatever the user's locale is.
-            DtpStartTime.Text = PublicClass.ToDate((UInt32)LR5000DefaltSettings.RecStartTime).ToString("G", CultureInfo.InvariantCulture);
+            // what the integer holds. Formatting with "G" and the current culture gives the same
+            // pattern the picker uses when it parses the text.
+            DtpStartTime.Text = PublicClass.ToDate((UInt32)LR5000DefaltSettings.RecStartTime).ToString("G", CultureInfo.CurrentCulture);
             CboRecStopMethod.SelectedValue = LR5000DefaltSettings.RecStopMethod;
             // The stop time gets the same treatment as the start time. Start and stop therefore
             // both begin at the current moment, not at a stored default.
             LR5000DefaltSettings.RecStopTime = (int)PublicClass.ToTime(DateTime.Now);
-            DtpStopTime.Text = PublicClass.ToDate((UInt32)LR5000DefaltSettings.RecStopTime).ToString("G", CultureInfo.InvariantCulture);
+            DtpStopTime.Text = PublicClass.ToDate((UInt32)LR5000DefaltSettings.RecStopTime).ToString("G", CultureInfo.CurrentCulture);
             ChkPrecontractTime.Checked = LR5000DefaltSettings.SaveLastData;
             CboRecMode.SelectedValue = LR5000DefaltSettings.RecMode;
             this.m_DataCollectorSetIsSendSetingCheckBox.Checked = LR5000DefaltSettings.LR5092_SendComment;
@@ -77,6 +77,9 @@ namespace Daltedor
             LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.SourceData2 = LR5000DefaltSettings.CH2.Scaling.SourceData2;
 
             LR5092.LR5092CollectorSet.LRSettings.CH1.Scaling.DestinationData1 = LR5000DefaltSettings.CH1.Scaling.DestinationData1;
+            LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DestinationData1 = LR5000DefaltSettings.CH2.Scaling.DestinationData1;
+
+            LR5092.LR5092CollectorSet.LRSettings.CH1.Scaling.DestinationData2 = LR5000DefaltSettings.CH1.Scaling.DestinationData2;
             LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DestinationData2 = LR5000DefaltSettings.CH2.Scaling.DestinationData2;
 
             // The label and combo are made visible again on every call because the LR5061 branch
@@ -141,17 +144,17 @@ namespace Daltedor
                     {
                         LR5001CH2.LblScaling.Text = "A=" + LR5000DefaltSettings.CH2.Scaling.A.ToString() +
                             " B=" + LR5000DefaltSettings.CH2.Scaling.B.ToString() + resoMangert.GetString("Res_Unit") + this.LR5092Exp(LR5000DefaltSettings.CH2.Scaling.Exp) + LR5000DefaltSettings.CH2.Scaling.UnitString;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A = LR5000DefaltSettings.CH1.Scaling.A;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B = LR5000DefaltSettings.CH1.Scaling.B;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString = LR5000DefaltSettings.CH1.Scaling.UnitString;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A = LR5000DefaltSettings.CH2.Scaling.A;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B = LR5000DefaltSettings.CH2.Scaling.B;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString = LR5000DefaltSettings.CH2.Scaling.UnitString;
                     }
                     else
                     {
                         LR5001CH2.LblScaling.Text = resoMangert.GetString("Res_Use");
                         LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.Enabeled = false;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A = LR5000DefaltSettings.CH1.Scaling.A;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B = LR5000DefaltSettings.CH1.Scaling.B;
-                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString = LR5000DefaltSettings.CH1.Scaling.UnitString;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A = LR5000DefaltSettings.CH2.Scaling.A;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B = LR5000DefaltSettings.CH2.Scaling.B;
+                        LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString = LR5000DefaltSettings.CH2.Scaling.UnitString;
                     }
 
                     // Alarm display text is built from resoMangers, while the disabled text comes
@@ -524,8 +527,8 @@ namespace Daltedor
                     CboAutoDispOff.SelectedValue = LR5000DefaltSettings.AutoDispOff;
                     TxtCH1Comment.Text = resoMangert.GetString("Res_grpCH1");
                     TxtCH2Comment.Text = "";
-                    // This branch sets the V unit but leaves CH1.Scaling.Exp at whatever
-                    // LRSettings already held.
+                    // This branch sets the V unit with an exponent of 0, as LR5050 does.
+                    LR5092.LR5092CollectorSet.LRSettings.CH1.Scaling.Exp = 0;
                     LR5092.LR5092CollectorSet.LRSettings.CH1.UnitString = "V";
                     LR5092.LR5092CollectorSet.LRSettings.ModuleComment = TxtModelComment.Text;
                     LR5092.LR5092CollectorSet.LRSettings.AutoDispOff = System.Convert.ToBoolean(CboAutoDispOff.SelectedValue);
@@ -610,7 +613,7 @@ namespace Daltedor
                     if (LR5000DefaltSettings.CH2.Scaling.Enabeled == true)
                     {
                         LR5051CH2.LblScaling.Text = "A=" + LR5000DefaltSettings.CH2.Scaling.A.ToString() +
-                            " B=" + LR5000DefaltSettings.CH1.Scaling.B.ToString() + resoMangert.GetString("Res_Unit") + this.LR5092Exp(LR5000DefaltSettings.CH2.Scaling.Exp) + LR5000DefaltSettings.CH2.Scaling.UnitString;
+                            " B=" + LR5000DefaltSettings.CH2.Scaling.B.ToString() + resoMangert.GetString("Res_Unit") + this.LR5092Exp(LR5000DefaltSettings.CH2.Scaling.Exp) + LR5000DefaltSettings.CH2.Scaling.UnitString;
                         LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.A = LR5000DefaltSettings.CH2.Scaling.A;
                         LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.B = LR5000DefaltSettings.CH2.Scaling.B;
                         LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString = LR5000DefaltSettings.CH2.Scaling.UnitString;

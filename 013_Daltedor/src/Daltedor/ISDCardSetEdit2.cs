@@ -193,8 +193,8 @@ namespace Daltedor
                     // As for the first channel, the hidden lower box holds "0" so it is never
                     // blank.
                     this.SetAlarm.TxtLimit.Text = "0";
-                    this.SetAlarm.ChkIsUse.Checked = LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled;
-                    this.SetAlarm.TxtHiLimt.Text = LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString();
+                    this.SetAlarm.ChkIsUse.Checked = LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled;
+                    this.SetAlarm.TxtHiLimt.Text = LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString();
                     if (LR5092CollectorSet.LRSettings.CH2.Scaling.Enabeled)
                     {
                         this.SetAlarm.m_UpperLimitValueLabel.Text = LR5092Exp(LR5092CollectorSet.LRSettings.CH2.Scaling.Exp) + LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString;
@@ -466,8 +466,8 @@ namespace Daltedor
                 this.SetAlarm.TxtLimit.Visible = false;
                 this.SetAlarm.label3.Visible = false;
                 this.SetAlarm.TxtLimit.Text = "0";
-                this.SetAlarm.ChkIsUse.Checked = LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled;
-                this.SetAlarm.TxtHiLimt.Text = LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString();
+                this.SetAlarm.ChkIsUse.Checked = LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled;
+                this.SetAlarm.TxtHiLimt.Text = LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString();
                 // The unit label depends on CH2's scaling, as on the flag == 1 path.
                 if (LR5092CollectorSet.LRSettings.CH2.Scaling.Enabeled)
                 {

@@ -960,6 +960,12 @@ namespace Daltedor
                         LR5092SDCardSet SDFile = new LR5092SDCardSet();
                         SerialCommunicationClass.ConvLR5000Settings_to_Bytes(l_list, ref l_array);
                         SDFile.CreatSETfile(l_list, l_array);
+                        if (LR5092SDCardSet.FileSuccess)
+                        {
+                            var newName = LR5092SDCardSet.saveName[LR5092SDCardSet.saveName.Count - 1];
+                            LR5092SDCardSet.saveName.RemoveAt(LR5092SDCardSet.saveName.Count - 1);
+                            LR5092SDCardSet.saveName.Insert(iSelectIndex, newName);
+                        }
                     }
                 }
                 // Recomputes column 8 after every SD save. The column is shown while at least one
@@ -1914,7 +1920,7 @@ namespace Daltedor
 
         private void m_SDCSoureDateDataGridView_CellPainting(object sender, DataGridViewCellPaintingEventArgs e)
         {
-            LR5092CollectorSet.DgvCellPaint(m_SDCPurposeDataDataGridView, e);
+            LR5092CollectorSet.DgvCellPaint(m_SDCSoureDateDataGridView, e);
         }
 
         private void m_SDCPurposeDataDataGridView_CellPainting(object sender, DataGridViewCellPaintingEventArgs e)

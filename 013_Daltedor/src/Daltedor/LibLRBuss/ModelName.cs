@@ -92,13 +92,13 @@ namespace Daltedor.LibLRBuss
             listPproductsName.Add(3, rm.GetString("Res_str3637"));
             listPproductsName.Add(4, rm.GetString("Res_str3638"));
             listPproductsName.Add(5, rm.GetString("Res_str3639"));
-            // Code 6 gets the 3640 product name even though its model name is "3638"; codes 21 and
-            // 90 likewise reuse other product names.
+            // Code 6 gets the 3640 product name even though its model name is "3638"; code 90
+            // likewise reuses another product name.
             listPproductsName.Add(6, rm.GetString("Res_str3640"));
             listPproductsName.Add(7, rm.GetString("Res_str3640"));
             listPproductsName.Add(8, rm.GetString("Res_str3645"));
             listPproductsName.Add(20, rm.GetString("Res_str3670"));
-            listPproductsName.Add(21, rm.GetString("Res_str3645"));
+            listPproductsName.Add(21, rm.GetString("Res_str3671"));
             listPproductsName.Add(22, rm.GetString("Res_str3672"));
             listPproductsName.Add(23, rm.GetString("Res_str3673"));
             listPproductsName.Add(24, rm.GetString("Res_str3674"));

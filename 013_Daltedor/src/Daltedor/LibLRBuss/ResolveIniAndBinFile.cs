@@ -44,7 +44,7 @@ namespace Daltedor.LibLRBuss
             // setting file is missing.
             List<LR5000Setting> iniparam = new List<LR5000Setting>();
             //当文件不存在时，直接返回空列表。
-            if (!File.Exists(FullName)) { return iniparam; }
+            if (!File.Exists(FullName) && !File.Exists(FullName + PublicMethods.GetHrpExtension())) { return iniparam; }
             ModelName modelname = new ModelName();
             LR5000Setting initemp;
           

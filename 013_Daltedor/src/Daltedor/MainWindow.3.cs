@@ -171,6 +171,7 @@ namespace Daltedor
                 }
                 finally
                 {
+                    this.Enabled = true;
                     // progressBar is always assigned before anything in the try block can throw,
                     // so Dispose here has an object.
                     progressBar.Dispose();
@@ -274,6 +275,7 @@ namespace Daltedor
                     }
                     finally
                     {
+                        this.Enabled = true;
                         progressBar.Dispose();
                     }
                 }
@@ -374,7 +376,7 @@ namespace Daltedor
                         // exception leaves the remaining rows listed.
                         dt.Rows.Remove(theRow);
                         // The label holds the count of checked files and drops by one per row.
-                        // Text that is not a number throws here, and the empty catch swallows it.
+                        // Text that is not a number throws here, and the catch below reports it.
                         m_ClearUpDelete.m_ClearUpDeleteSelectFileNumbersLable.Text =
                             (Convert.ToInt32(m_ClearUpDelete.m_ClearUpDeleteSelectFileNumbersLable.Text) - 1).ToString();
 
@@ -393,12 +395,13 @@ namespace Daltedor
                     ReadOrWriteXmlFile.ReadWriteXml.WriteOptionSetXmlFile();
                     m_ClearUpDelete.BindRecent();
                 }
-                catch
+                catch (Exception ex)
                 {
-
+                    System.Windows.Forms.MessageBox.Show(ex.ToString());
                 }
                 finally
                 {
+                    this.Enabled = true;
                     progressBar.Dispose();
                 }
             }
@@ -561,6 +564,7 @@ namespace Daltedor
                 }
                 finally
                 {
+                    this.Enabled = true;
                     progressBar.Dispose();
                 }
             }
@@ -669,6 +673,7 @@ namespace Daltedor
                     }
                     finally
                     {
+                        this.Enabled = true;
                         progressBar.Dispose();
                     }
                 }

@@ -209,6 +209,8 @@ namespace Daltedor
 
             str = rm.GetString("Res_OCUCutWindows11").Replace("\\r\\n", "\r\n");
             progressForm = new ClearUpProgressBar(100, str, true);
+            try
+            {
             // The step is integer division of 100 by the number of selected modules. For example,
             // 3 modules give 33 each, so the bar ends at 99. A count of 0 here would throw
             // DivideByZeroException.
@@ -329,10 +331,14 @@ namespace Daltedor
 
                 }
             }
-            // The window is enabled again and the progress form is closed only on normal exit. An
-            // exception inside the loop leaves the window disabled.
+            }
+            finally
+            {
+            // The window is enabled again and the progress form is closed, also when an
+            // exception leaves the loop.
             this.Enabled = true;
             progressForm.Dispose();
+            }
             m_ClearUpCut.m_ClearUpCutFolderPathTextBox.Text = outputfile;
             // The recent-folder list is updated and saved to the option XML only after a completed
             // run.

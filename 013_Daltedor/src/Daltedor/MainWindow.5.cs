@@ -280,7 +280,7 @@ namespace Daltedor
                                                     }
                                                     else
                                                     {
-                                                        return;
+                                                        continue;
                                                     }
                                                 }
                                             }

@@ -199,7 +199,8 @@ namespace Daltedor
                     // The main form is disabled while the merge runs, because DoEvents below keeps
                     // the message loop running.
                     this.Enabled = false;
-
+                    try
+                    {
                     foreach (string hrpPath1 in newdic.Keys)
                     {
                         if (File.Exists(hrpPath1))
@@ -247,7 +248,7 @@ namespace Daltedor
                                             iniBuf = osa.GetBuf(iniTmpFile);
                                     }
                                     else
-                                        return;
+                                        continue;
                                     
 									uint buf2 = 0;
 									uint buf3 = 0;
@@ -269,7 +270,7 @@ namespace Daltedor
                                     // holding a readable bin file supplies the source header.
                                     List<String> binFilelist = PublicMethods.GetBinFilePath(buf2, buf3);
                                     if (binFilelist == null || binFilelist.Count == 0)
-                                    { return; }
+                                    { continue; }
                                     for (int k = 0; k < binFilelist.Count; k++)
                                     { 
                                         String binTmpFile = hrpPath1.Replace(".hrp2", "") + binFilelist[k] + values[0] + "_" + (values[1].PadLeft(3, '0')) + ".bin";
@@ -284,7 +285,7 @@ namespace Daltedor
                                         }
                                     }
                                     if (buf == null)
-                                    { return; }
+                                    { continue; }
                                     #endregion
                                     int tmpSampleRate = 1;
                                     // The bin header stores the sample interval at offset 12, and
@@ -509,8 +510,8 @@ namespace Daltedor
                                                                                     // This is the byte offset of the target data within
                                                                                     // the merged span. For example, the target starting
                                                                                     // 50 after the source with interval 10, 2 channels
-                                                                                    // and 4 bytes gives (5 + 1) * 2 * 4 = 48.
-                                                                                    int tm123 = ((((int)(((long)standardstartmsec - (long)startmsec) / tmpSampleRate)) + 1) * pdNum12) * ConstClass.DataSize;
+                                                                                    // and 4 bytes gives 5 * 2 * 4 = 40.
+                                                                                    int tm123 = (((int)(((long)standardstartmsec - (long)startmsec) / tmpSampleRate)) * pdNum12) * ConstClass.DataSize;
                                                                                     Buffer.BlockCopy(buf6, (int)ConstClass.BIN_HEADER_LENGTH, datalist, tm123 + ConstClass.BIN_HEADER_LENGTH, buf6.Length - ConstClass.BIN_HEADER_LENGTH);
                                                                                     opsr.WriteBufToDevice(binTmpDstFile2, datalist);
                                                                                 }
@@ -551,8 +552,8 @@ namespace Daltedor
                                                                                     int po5 = ConstClass.BIN_HEADER_LENGTH;
                                                                                     int tyu5 = buf5.Length - tm123;
 
-                                                                                    // Over the overlap, a target slot that is NaN is
-                                                                                    // replaced by the source value. Non-empty values on
+                                                                                    // Over the overlap, target values are kept and a target
+                                                                                    // slot that is NaN is replaced by the source value. Non-empty values on
                                                                                     // each side are counted so that the data count can
                                                                                     // be corrected.
                                                                                     while (tyu5 < buf5.Length)
@@ -562,6 +563,7 @@ namespace Daltedor
                                                                                         if (!float.NaN.Equals(f1))
                                                                                         {
                                                                                             ennn5++;
+                                                                                            Buffer.BlockCopy(buf6, po5, datalist, tyu5, (int)ConstClass.DataSize);
                                                                                         }
                                                                                         if (!float.NaN.Equals(f2))
                                                                                         {
@@ -657,12 +659,12 @@ namespace Daltedor
 
 
                                                                                     // When the source reaches at least the target end,
-                                                                                    // the added count is the number of steps from start
-                                                                                    // to target end. Otherwise it is the number of
+                                                                                    // the added count is the filled slots converted to steps
+                                                                                    // plus the steps past the target end. Otherwise it is the number of
                                                                                     // filled slots converted to steps.
                                                                                     if (endmsec >= standardendmsec)
                                                                                     {
-                                                                                        tmSize12 = ((((int)(((long)standardendmsec - (long)startmsec) / tmpSampleRate)) + 1));
+                                                                                        tmSize12 = tmSize12 / pdNum12 + (int)(((long)endmsec - (long)standardendmsec) / tmpSampleRate);
                                                                                     }
                                                                                     else
                                                                                     {
@@ -861,11 +863,11 @@ namespace Daltedor
 															for (numYY = 0; numYY < values.Length; numYY++)
 															{
 
-																okNewMsgRecd.Append(values[numYY]);
+																okNewMsgRecd.Append(numYY == 4 ? "\"" + values[numYY] + "\"" : values[numYY]);
 
 																// Fields are joined with commas and no trailing
-																// comma after the seventh. Here field 4 is written
-																// without the quotes it was read with.
+																// comma after the seventh. Here field 4 is put back
+																// in quotes, so any commas it holds survive.
 																if (numYY != 6)
 																{
 																	okNewMsgRecd.Append(",");
@@ -998,11 +1000,15 @@ namespace Daltedor
                         Thread.Sleep(500);
                     }
                     #endregion
+                    }
+                    finally
+                    {
                     this.Enabled = true;
+					barFrm.Dispose();
+                    }
 					// The path box is set to the merged file so that the result is what is shown
 					// next.
 					this.m_ClearUpSynthesize.m_ClearUpSynthesizeFolderPathTextBox.Text = tmpHrppath1;
-					barFrm.Dispose();
 
 					// The backup is taken only after all sources have been merged.
 					PublicMethods.BackupHrpFile(tmpHrppath1);

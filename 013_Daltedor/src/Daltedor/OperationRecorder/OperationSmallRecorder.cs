@@ -965,10 +965,10 @@ namespace Daltedor.OperationRecorder
                                         Buffer.BlockCopy(listBufBIN[indexNewBinBuf], ConstClass.BIN_HEADER_LENGTH, newBuf, ConstClass.BIN_HEADER_LENGTH, listBufBIN[indexNewBinBuf].Length - ConstClass.BIN_HEADER_LENGTH);
 
                                         // Byte offset of the stored data within the merged body:
-                                        // the samples from the new start to the stored start, plus
-                                        // one. Example: a 120 s gap at 60 s intervals gives 3
+                                        // the samples from the new start to the stored start.
+                                        // Example: a 120 s gap at 60 s intervals gives 2
                                         // samples of MeasItemCount values each.
-                                        int allLengthCover = (int)(((uHadBINStartTime - uCurBINStartTime) / lr5000settings.IntervalSec + 1) * lr5000settings.MeasItemCount * ConstClass.DataSize);
+                                        int allLengthCover = (int)(((uHadBINStartTime - uCurBINStartTime) / lr5000settings.IntervalSec) * lr5000settings.MeasItemCount * ConstClass.DataSize);
                                         Buffer.BlockCopy(bufBINHave, ConstClass.BIN_HEADER_LENGTH, newBuf, allLengthCover + ConstClass.BIN_HEADER_LENGTH, bufBINHave.Length - ConstClass.BIN_HEADER_LENGTH);
 
                                         WriteBufToDevice(strBINAppendName, newBuf); bSucess = true;
@@ -1030,6 +1030,10 @@ namespace Daltedor.OperationRecorder
                                             {
                                                 bitTestAppend++;
                                                 Buffer.BlockCopy(listBufBIN[indexNewBinBuf], indexNewBIN, newBuf, indexNewBIN, ConstClass.DataSize);
+                                            }
+                                            else
+                                            {
+                                                Buffer.BlockCopy(bufBINHave, indexHaveBIN, newBuf, indexNewBIN, ConstClass.DataSize);
                                             }
                                             indexHaveBIN += ConstClass.DataSize;
                                         }
@@ -1100,10 +1104,9 @@ namespace Daltedor.OperationRecorder
                                         if (uCurBINEndTime >= uHadBINEndTime)
                                         {
                                             // When the new block reaches or passes the stored end,
-                                            // the added-row count is taken as the whole stored
-                                            // span in intervals plus one, not as the number of NaN
-                                            // slots filled.
-                                            dataCount = (int)(((uHadBINEndTime - uCurBINStartTime) / lr5000settings.IntervalSec) + 1);
+                                            // the added-row count is the filled samples plus the
+                                            // intervals from the stored end to the new end.
+                                            dataCount = dataCount / lr5000settings.MeasItemCount + (int)((uCurBINEndTime - uHadBINEndTime) / lr5000settings.IntervalSec);
                                         }
                                         else
                                         { dataCount = dataCount / lr5000settings.MeasItemCount; }

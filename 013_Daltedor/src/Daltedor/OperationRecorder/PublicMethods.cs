@@ -79,8 +79,8 @@ namespace Daltedor.OperationRecorder
             if (slashNum < 0) nameStr = fullPath.ToString();
             else nameStr = fullPath.ToString().Substring(slashNum + 1);//没有斜杠
             // A name that starts with a dot is rejected as having no base name. An input ending in
-            // a backslash leaves nameStr empty, and Substring then throws.
-            if (nameStr.Substring(0, 1) == ".") return "NameNull";
+            // a backslash leaves nameStr empty, and is rejected the same way.
+            if (nameStr == "" || nameStr.Substring(0, 1) == ".") return "NameNull";
             if (!CheckFileName(nameStr))
             {
                 char[] invalidPathChars = Path.GetInvalidFileNameChars();
@@ -628,10 +628,9 @@ namespace Daltedor.OperationRecorder
                 int daynum = GetDays(FirstTime, LastTime);
                 for (int i = 0; i <= daynum; i++)
                 {
-                    // Days step forward from the record start time, not from FirstTime, in steps
-                    // of exactly 86400 seconds, while daynum is counted from FirstTime to
-                    // LastTime.
-                    uint t = (uint)(StartTime + i * 3600 * 24);
+                    // Days step forward from FirstTime in steps of exactly 86400 seconds, matching
+                    // daynum, which is counted from FirstTime to LastTime.
+                    uint t = (uint)(FirstTime + i * 3600 * 24);
                     DateTime dt = ToDate(t);
                     string binFileName = SaveFilePath + "\\Y" + dt.ToString("yyyy", CultureInfo.InvariantCulture) + "_" + dt.ToString("MM") + "\\D" + dt.ToString("dd") + "_" + SerialNumber + "_" + fileFullPath + ".bin";
                     if (System.IO.File.Exists(binFileName))

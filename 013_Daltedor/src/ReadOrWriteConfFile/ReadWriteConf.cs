@@ -48,9 +48,9 @@ namespace ReadOrWriteConfFile
                 }
             }
 
-            // FileMode.Create empties an existing file the moment it opens, before any field below
-            // is converted.
-            FileStream fs = new FileStream(strPath, FileMode.Create);
+            // FileMode.OpenOrCreate keeps an existing file intact; it is emptied only after every
+            // field below has converted.
+            FileStream fs = new FileStream(strPath, FileMode.OpenOrCreate);
             try
             {
                 MinitypeDataMeterSetDataStruct  structMinitypeDataMeterSetDataStructData = new MinitypeDataMeterSetDataStruct();
@@ -191,6 +191,7 @@ namespace ReadOrWriteConfFile
                 structMinitypeDataMeterSetDataStructData.bCHTwoSpecifyMethod = DataStructFile.DataStruct.MinitypeDataMeterSetCurrentInputDataStruct.m_bInputIsUserTransformColTwo;
                 //装载配置文件
                 IFormatter Formatter = new BinaryFormatter();
+                fs.SetLength(0);
                 // Serialization runs only after every field has converted, so a parse error never
                 // reaches this line.
                 Formatter.Serialize(fs, structMinitypeDataMeterSetDataStructData);
@@ -250,9 +251,21 @@ namespace ReadOrWriteConfFile
                 }
             }
     
-            // Opened read/write with the default sharing, so any failure after the probe comes
-            // from this constructor.
-            FileStream fs = new FileStream(strPath, FileMode.Open);
+            // Opened for reading only; a failure to open is reported and returns false.
+            FileStream fs;
+            try
+            {
+                fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+            }
+            catch (System.Exception err)
+            {
+                IMinitypeDataMeterSetSaveSetingError Msg = new IMinitypeDataMeterSetSaveSetingError();
+                Msg.m_strErrorNews = err.Message.ToString();
+
+                Msg.ShowErrorNews();
+                Msg.ShowDialog();
+                return false;
+            }
             try
             {
                 //反序列化,读入配置文件
@@ -506,8 +519,9 @@ namespace ReadOrWriteConfFile
                 }
             }
 
-            // The target file is created and emptied before the selector is looked at.
-            FileStream fs = new FileStream(strPath, FileMode.Create);
+            // The target file is opened or created before the selector is looked at; it is
+            // emptied only just before a case serializes.
+            FileStream fs = new FileStream(strPath, FileMode.OpenOrCreate);
 
             // The selector chooses the source: 1 is the collector's settings, 2 is the collector's
             // SD settings and 3 is the SD card settings. Each case writes the same struct.
@@ -642,6 +656,7 @@ namespace ReadOrWriteConfFile
                         //装载配置文件
                         IFormatter Formatter = new BinaryFormatter();
                         // Reached only after every double.Parse has succeeded.
+                        fs.SetLength(0);
                         Formatter.Serialize(fs, structMinitypeDataMeterSetDataStructData);
                         fs.Close();
                         //序列化完成
@@ -789,6 +804,7 @@ namespace ReadOrWriteConfFile
                         structMinitypeDataMeterSetDataStructData.bCHTwoSpecifyMethod = DataCollectorDataStructFile.DataCollectorDataStruct.SDSaveMDMSetCurrentInputDataStruct.m_bIsUserTransformColTwo;
                         //装载配置文件
                         IFormatter Formatter = new BinaryFormatter();
+                        fs.SetLength(0);
                         Formatter.Serialize(fs, structMinitypeDataMeterSetDataStructData);
                         fs.Close();
                         //序列化完成
@@ -931,6 +947,7 @@ namespace ReadOrWriteConfFile
                         structMinitypeDataMeterSetDataStructData.bCHTwoSpecifyMethod = ISDCardSetDataStructFile.ISDCardDataStruct.SDSaveMinitypeDataMeterSetCurrentInputDataStruct.m_bInputIsUserTransformColTwo;
                         //装载配置文件
                         IFormatter Formatter = new BinaryFormatter();
+                        fs.SetLength(0);
                         Formatter.Serialize(fs, structMinitypeDataMeterSetDataStructData);
                         fs.Close();
                         //序列化完成
@@ -987,7 +1004,20 @@ namespace ReadOrWriteConfFile
             }
 
             // The file is opened before the selector is checked.
-            FileStream fs = new FileStream(strPath, FileMode.Open);
+            FileStream fs;
+            try
+            {
+                fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+            }
+            catch (System.Exception err)
+            {
+                IMinitypeDataMeterSetSaveSetingError Msg = new IMinitypeDataMeterSetSaveSetingError();
+                Msg.m_strErrorNews = err.Message.ToString();
+
+                Msg.ShowErrorNews();
+                Msg.ShowDialog();
+                return false;
+            }
 
             switch (iSelectType)
             {

@@ -57,11 +57,11 @@ namespace ReadOrWriteSDCardSetBinFile
             //序列化当前设置到二进制文件"LR5000.bin"文件中
             FileStream fsSDCardData;
 
-            // Truncate keeps the existing file entry but empties it, so a shorter new payload
-            // leaves no stale bytes behind. Create covers the first save.
+            // An existing file is opened as it is and emptied only just before serializing, so a
+            // shorter new payload leaves no stale bytes behind. Create covers the first save.
             if (File.Exists(strPath))
             {
-                fsSDCardData = new FileStream(strPath, FileMode.Truncate);
+                fsSDCardData = new FileStream(strPath, FileMode.Open);
             }
 
             else
@@ -300,6 +300,7 @@ namespace ReadOrWriteSDCardSetBinFile
                 // BinaryFormatter writes type and assembly names into the file. Renaming or moving
                 // SDCardSetXml or SDCardSaveMDMSet stops older files from being read through the
                 // binder.
+                fsSDCardData.SetLength(0);
                 formatter.Serialize(fsSDCardData, SDCardSetXmlItem);
 
                 // Closing here and again in finally is harmless; a second Close on a FileStream

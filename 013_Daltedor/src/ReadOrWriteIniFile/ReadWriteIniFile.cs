@@ -941,7 +941,7 @@ namespace ReadOrWriteIniFile
             WritePrivateProfileString("ReadMethod", "NamingOption2", SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_intSDCReadNamingOption2.ToString(), fullPathName);
             WritePrivateProfileString("ReadMethod", "NamingOption3", SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_intSDCReadNamingOption3.ToString(), fullPathName);
             WritePrivateProfileString("ReadMethod", "SaveFolder", SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_strSDCReadSavedFolder, fullPathName);
-            WritePrivateProfileString("ReadMethod", "SaveFileName", SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_strSDCReadSavedFileName, fullPathName);
+            WritePrivateProfileString("ReadMethod", "SingleFileName", SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_strSDCReadSavedFileName, fullPathName);
             if (SDCardReadDataStruct.ISDCardReadDataSaveStateStruct.m_bSDCReadGraphShow)
             {
                 WritePrivateProfileString("ReadMethod", "GraphShow", "True", fullPathName);

@@ -65,17 +65,15 @@ namespace ReadOrWriteXmlFile
             #region 保存配置 信息
             MinitypeDataMenterSetXml SaveInfomationMinitypeDataMenterSet = new MinitypeDataMenterSetXml();
             XmlSerializer xWriter = new XmlSerializer(typeof(MinitypeDataMenterSetXml));
-            // FileMode.Create truncates an existing file at once, so if building the settings
-            // object fails below, the old settings are already lost and the file is left empty or
-            // partly written.
-            System.IO.FileStream opwnFileStream = new System.IO.FileStream(strUseFileDirectory, System.IO.FileMode.Create);
+            // The file is opened with FileMode.Create only after the settings object is built, so
+            // a failure while building it leaves the old settings untouched.
+            System.IO.FileStream opwnFileStream = null;
             try
             {
                 #region 如果型号正确
                 // Values are copied only when the entered model name and serial number match the
                 // selected device exactly (ordinal-free CompareTo, case and culture rules apply).
-                // On a mismatch the block is skipped and an object holding only default values is
-                // still serialized over the file.
+                // On a mismatch nothing is written and false is returned.
                 if (DataStructFile.DataStruct.MinitypeDataMeterSetCurrentInputDataStruct.m_strInputEquipmentSetModelName.CompareTo(DataStructFile.DataStruct.MinitypeDataMeterSetShowEquipmentCheckecSelectStruct.m_strMinitypeDataMeterSetSelectModeName) == 0 &&
                     DataStructFile.DataStruct.MinitypeDataMeterSetCurrentInputDataStruct.m_strInputEquipmentSetSerialNumber.CompareTo(DataStructFile.DataStruct.MinitypeDataMeterSetShowEquipmentCheckecSelectStruct.m_strMinitypeDataMeterSetSelectSerialNumber) == 0)
                 {
@@ -223,10 +221,15 @@ namespace ReadOrWriteXmlFile
                     #endregion
 
                 }
+                else
+                {
+                    return false;
+                }
                 #endregion
 
                 // The stream stays open until this point, so the whole document is written before
                 // it is closed.
+                opwnFileStream = new System.IO.FileStream(strUseFileDirectory, System.IO.FileMode.Create);
                 xWriter.Serialize(opwnFileStream, SaveInfomationMinitypeDataMenterSet);
                 opwnFileStream.Close();
             }
@@ -244,7 +247,7 @@ namespace ReadOrWriteXmlFile
             {
                 // Closing again in finally makes sure the handle is released even when
                 // serialization throws; a second Close on an already closed stream has no effect.
-                opwnFileStream.Close();
+                if (opwnFileStream != null) opwnFileStream.Close();
             }
             #endregion
             // True is returned only after the XML has been written and the stream closed without

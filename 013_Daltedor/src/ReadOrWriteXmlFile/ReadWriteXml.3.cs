@@ -77,6 +77,7 @@ namespace ReadOrWriteXmlFile
                             // Matching needs both the model name and the serial number to be equal
                             // using ordinal-style CompareTo. A device with the same serial but a
                             // different model counts as a different device.
+                            bool bisexist = false;
                             for (int j = 0; j < DataStruct.m_ArrayListMinitypeDataMeterSetEquipmentConnectStruct.Count; j++)
                             {
                                 DataStruct.MinitypeDataMeterSetEquipmentConnectDataStruct equipmentconnectdatastruct_temp = new DataStruct.MinitypeDataMeterSetEquipmentConnectDataStruct();
@@ -86,12 +87,16 @@ namespace ReadOrWriteXmlFile
                                     && (equipmentconnectdatastruct_temp.m_strEquipmentSerialNumber.CompareTo(
                                     _MinitypeDataMenterSetXml.EquipmentSerialNumber) == 0))
                                 {
-                                    // A match in the connected list ends the whole method with
-                                    // true at once, so entries later in
-                                    // m_ArrayListMinitypeDataMeterSetConnectToComputerData are not
-                                    // read on this call.
-                                    return true;
+                                    // A match in the connected list skips this file only, and
+                                    // reading goes on with the next entry in
+                                    // m_ArrayListMinitypeDataMeterSetConnectToComputerData.
+                                    bisexist = true;
+                                    break;
                                 }
+                            }
+                            if (bisexist)
+                            {
+                                continue;
                             }
                             // This search must run before the new entry is added to the connected
                             // list. The entry is moved from offline to connected, not copied.

@@ -72,12 +72,11 @@ namespace ReadOrWriteXmlFile
 				DataCollectorSetXml xmldatasheet = new DataCollectorSetXml();
 				XmlSerializer xmlsrial = new XmlSerializer(typeof(DataCollectorSetXml));
 				FileStream s;
-				// Truncate keeps the existing file and empties it, while Create makes a new one.
-				// Either way, the old contents are gone before serialization starts. An exception
-				// after this point leaves an empty or partial file.
+				// An existing file is opened without emptying it, while Create makes a new one.
+				// The old contents are emptied only just before serialization starts.
 				if(File.Exists(str))
 				{
-					s = new FileStream(str, FileMode.Truncate);
+					s = new FileStream(str, FileMode.Open);
 				}
 				else
 				{
@@ -87,9 +86,8 @@ namespace ReadOrWriteXmlFile
 				{
 					#region 基础界面中“选择 机种/序列号”中确定的机种/序列号 与 当前选择的 机种/序列号 相同
 					// The settings are filled only when the model and serial chosen in the
-					// selection screen match the current device. Otherwise an almost empty
-					// DataCollectorSetXml, with no version, date or lists, is still serialized,
-					// and this overwrites the file.
+					// selection screen match the current device. Otherwise nothing is written and
+					// false is returned.
 					if (DataCollectorDataStructFile.DataCollectorDataStruct.DataCollectorSetCurrentSelectEquipmentDataStruct.m_strDataCollectorSetCurrentSelectModelName.CompareTo(
 							DataCollectorDataStructFile.DataCollectorDataStruct.DataCollectorSetShowEquipmentCheckecSelectStruct.m_strDataCollectorSetSelectModeName) == 0
 						&& DataCollectorDataStructFile.DataCollectorDataStruct.DataCollectorSetCurrentSelectEquipmentDataStruct.m_strDataCollectorSetCurrentSelectSerialNumber.CompareTo(
@@ -252,9 +250,8 @@ namespace ReadOrWriteXmlFile
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneIsUserAlarm = temp.m_bMDMCHOneIsUserAlarm;
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoIsUserAlarm = temp.m_bMDMCHTwoIsUserAlarm;
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod = temp.m_bIsUserTransformColOne;
-								// Both transform flags are written to bMDMCHOneSpecifyMethod, so
-								// the channel-two value replaces the channel-one value there.
-								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod = temp.m_bIsUserTransformColTwo;
+								// Each channel's transform flag is written to its own field.
+								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod = temp.m_bIsUserTransformColTwo;
 								// The item is added after every field is set. The same reference
 								// stays in m_DataCollectorSetSaveMDMSetStruct until it is
 								// replaced.
@@ -389,18 +386,23 @@ namespace ReadOrWriteXmlFile
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneIsUserAlarm = temp.m_bMDMCHOneIsUserAlarm;
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoIsUserAlarm = temp.m_bMDMCHTwoIsUserAlarm;
 								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod = temp.m_bIsUserTransformColOne;
-								// As in the meter loop, the channel-two transform flag replaces
-								// the channel-one value.
-								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod = temp.m_bIsUserTransformColTwo;
+								// As in the meter loop, each channel's transform flag goes to its
+								// own field.
+								xmldatasheet.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod = temp.m_bIsUserTransformColTwo;
 								xmldatasheet.m_SDSaveMDMSet.Add(xmldatasheet.m_DataCollectorSetSaveMDMSetStruct);
 							}
 						}
 						#endregion
                     }
+					else
+					{
+						return false;
+					}
 					#endregion
 
-					// Writes straight to the open stream. A failure part way leaves a partial XML
-					// file behind.
+					// Writes straight to the emptied stream. A failure part way leaves a partial
+					// XML file behind.
+					s.SetLength(0);
 					xmlsrial.Serialize(s, xmldatasheet);
 
 					// Closing here and again in finally is harmless, because a second Close on a

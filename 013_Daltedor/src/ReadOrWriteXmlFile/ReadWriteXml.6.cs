@@ -377,7 +377,7 @@ namespace ReadOrWriteXmlFile
                                 //判断数据处理功能页面是按AB数还是按常数等选择的显示方式
                                 isavemdmstruct.m_bIsUserTransformColOne = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
 
-                                isavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
+                                isavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod;
 
 
 
@@ -588,7 +588,7 @@ namespace ReadOrWriteXmlFile
                                 isdsavemdmstruct.m_bMDMCHTwoIsUserAlarm = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoIsUserAlarm;
                                 //判断该数据库的某一通道是按AB显示还是按常数显示
                                 isdsavemdmstruct.m_bIsUserTransformColOne = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
-                                isdsavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
+                                isdsavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod;
                             
                                 DataCollectorDataStructFile.DataCollectorDataStruct.m_SDSaveAllMDMESetingStructArray.Add(isdsavemdmstruct);
 
@@ -903,7 +903,7 @@ namespace ReadOrWriteXmlFile
                                 //判断数据处理功能页面是按AB数还是按常数等选择的显示方式
                                 isavemdmstruct.m_bIsUserTransformColOne = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
 
-                                isavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
+                                isavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod;
 
                                 //添加到存储测量器的结构
                                 DataCollectorDataStructFile.DataCollectorDataStruct.m_DCSaveAllMDMESetingStructArray.Add(isavemdmstruct);
@@ -1118,7 +1118,7 @@ namespace ReadOrWriteXmlFile
                             isdsavemdmstruct.m_bMDMCHTwoIsUserAlarm = Convert.ToBoolean(xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoIsUserAlarm);
                             //判断该数据库的某一通道是按AB显示还是按常数显示
                             isdsavemdmstruct.m_bIsUserTransformColOne = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
-                            isdsavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHOneSpecifyMethod;
+                            isdsavemdmstruct.m_bIsUserTransformColTwo = xmlmsg.m_DataCollectorSetSaveMDMSetStruct.bMDMCHTwoSpecifyMethod;
 
                             DataCollectorDataStructFile.DataCollectorDataStruct.m_SDSaveAllMDMESetingStructArray.Add(isdsavemdmstruct);
 

@@ -66,12 +66,12 @@ namespace ReadOrWriteXmlFile
             //打开流
             FileStream fsWrite;
 
-            // FileMode.Truncate throws if the file is missing, so it is used only when SET.xml
-            // already exists. A new file goes through FileMode.Create.
+            // An existing SET.xml is opened without emptying it, and is emptied only after every
+            // record has converted. A new file goes through FileMode.Create.
             if (File.Exists(strXMLFilePathFrist))
             {
                 //打开流
-                fsWrite = new FileStream(strXMLFilePathFrist, FileMode.Truncate);
+                fsWrite = new FileStream(strXMLFilePathFrist, FileMode.Open);
             }
             else
             {
@@ -240,8 +240,9 @@ namespace ReadOrWriteXmlFile
 
                 }
 
-                // Serialize writes into the already-truncated stream, so an exception part way
-                // through can leave a partial file.
+                // The stream is emptied just before Serialize, so an exception part way
+                // through serializing can leave a partial file.
+                fsWrite.SetLength(0);
                 sreamWrite.Serialize(fsWrite, stuWriteXmlArray);
                 fsWrite.Close();
             }

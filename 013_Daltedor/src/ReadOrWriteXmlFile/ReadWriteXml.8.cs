@@ -102,8 +102,8 @@ namespace ReadOrWriteXmlFile
                     try
                     {
                         // Opening with FileShare.None fails if any other handle is open on the
-                        // file. This catches a locked file before FileMode.Create below tries to
-                        // overwrite it.
+                        // file. This catches a locked file before FileMode.OpenOrCreate below
+                        // tries to overwrite it.
                         FileStream myFile = new FileStream(m_strLocalUserAppDataPath, FileMode.Open, FileAccess.Read, FileShare.None);
                         myFile.Close();
                     }
@@ -127,9 +127,9 @@ namespace ReadOrWriteXmlFile
             // XmlSerializer writes public fields only. A renamed or reordered field in
             // MinitypeDataMenterSetXml changes the file layout.
             XmlSerializer xmlSerializer = new XmlSerializer(typeof(MinitypeDataMenterSetXml));
-            // FileMode.Create makes a new file or truncates an existing one to zero length, and it
-            // does so before any field is read.
-            FileStream fileStream = new FileStream(m_strLocalUserAppDataPath, FileMode.Create);
+            // FileMode.OpenOrCreate makes a new file or opens an existing one without truncating
+            // it. Old content is cut off only after the new settings have been written.
+            FileStream fileStream = new FileStream(m_strLocalUserAppDataPath, FileMode.OpenOrCreate);
             try
             {
                 //版本号、保存日期与时间
@@ -360,6 +360,7 @@ namespace ReadOrWriteXmlFile
 
                 //Write the information to xml.
                 xmlSerializer.Serialize(fileStream, myMinitypeDataMenterSetXml);
+                fileStream.SetLength(fileStream.Position);
 
                 // The stream is closed here so the file is complete before the method returns
                 // true. The finally block closes it again, and a second Close does nothing.

@@ -55,7 +55,7 @@ namespace SerialCommunication
                         this.ReadDataList.Add(args2);
                     }
                     this.DataReadPercent = 100;
-                    if (args == null)
+                    if (args == null || args2 == null)
                     {
                         return;
                     }

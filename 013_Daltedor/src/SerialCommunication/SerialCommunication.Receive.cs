@@ -462,7 +462,7 @@ namespace SerialCommunication
             this.Receive_LR5092RecordDataFolderCount_Cancel = false;
             this.CommStatus = this.CommManager.Recv_LR5092RecordDataFolderCount(result, a_fGetModuleFolderCount, new ClassCommManager.Delegate_CommCompleted(this.Receive_LR5092RecordDataFolderCount_CallBack), new ClassCommManager.Delegate_IsCancelFunction(this.Receive_LR5092RecordDataFolderCount_FunctionCancel));
             this.Receive_LR5092RecordDataFolderCount_IsReading = this.CommStatus == ClassCommManager.CommStatus.OK;
-            return false;
+            return this.Receive_LR5092RecordDataFolderCount_IsReading;
         }
 
         /// <summary>

@@ -185,7 +185,7 @@ namespace SerialCommunication
             m_MinitypeDataMeterSetEquipmentConnectDataStruct.m_strCHTwoScalingB = setting.CH2.Scaling.B.ToString();
             if ((setting.ModuleKind == 0x67) || (setting.ModuleKind == 0x68))
             {
-                m_MinitypeDataMeterSetEquipmentConnectDataStruct.m_strCHTwoScalingUnit = "m" + setting.CH1.UnitString;
+                m_MinitypeDataMeterSetEquipmentConnectDataStruct.m_strCHTwoScalingUnit = "m" + setting.CH2.UnitString;
             }
             else
             {

@@ -111,10 +111,12 @@ namespace LR5092
                     for (int i = 0; i < saveName.Count; i++)
                     {
                         string filename = saveName[i].ToString();
+                        // The file name starts after the card's LR5092_SET folder and a separator.
+                        int nameStart = saveNamePath[0].ToString().Length + 1;
 
                         strID = filename.Substring(0, 3);
-                        data = filename.Substring(3, 11);
-                        subData = filename.Substring(14, 6);
+                        data = filename.Substring(3, nameStart - 3);
+                        subData = filename.Substring(nameStart, 6);
                         if ((subData.CompareTo(model) == 0) && (Convert.ToInt32(num) < 999))
                         {
                             sourcePath = strID + data;

@@ -31,6 +31,7 @@ namespace LR5092
                 fs = new FileStream(XmlFilePath, FileMode.Create, FileAccess.ReadWrite);
                 xmlser.Serialize(fs, t);
                 fs.Close();
+                _SerStatus = LR5092Status.LR5092_OK;
             }
             catch
             {
@@ -108,6 +109,7 @@ namespace LR5092
                 fs = new FileStream(ConfFilePath, FileMode.Create, FileAccess.ReadWrite);
                 formater.Serialize(fs, t);
                 fs.Close();
+                _SerStatus = LR5092Status.LR5092_OK;
             }
             catch
             {

@@ -209,6 +209,7 @@ namespace CsTests
             string strHrp2 = Path.Combine(DataFolder, "LR5011_501100001_20240502.hrp2");
             Assert.Equal(DeviceValues(509200001, 1, 501100001), RecordValues(strHrp2, "501100001"));
             Assert.True(File.Exists(Path.Combine(SettingsFolder, "Module", "SD", "REC.ini")));
+            Assert.Contains("SingleFileName=", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "SD", "REC.ini")));
         }
 
         [Fact]
@@ -276,6 +277,19 @@ namespace CsTests
             // CH1 is on and its alarm off, on the collector as in the file.
             Assert.Equal("true", set.Element("MemerySet").Element("CH1").Element("Enabled").Value);
             Assert.Equal("false", set.Element("MemerySet").Element("CH1").Element("Alarm").Element("Enabled").Value);
+        }
+        [Fact]
+        public void SmallMeterChosenStaysChosenAndMarkedWhenTheListIsSorted()
+        {
+            WriteDevices(Meter, Meter.Replace("500100001", "500100002").Replace("Room", "Store"));
+            RunJob("SortSmallMetersKeepingTheChoice");
+        }
+
+        [Fact]
+        public void SdCardRecordsSortedAreSearchedByTheirOwnSerial()
+        {
+            WriteDevices(string.Format(Collector.Replace("</Logger>", "</Logger><Logger Model=\"LR5001\" Serial=\"500100009\"><Record Start=\"2024-05-03T00:00:00\" Stop=\"2024-05-03T01:00:00\" /></Logger>"), Path.Combine(m_Folder, "card")));
+            RunJob("SortAndSearchSdCardRecords");
         }
     }
 
@@ -603,6 +617,56 @@ namespace CsTests
             if (comment.Text != "Room")
             {
                 Fail("the settings of the .conf are not opened: " + comment.Text);
+            }
+        }
+
+        private static void SortSmallMetersKeepingTheChoice()
+        {
+            m_Main.ShowOrHideChildWindow(4);
+            DataGridView meters = Control<DataGridView>(Screen("m_MinitypeDataMeterReadEquipmentShow"), "m_MinitypeDataMeterReadEquipmentShowDataGridView");
+            string strChosen = meters.Rows[1].Cells[0].Value.ToString();
+            meters.CurrentCell = meters.Rows[1].Cells[0];
+            Click("m_MinitypeDataMeterReadEquipmentShow", "MinitypeDataMeterReadEquipmentShowTypeNmaeTaxisRadioButton_Click");
+            if (!strChosen.Contains(MinitypeDataMeterReadDataStructFile.MinitypeDataMeterReadDataStruct.MinitypeDataMeterReadShowEquipmentCheckedSelectStruct.m_strMinitypeDataMeterReadSelectSerialNumber))
+            {
+                Fail("the chosen meter is lost: " + strChosen);
+            }
+            if (meters.CurrentRow.Cells[0].Value.ToString() != strChosen)
+            {
+                Fail("the list marks another meter than the chosen one");
+            }
+        }
+
+        private static void SortAndSearchSdCardRecords()
+        {
+            m_Main.ShowOrHideChildWindow(6);
+            Control<TextBox>(Screen("m_SDCardReadAppintFile"), "m_ISDCRFolderTextBox").Text = Path.Combine(Path.GetDirectoryName(Environment.GetEnvironmentVariable("LR5000_DEVICES")), "card");
+            Click("m_SDCardReadAppintFile", "ISDCRNextFormButton_Click");
+            SearchSortedRecordsBySerial("m_SDCardReadDataSelect", "m_ISDCRDataGridView", "m_ISDCRSearchSerialDataRadioButton", "m_ISDCRSearchSerialDataComboBox", "ISDCRSearchDataButton_Click");
+            m_Main.ShoworHideSDCardChildWindow(2);
+            SearchSortedRecordsBySerial("m_SDCardReadDataSelectTwo", "m_ISDRSTwoDataGridView", "m_ISDCRSTwoSerialDataRadioButton", "m_ISDCRSTwoSerialDataComboBox", "ISDCRSTwoSearchDataButton_Click");
+        }
+
+        /// <summary>Sorts the card's two records by serial so that they swap places, then searches the serial of the first row.</summary>
+        private static void SearchSortedRecordsBySerial(string strScreen, string strRecords, string strSerialChoice, string strSerials, string strSearch)
+        {
+            DataGridView records = Control<DataGridView>(Screen(strScreen), strRecords);
+            if (records.Rows.Count != 2)
+            {
+                Fail("the card's records are not offered");
+            }
+            records.Sort(records.Columns[3], System.ComponentModel.ListSortDirection.Ascending);
+            if (Convert.ToInt32(records.Rows[0].Tag) == 0)
+            {
+                records.Sort(records.Columns[3], System.ComponentModel.ListSortDirection.Descending);
+            }
+            string strSerial = records.Rows[0].Cells[3].Value.ToString();
+            Control<RadioButton>(Screen(strScreen), strSerialChoice).Checked = true;
+            Control<ComboBox>(Screen(strScreen), strSerials).SelectedItem = strSerial;
+            Click(strScreen, strSearch);
+            if (!records.Rows[0].Visible || records.Rows[1].Visible)
+            {
+                Fail(strScreen + " shows other records than those of serial " + strSerial);
             }
         }
     }

@@ -136,6 +136,27 @@ namespace CsTests
             return (int)(time - new DateTime(2000, 1, 1)).TotalSeconds;
         }
 
+        /// <summary>Rewrites the first day file of a record of WriteRecord to hold only its samples iFirst to iLast.</summary>
+        private static void KeepSamples(string strRecord, DateTime day, int iFirst, int iLast)
+        {
+            using (BinaryWriter writer = new BinaryWriter(File.Create(Path.Combine(strRecord, day.ToString("'Y'yyyy_MM"), day.ToString("'D'dd") + "_005001001_000.bin"))))
+            {
+                writer.Write((short)100);
+                writer.Write((short)24);
+                writer.Write(Seconds(day) + iFirst * Interval);
+                writer.Write(Seconds(day) + iLast * Interval);
+                writer.Write(Interval);
+                writer.Write(iLast - iFirst + 1);
+                writer.Write((short)4);
+                writer.Write((short)1);
+                for (int r = iFirst; r <= iLast; r++)
+                {
+                    writer.Write(r / 100f);
+                    writer.Write(50f + r);
+                }
+            }
+        }
+
         /// <summary>The samples (pairs of items) of the day files of a module of a record.</summary>
         private static List<float> Samples(string strRecord, string strModule)
         {
@@ -202,6 +223,14 @@ namespace CsTests
         }
 
         [Fact]
+        public void AFailedCopyLeavesTheWindowEnabled()
+        {
+            WriteRecord(A, "rec1", Day(1), 1);
+
+            Assert.Contains("enabled=True\n", RunJob("CopyToRemovedFolder", "rec1"));
+        }
+
+        [Fact]
         public void DeleteRemovesTheRecordAndItsFolderOnly()
         {
             WriteRecord(A, "rec1", Day(1), 1);
@@ -231,6 +260,20 @@ namespace CsTests
             modules.Sort();
             records.Sort();
             Assert.Equal(records, modules);
+        }
+
+        [Fact]
+        public void SynthesizeMergesAnEarlierPartOfTheSameRecording()
+        {
+            WriteRecord(A, "whole", Day(1), 1);
+            WriteRecord(A, "late", Day(1), 1);
+            KeepSamples(Path.Combine(A, "late"), Day(1), 12, 23);
+            WriteRecord(A, "early", Day(1), 1);
+            KeepSamples(Path.Combine(A, "early"), Day(1), 0, 11);
+            RunJob("SynthesizeInOrder", "late", "early", Path.Combine(B, "both.hrp2"));
+
+            Assert.Equal(2, File.ReadAllLines(Path.Combine(B, "both.hrp2")).Length);
+            Assert.Equal(Samples(Path.Combine(A, "whole"), "000"), Samples(Path.Combine(B, "both"), "000"));
         }
 
         [Fact]
@@ -285,6 +328,32 @@ namespace CsTests
         }
 
         [Fact]
+        public void SetScreensShowTheirTimesUnderADayFirstCulture()
+        {
+            System.Globalization.CultureInfo culture = Thread.CurrentThread.CurrentCulture;
+            Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("de-DE");
+            try
+            {
+                ISDCardSetEdit edit = new ISDCardSetEdit();
+                typeof(ISDCardSetEdit).GetMethod("ISDCardSetEdit_Load", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(edit, new object[] { edit, EventArgs.Empty });
+
+                DateTimePicker start = (DateTimePicker)typeof(ISDCardSetEdit).GetField("DtpStartTime", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(edit);
+                Assert.InRange(start.Value, DateTime.Now.AddMinutes(-1), DateTime.Now);
+                Assert.Equal("%", LR5092CollectorSet.LRSettings.CH2.Scaling.UnitString);
+
+                IDataCollectorSetEdit collectorEdit = new IDataCollectorSetEdit(0, 0, null);
+                LR5092CollectorSet.LR5011.RecStartTime = Seconds(new DateTime(2024, 5, 13, 8, 30, 0));
+                typeof(IDataCollectorSetEdit).GetMethod("InavlidIDataCollectorSetEdit", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(collectorEdit, new object[] { LR500ModelKind.LR5011 });
+
+                Assert.Equal(new DateTime(2024, 5, 13, 8, 30, 0), ((DateTimePicker)typeof(IDataCollectorSetEdit).GetField("DtpStartTime", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(collectorEdit)).Value);
+            }
+            finally
+            {
+                Thread.CurrentThread.CurrentCulture = culture;
+            }
+        }
+
+        [Fact]
         public void EachNavigationButtonShowsItsScreen()
         {
             string strShown = RunJob("Navigate");
@@ -333,6 +402,8 @@ namespace CsTests
                 box.Text = Path.Combine(B, strName);
                 Assert.Equal("NameNull", Daltedor.OperationRecorder.PublicMethods.GetFullPath(box));
             }
+            box.Text = B + "\\";
+            Assert.Equal("NameNull", Daltedor.OperationRecorder.PublicMethods.GetFullPath(box));
             box.Text = "";
             Assert.Equal("", Daltedor.OperationRecorder.PublicMethods.GetFullPath(box));
         }
@@ -563,6 +634,32 @@ namespace CsTests
             Tick(synthesize.m_ClearUpSynthesizeDataFileNameDataGridView, args[1], true);
             synthesize.m_ClearUpSynthesizeFolderPathTextBox.Text = args[2];
             Execute();
+        }
+
+        /// <summary>Ticks the first record, lists the folder again (a ticked record comes first), then ticks the second.</summary>
+        private static void SynthesizeInOrder(string[] args)
+        {
+            IClearUpSynthesize synthesize = (IClearUpSynthesize)ClearUp(2, "m_ClearUpSynthesize");
+            DataGridView records = synthesize.m_ClearUpSynthesizeDataFileNameDataGridView;
+            PickFolder(synthesize.m_ClearUpSynthesizeRecentlyOpenedFolderComboBox, A);
+            Tick(records, args[0], true);
+            records.BindingContext[records.DataSource].EndCurrentEdit();
+            PickFolder(synthesize.m_ClearUpSynthesizeRecentlyOpenedFolderComboBox, A);
+            Tick(records, args[1], true);
+            synthesize.m_ClearUpSynthesizeFolderPathTextBox.Text = args[2];
+            Execute();
+        }
+
+        /// <summary>A copy whose target folder is gone after it was picked; prints whether the window is enabled.</summary>
+        private static void CopyToRemovedFolder(string[] args)
+        {
+            IClearUpCopy copy = (IClearUpCopy)ClearUp(3, "m_ClearUpCopy");
+            PickFolder(copy.m_ClearUpCopyRecentlyOpenedFolderLeftComboBox, A);
+            PickFolder(copy.m_ClearUpCopyRecentlyOpenedFolderRightComboBox, B);
+            Tick(copy.m_ClearUpCopyDisplayDataFileNameLeftDataGridView, args[0], true);
+            Directory.Delete(B, true);
+            Execute();
+            Console.Write("enabled=" + m_Main.Enabled + "\n");
         }
 
         private static void Copy(string[] args)

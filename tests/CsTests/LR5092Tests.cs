@@ -102,6 +102,8 @@ namespace CsTests
             File.WriteAllText(file, "<LR5092SetXml><ModuleNum>x</ModuleNum>");
             Assert.Equal(LR5092Status.LR5092_Error, serializer.DeserializeSDCardSetData(file, out read));
             File.Delete(file);
+            Assert.Equal(LR5092Status.LR5092_OK, serializer.SerializerSDCardSetData(file + ".xml", Collector()));
+            File.Delete(file + ".xml");
         }
 
         [Fact]
@@ -137,6 +139,8 @@ namespace CsTests
             Assert.Equal(ClassCommManager.CommStatus.OK, ClassLR5092.ConvLR5000Settings2Bytes(settings, ref buf));
             sdCard.CreatSETfile(new List<LR5000Settings> { settings }, new ArrayList { buf });
             Assert.True(File.Exists(Path.Combine(Path.Combine(card, "LR5092_SET"), "LR5021_001.set")));
+            sdCard.CreatSETfile(new List<LR5000Settings> { settings }, new ArrayList { buf });
+            Assert.True(File.Exists(Path.Combine(Path.Combine(card, "LR5092_SET"), "LR5021_002.set")));
 
             LR5092SDCardSet.saveName.Clear();
             sdCard.path(card + "()");

@@ -97,7 +97,7 @@ namespace CsTests
             }
         }
 
-        /// <summary>The values (one float per item and sample) of the day files of a module of a .hrp2 record (JOBS.md §1.2).</summary>
+        /// <summary>The values (one float per item and sample) of the day files of a module of a .hrp2 record.</summary>
         private static List<float> RecordValues(string strHrp2, string strSerial)
         {
             List<float> values = new List<float>();

@@ -19,7 +19,7 @@ namespace CsTests
     /// <summary>
     /// Daltedor's jobs on files: each job runs in the program's main window, in a process of its
     /// own, with no device attached (DaltedorFileJobs); the test then looks at the files the job
-    /// left or at what the screens show. The records are written by hand (JOBS.md §1.2).
+    /// left or at what the screens show. The records are written by hand.
     /// </summary>
     public class DaltedorFileJobsTests : IDisposable
     {

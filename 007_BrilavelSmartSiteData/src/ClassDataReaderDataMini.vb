@@ -205,7 +205,7 @@ Public Class ClassDataReaderDataMini
 
         Dim T As Long = d.Ticks + ms * 10000L
 
-        Return New Date(CLng((T \ 10000000L) * 10000000L))
+        Return New Date((T \ 10000000L) * 10000000L)
 
     End Function
 

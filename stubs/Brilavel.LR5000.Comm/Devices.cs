@@ -283,8 +283,8 @@ namespace Brilavel.LR5000.Comm
             }
             LR5000Settings settings = record.Settings;
             long interval = Interval(settings);
-            long start = (long)Tool.To2300Time(record.Start);
-            long end = (long)Tool.To2300Time(record.StopSpecified && record.Stop < Now ? record.Stop : Now);
+            long start = Tool.To2300Time(record.Start);
+            long end = Tool.To2300Time(record.StopSpecified && record.Stop < Now ? record.Stop : Now);
             if (settings.RecStopMethod == 1 && settings.RecStopTime < end)
             {
                 end = settings.RecStopTime;

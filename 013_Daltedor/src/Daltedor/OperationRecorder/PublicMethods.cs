@@ -630,7 +630,7 @@ namespace Daltedor.OperationRecorder
                 {
                     // Days step forward from FirstTime in steps of exactly 86400 seconds, matching
                     // daynum, which is counted from FirstTime to LastTime.
-                    uint t = (uint)(FirstTime + i * 3600 * 24);
+                    uint t = (uint)(FirstTime + i * ConstClass.C_OneDaySec);
                     DateTime dt = ToDate(t);
                     string binFileName = SaveFilePath + "\\Y" + dt.ToString("yyyy", CultureInfo.InvariantCulture) + "_" + dt.ToString("MM") + "\\D" + dt.ToString("dd") + "_" + SerialNumber + "_" + fileFullPath + ".bin";
                     if (System.IO.File.Exists(binFileName))

@@ -642,8 +642,8 @@ namespace Daltedor
             // browser form is never shown.
             if (SetConsultMDMSeting.list.Count == 0)
             {
-                IDataCollectorSetNotHaveMimi ettertoomanyclaims = new IDataCollectorSetNotHaveMimi(CboModelKind.Text);
-                ettertoomanyclaims.ShowDialog();
+                IDataCollectorSetNotHaveMimi notice = new IDataCollectorSetNotHaveMimi(CboModelKind.Text);
+                notice.ShowDialog();
             }
             else
                 SetConsultMDMSeting.ShowDialog(this);

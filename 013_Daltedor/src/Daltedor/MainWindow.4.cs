@@ -37,7 +37,7 @@ namespace Daltedor
             }
             ClearUpPublicClass clss = new ClearUpPublicClass();
             OperationSmallRecorder ost = new OperationSmallRecorder();
-            bool bolorm = false;
+            bool bIsAnyChecked = false;
 
             //出力フォルダ取得
             string outputfile = OperationRecorder.PublicMethods.GetFullPath(m_ClearUpCut.m_ClearUpCutFolderPathTextBox);
@@ -142,11 +142,11 @@ namespace Daltedor
             {
                 if (dt.Rows[j_k]["ClearUpCheckBox"].ToString() == "True")
                 {
-                    bolorm = true;
+                    bIsAnyChecked = true;
                     break;
                 }
             }
-            if (!bolorm)
+            if (!bIsAnyChecked)
             {
                 str = rm.GetString("Res_OCUCutWindows08").Replace("\\r\\n", "\r\n");
                 MessageBox.Show(str, title, MessageBoxButtons.OK, MessageBoxIcon.Warning);

@@ -120,7 +120,8 @@ namespace Daltedor
         }
 
         // The measuring ranges and the warm-up time are read from their boxes when the set is
-        // added, updated or saved (IDataCollectorSetEdit.4, .6); nothing else follows the choice.
+        // added, updated or saved (IDataCollectorSetEdit.SaveAndOpenConfFile.cs, .ScalingSave.cs);
+        // nothing else follows the choice.
 
         private void CboMeasuringRange_SelectedIndexChanged1(object sender, EventArgs e)
         {

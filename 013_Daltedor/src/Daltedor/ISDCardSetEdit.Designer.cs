@@ -8,7 +8,8 @@ namespace Daltedor
 {
     /// <summary>
     /// The members of the SD card set editor that its pieces use and do not declare. Its channel
-    /// panels have the names and kinds of the data collector set editor's (IDataCollectorSetEdit.2).
+    /// panels have the names and kinds of the data collector set editor's
+    /// (IDataCollectorSetEdit.ModelKindPanels.cs).
     /// </summary>
     public partial class ISDCardSetEdit : System.Windows.Forms.Form
     {

@@ -13,7 +13,7 @@ Partial Public Class ClassDataReader2300
 
 #Region " データリーダー（CSV＆dllライブラリ使用） "
   ' DataDate crosses as OLE dates (how .NET marshals a DateTime): Mono marshals no DateTime
-  ' array, so DLLCsvRead (ClassDataReader2300.2.vb) converts them.
+  ' array, so DLLCsvRead (ClassDataReader2300.CsvReadAndAlarms.vb) converts them.
   Private Declare Function CsvRead Lib "HiViewer.dll" (ByRef pReadCount As Integer, _
                                      ByVal FileName As String, _
                                      ByVal MemberCount As Int32, _

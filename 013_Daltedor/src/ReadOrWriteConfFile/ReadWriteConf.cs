@@ -231,31 +231,11 @@ namespace ReadOrWriteConfFile
             // Stays false for a locked file, an unreadable stream, or a file for another model.
             bool bIsTemp = false;
 
-            // The lock probe only happens for an existing file. A missing path fails when the
-            // stream below opens.
-            if (File.Exists(strPath))
-            {
-                try
-                {
-                    FileStream fsTemp = new FileStream(strPath, FileMode.Open, FileAccess.Read, FileShare.None);
-                    fsTemp.Close();
-                }
-                catch (System.Exception err)
-                {
-                    IMinitypeDataMeterSetSaveSetingError Msg = new IMinitypeDataMeterSetSaveSetingError();
-                    Msg.m_strErrorNews = err.Message.ToString();
-
-                    Msg.ShowErrorNews();
-                    Msg.ShowDialog();
-                    return false ; 
-                }
-            }
-    
-            // Opened for reading only; a failure to open is reported and returns false.
-            FileStream fs;
+            // The probe also reports a missing path, and returns false.
             try
             {
-                fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+                FileStream fsTemp = new FileStream(strPath, FileMode.Open, FileAccess.Read, FileShare.None);
+                fsTemp.Close();
             }
             catch (System.Exception err)
             {
@@ -266,6 +246,9 @@ namespace ReadOrWriteConfFile
                 Msg.ShowDialog();
                 return false;
             }
+    
+            // Opened for reading only, as the probe was.
+            FileStream fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
             try
             {
                 //反序列化,读入配置文件
@@ -985,29 +968,11 @@ namespace ReadOrWriteConfFile
 
             bool bIsTemp = false;
 
-            if (File.Exists(strPath))
-            {
-                try
-                {
-                    FileStream fsTemp = new FileStream(strPath, FileMode.Open, FileAccess.Read, FileShare.None);
-                    fsTemp.Close();
-                }
-                catch (System.Exception err)
-                {
-                    IMinitypeDataMeterSetSaveSetingError Msg = new IMinitypeDataMeterSetSaveSetingError();
-                    Msg.m_strErrorNews = err.Message.ToString();
-
-                    Msg.ShowErrorNews();
-                    Msg.ShowDialog();
-                    return false;
-                }
-            }
-
-            // The file is opened before the selector is checked.
-            FileStream fs;
+            // The probe also reports a missing path, and returns false.
             try
             {
-                fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
+                FileStream fsTemp = new FileStream(strPath, FileMode.Open, FileAccess.Read, FileShare.None);
+                fsTemp.Close();
             }
             catch (System.Exception err)
             {
@@ -1018,6 +983,9 @@ namespace ReadOrWriteConfFile
                 Msg.ShowDialog();
                 return false;
             }
+
+            // The file is opened before the selector is checked.
+            FileStream fs = new FileStream(strPath, FileMode.Open, FileAccess.Read);
 
             switch (iSelectType)
             {

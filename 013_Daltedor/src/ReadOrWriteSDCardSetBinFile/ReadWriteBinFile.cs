@@ -55,19 +55,9 @@ namespace ReadOrWriteSDCardSetBinFile
             IFormatter formatter = new BinaryFormatter();
 
             //序列化当前设置到二进制文件"LR5000.bin"文件中
-            FileStream fsSDCardData;
-
             // An existing file is opened as it is and emptied only just before serializing, so a
-            // shorter new payload leaves no stale bytes behind. Create covers the first save.
-            if (File.Exists(strPath))
-            {
-                fsSDCardData = new FileStream(strPath, FileMode.Open);
-            }
-
-            else
-            {
-                fsSDCardData = new FileStream(strPath, FileMode.Create);
-            }
+            // shorter new payload leaves no stale bytes behind; the first save creates it.
+            FileStream fsSDCardData = new FileStream(strPath, FileMode.OpenOrCreate);
 
             // Any exception from here on is shown to the user in a dialog instead of propagating.
             // Double.Parse failures on malformed on-screen numbers are included, and they use the

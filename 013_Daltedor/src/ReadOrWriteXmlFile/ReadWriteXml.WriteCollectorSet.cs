@@ -71,17 +71,9 @@ namespace ReadOrWriteXmlFile
 			{
 				DataCollectorSetXml xmldatasheet = new DataCollectorSetXml();
 				XmlSerializer xmlsrial = new XmlSerializer(typeof(DataCollectorSetXml));
-				FileStream s;
-				// An existing file is opened without emptying it, while Create makes a new one.
-				// The old contents are emptied only just before serialization starts.
-				if(File.Exists(str))
-				{
-					s = new FileStream(str, FileMode.Open);
-				}
-				else
-				{
-					s = new FileStream(str, FileMode.Create);
-				}
+				// An existing file is opened without emptying it, or a new one is made. The old
+				// contents are emptied only just before serialization starts.
+				FileStream s = new FileStream(str, FileMode.OpenOrCreate);
 				try
 				{
 					#region 基础界面中“选择 机种/序列号”中确定的机种/序列号 与 当前选择的 机种/序列号 相同

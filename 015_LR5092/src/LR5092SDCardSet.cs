@@ -108,11 +108,11 @@ namespace LR5092
                             model = nameof(LR500ModelKind.LR5061);
                             break;
                     }
+                    // The file name starts after the card's LR5092_SET folder and a separator.
+                    int nameStart = saveNamePath[0].ToString().Length + 1;
                     for (int i = 0; i < saveName.Count; i++)
                     {
                         string filename = saveName[i].ToString();
-                        // The file name starts after the card's LR5092_SET folder and a separator.
-                        int nameStart = saveNamePath[0].ToString().Length + 1;
 
                         strID = filename.Substring(0, 3);
                         data = filename.Substring(3, nameStart - 3);

@@ -109,25 +109,7 @@ namespace CsTests
             File.WriteAllBytes(Path.Combine(strRecord, "SET", "Module", "005001001_000.ini"), ini);
             for (int k = 0; k < iDays; k++)
             {
-                DateTime day = day0.AddDays(k);
-                string strDays = Path.Combine(strRecord, day.ToString("'Y'yyyy_MM"));
-                Directory.CreateDirectory(strDays);
-                using (BinaryWriter writer = new BinaryWriter(File.Create(Path.Combine(strDays, day.ToString("'D'dd") + "_005001001_000.bin"))))
-                {
-                    writer.Write((short)100);
-                    writer.Write((short)24);
-                    writer.Write(Seconds(day));
-                    writer.Write(Seconds(day.AddDays(1)) - Interval);
-                    writer.Write(Interval);
-                    writer.Write(24);
-                    writer.Write((short)4);
-                    writer.Write((short)1);
-                    for (int r = 0; r < 24; r++)
-                    {
-                        writer.Write(10f * k + r / 100f);
-                        writer.Write(50f + r);
-                    }
-                }
+                WriteDay(strRecord, day0.AddDays(k), k, 0, 23);
             }
         }
 
@@ -136,10 +118,12 @@ namespace CsTests
             return (int)(time - new DateTime(2000, 1, 1)).TotalSeconds;
         }
 
-        /// <summary>Rewrites the first day file of a record of WriteRecord to hold only its samples iFirst to iLast.</summary>
-        private static void KeepSamples(string strRecord, DateTime day, int iFirst, int iLast)
+        /// <summary>Writes the day file of a record of WriteRecord for its k-th day, with the samples iFirst to iLast.</summary>
+        private static void WriteDay(string strRecord, DateTime day, int k, int iFirst, int iLast)
         {
-            using (BinaryWriter writer = new BinaryWriter(File.Create(Path.Combine(strRecord, day.ToString("'Y'yyyy_MM"), day.ToString("'D'dd") + "_005001001_000.bin"))))
+            string strDays = Path.Combine(strRecord, day.ToString("'Y'yyyy_MM"));
+            Directory.CreateDirectory(strDays);
+            using (BinaryWriter writer = new BinaryWriter(File.Create(Path.Combine(strDays, day.ToString("'D'dd") + "_005001001_000.bin"))))
             {
                 writer.Write((short)100);
                 writer.Write((short)24);
@@ -151,7 +135,7 @@ namespace CsTests
                 writer.Write((short)1);
                 for (int r = iFirst; r <= iLast; r++)
                 {
-                    writer.Write(r / 100f);
+                    writer.Write(10f * k + r / 100f);
                     writer.Write(50f + r);
                 }
             }
@@ -267,9 +251,9 @@ namespace CsTests
         {
             WriteRecord(A, "whole", Day(1), 1);
             WriteRecord(A, "late", Day(1), 1);
-            KeepSamples(Path.Combine(A, "late"), Day(1), 12, 23);
+            WriteDay(Path.Combine(A, "late"), Day(1), 0, 12, 23);
             WriteRecord(A, "early", Day(1), 1);
-            KeepSamples(Path.Combine(A, "early"), Day(1), 0, 11);
+            WriteDay(Path.Combine(A, "early"), Day(1), 0, 0, 11);
             RunJob("SynthesizeInOrder", "late", "early", Path.Combine(B, "both.hrp2"));
 
             Assert.Equal(2, File.ReadAllLines(Path.Combine(B, "both.hrp2")).Length);

@@ -198,8 +198,8 @@ Namespace Brilavel.SmartSite.Table
 
             sb = New System.Text.StringBuilder()
 
-            ' Errors raised while building or writing are not passed on. The caller gets no
-            ' exception and the file may be empty, but it is always closed.
+            ' Errors raised while building or writing are passed on to the caller. The file is
+            ' always closed.
             Try
 
                 ' Init hides column and row headers on this class, so for its grids the header
@@ -235,7 +235,7 @@ Namespace Brilavel.SmartSite.Table
 
                     If obj.RowHeadersVisible Then
 
-                        sb.Append(ColumnSep & obj.Rows(r).HeaderCell.Value.ToString())
+                        sb.Append(obj.Rows(r).HeaderCell.Value.ToString() & ColumnSep)
 
                     End If
 
@@ -273,7 +273,11 @@ Namespace Brilavel.SmartSite.Table
                             Else
 
                                 If cel.Value IsNot Nothing Then
-                                    sb.Append(cel.Value.ToString)
+                                    Dim s As String = cel.Value.ToString
+                                    If s.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+                                        s = """" & s.Replace("""", """""") & """"
+                                    End If
+                                    sb.Append(s)
                                 End If
 
                             End If
@@ -294,6 +298,8 @@ Namespace Brilavel.SmartSite.Table
                 Print(fileNo, sb.ToString())
 
             Catch ex As Exception
+
+                Throw
 
             Finally
                 FileClose(fileNo)

@@ -4,7 +4,6 @@ Option Infer Off
 
 Imports System.IO
 Imports My.Resources
-Imports My.Resources
 Imports Brilavel.SmartSite.Lib
 Imports Brilavel.SmartSite.Data
 

@@ -32,9 +32,9 @@ Public Class Class2300Alarm
     Public Function CompareTo(ByVal other As Class2300Alarm) As Integer Implements System.IComparable(Of Class2300Alarm).CompareTo
         ' Counts whole seconds, truncated toward zero. Times less than a second apart compare
         ' equal and fall through to AlarmNo.
-        Dim Num As Integer = CInt((AlarmDate - other.AlarmDate).Ticks \ 10000000)
+        Dim Num As Long = (AlarmDate - other.AlarmDate).Ticks \ 10000000
         If Num <> 0 Then
-            Return Num
+            Return Math.Sign(Num)
         End If
         Return AlarmNo - other.AlarmNo
     End Function

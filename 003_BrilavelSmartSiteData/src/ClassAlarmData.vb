@@ -172,8 +172,9 @@ Public Class ClassAlarmData
         Num = a.AlarmItem.AlarmKind - other.AlarmItem.AlarmKind
         If Num <> 0 Then
             ' Kinds below 15 (LoOccur to HiNearRecovery) compare in reverse. With equal time and
-            ' channel, LoRecovery (1) comes before LoOccur (0). The sign follows a's kind only.
-            If a.AlarmItem.AlarmKind < 15 Then
+            ' channel, LoRecovery (1) comes before LoOccur (0). The sign is reversed only when both
+            ' kinds are below 15.
+            If a.AlarmItem.AlarmKind < 15 AndAlso other.AlarmItem.AlarmKind < 15 Then
                 Return Num * -1
             Else
                 Return Num

@@ -132,8 +132,8 @@ Private Shared Function SHGetFolderPath(hwndOwner As IntPtr, nFolder As Integer,
     Private Sub restoreInstallerWindow()
         Dim wnd As IntPtr = getInstallerWindowsHandle()
         Try
-            If Not IsIconic(wnd) Then
-                ShowWindowAsync(wnd, SW_SHOWNOACTIVATE)
+            If IsIconic(wnd) Then
+                ShowWindowAsync(wnd, SW_RESTORE)
             End If
         Catch ex As Exception
         End Try

@@ -1285,6 +1285,7 @@ Public Class ClassDataReader2354Bin
                                 Next
 
                                 .dummy = br.ReadBytes(BIN_DUMMY_BYTE)
+                                err = READ_INFO_ERROR.SUCCESS
 
                                 ' 日付毎パラメータ記録ブロックについては,計測終了時刻を記録していないので,
                                 ' ブロック内にある停止記録のレコード数を数えて計測終了時刻を求める.
@@ -1308,8 +1309,6 @@ Public Class ClassDataReader2354Bin
                     End Using
 
                 End Using
-
-                err = READ_INFO_ERROR.SUCCESS
 
             Catch ex As Exception
 
@@ -1843,8 +1842,10 @@ Public Class ClassDataReader2354Bin
                     ' the date is absent, and Not Index restores it. This keeps ReadDateList
                     ' sorted for later searches. The day is marked as read before its file is
                     ' tried, so a missing or unreadable file is not tried again until
-                    ' ClearData.
-                    RecModule.ReadDateList.Insert(Not Index, d)
+                    ' ClearData. The extra day read only for its 00:00 record is not marked.
+                    If Not (ReadMode = IDataReader.idrReadMode.The0HourIsPrevDay AndAlso d = StopDate) Then
+                        RecModule.ReadDateList.Insert(Not Index, d)
+                    End If
                     ' Progress position is the members still queued after this one times
                     ' DayCount, plus the days still ahead for this module. Example: 3 members
                     ' queued, DayCount 2, d = StopDate gives Rest = 2 × 2 + 1 = 5, so the
@@ -2141,7 +2142,7 @@ Public Class ClassDataReader2354Bin
                 ' Enable bits after the analog slots select digital inputs. The first four
                 ' come from bits 0-3 of the first word, and the rest from the second word
                 ' starting at its bit 0. They are stored as 1 or 0 after the analog values.
-                For i As Integer = Count To Count + 8
+                For i As Integer = Count To Count + 8 - 1
                     n = i \ 8
                     If (BinInfo.IsMeasMemberEnabled(n) And CByte(1 << (i Mod 8))) <> 0 Then
                         Bit = i - Count

@@ -173,7 +173,7 @@ Public Class ClassDataReaderCSV
 #Region "Member"
   Public Overrides Function CreateMember() As Integer
     ' Cleared first so a failed import does not keep the previous file's members.
-    MemberList = Nothing
+    MemberList = New List(Of ClassCsvMember)
     If File.Exists(FileName) = False Then Return 0
 
     Dim Buf() As Byte
@@ -207,11 +207,15 @@ Public Class ClassDataReaderCSV
 
     Dim eCsvType As EnumCsvType = CheckCsvType(Buf)
 
-    If eCsvType = EnumCsvType.Csv3169 Then
-      MemberList = CreateMember3169(Me, Buf, Frm, DateList, FirstDate, LastDate)
-    Else
-      MsgBox(CommonResource.My.Resources.Res_ClassDataReader2300.Res_CSVnotSupport, MsgBoxStyle.Exclamation)
-    End If
+    Try
+      If eCsvType = EnumCsvType.Csv3169 Then
+        MemberList = CreateMember3169(Me, Buf, Frm, DateList, FirstDate, LastDate)
+      Else
+        MsgBox(CommonResource.My.Resources.Res_ClassDataReader2300.Res_CSVnotSupport, MsgBoxStyle.Exclamation)
+      End If
+    Catch ex As Exception
+      MsgBox(ex.Message, MsgBoxStyle.Critical)
+    End Try
 
 End1:
     sp.Close()

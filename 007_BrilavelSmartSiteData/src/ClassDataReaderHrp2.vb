@@ -85,6 +85,7 @@ Public Class ClassDataReaderHrp2
         Dim cnt As Integer = 0
         ' Sorted because later BinarySearch and Insert calls on ModuleList depend on the order.
         ModuleList = CreateModule(DataFolder & ".hrp2")
+        If ModuleList Is Nothing Then ModuleList = New List(Of ClassRecModule)
         ModuleList.Sort()
         Dim size As New ClassSpeedTest("Search Folder. " & DataFolder)
 
@@ -145,7 +146,7 @@ Public Class ClassDataReaderHrp2
             Next
         Catch ex As Exception
             List.Clear()
-            Return List
+            Return Nothing
         Finally
             If Parser IsNot Nothing Then
                 Parser.Close()
@@ -513,8 +514,7 @@ Public Class ClassDataReaderHrp2
             End If
         Next
 
-        WriteHrp2File(Hrp2FileName, ModuleList)
-        Dim bRet As Boolean = True
+        Dim bRet As Boolean = WriteHrp2File(Hrp2FileName, ModuleList)
         Dim RecFolder As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Hrp2FileName), _
                               System.IO.Path.GetFileNameWithoutExtension(Hrp2FileName))
 
@@ -543,6 +543,7 @@ Public Class ClassDataReaderHrp2
         If System.IO.File.Exists(Hrp2FileName) Then
 
             oldModuleList = CreateModule(Hrp2FileName)
+            If oldModuleList Is Nothing Then Return False
 
             Try
                 Dim destPath As String
@@ -571,7 +572,7 @@ Public Class ClassDataReaderHrp2
                 , m.ModuleID.ToString _
                 , m.ModuleType.ToString _
                 , m.RecMemberCount.ToString _
-                , m.Comment _
+                , """" & Replace(m.Comment, """", """""") & """" _
                 , m.RecordID.ToString _
                 , m.RecStartDate.Year.ToString("0000") & "-" & m.RecStartDate.Month.ToString("00") & "-" & _
                 m.RecStartDate.Day.ToString("00") & " " & m.RecStartDate.ToString("HH:mm:ss") _

@@ -15,8 +15,9 @@ Imports Brilavel.SmartSite.Lib
         ' Saves only when all three lists have entries; if any list is empty no file is written
         ' and an earlier file stays as it was.
         If CHComment.Count <> 0 AndAlso DgtNum.Count <> 0 AndAlso DgtExpIndex.Count <> 0 Then
-            ModuleSystem.ObjectSerialize(GetSettingFileName(folderPath, ComID, ModuleID), Me, False)
+            Return ModuleSystem.ObjectSerialize(GetSettingFileName(folderPath, ComID, ModuleID), Me, False)
         End If
+        Return False
     End Function
 
     Shared Function GetSettingFileName(ByVal RecFolder As String, ByVal ComID As Integer, ByVal ModuleID As Integer) As String

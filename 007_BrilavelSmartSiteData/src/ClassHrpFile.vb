@@ -169,7 +169,7 @@ Partial Public Class ClassHrpFile
         Dim _Info As ClassModuleInfo = SearchInfo(minfo.ComID, minfo.ModuleID)
         If _Info IsNot Nothing Then
             '上書き
-            _Info = minfo
+            InfoList(InfoList.IndexOf(_Info)) = minfo
         Else
             InfoList.Add(minfo)
         End If

@@ -7,9 +7,9 @@ Public Class FormDoing
 
     Public Sub InitProgressBar(ByVal TotalReadCount As Integer)
         With ProgressBar1
-            ' Only the first call sets Maximum, and later totals are ignored. ProgressBar
+            ' The first call, and any later call with a different total, sets Maximum. ProgressBar
             ' rejects a Value greater than Maximum.
-            If Not _MaxSet Then
+            If Not _MaxSet OrElse .Maximum <> TotalReadCount Then
                 .Maximum = TotalReadCount
                 _MaxSet = True
             End If

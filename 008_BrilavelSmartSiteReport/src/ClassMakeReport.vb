@@ -355,6 +355,7 @@ Partial Public Class ClassMakeReport
             Return Nothing
         End If
 
+        Try
         ' The instance is closed at the end unless CreateExcelObject returned 2 or the caller
         ' wants the result shown.
         fClose = (ExlState <> 2 AndAlso fShow = False)
@@ -477,6 +478,10 @@ Partial Public Class ClassMakeReport
             If DateTo > ExitWriteDate Then DateTo = ExitWriteDate
             If DateTo >= Setting.WriteDate Then Setting.WriteDate = DateTo
         End If
+        Catch ex As Exception
+            ClassLog.OutLog("Make Report Critical Error!" & ControlChars.CrLf & ex.Message, 900)
+            UsedMember = Nothing
+        End Try
 
 Last:
         SpeedTest.Close(False, False)  '計測終了
@@ -2351,8 +2356,10 @@ Last:
 
         ' An empty path skips that template. Any error is shown after both templates have been
         ' tried.
+        Dim ExlAct As Integer
         Exl = New HiExcel.ClassExcel
-        If Exl.CreateExcelObject(False) = 0 Then
+        ExlAct = Exl.CreateExcelObject(False)
+        If ExlAct = 0 Then
             Runtime.InteropServices.Marshal.ReleaseComObject(Exl)
             Exit Sub
         End If
@@ -2371,7 +2378,7 @@ Last:
         End If
 
         Try
-            Exl.DisposeExcelObject(False)
+            Exl.DisposeExcelObject(ExlAct <> 2)
             Runtime.InteropServices.Marshal.ReleaseComObject(Exl)
         Catch ex As Exception
         End Try

@@ -206,6 +206,7 @@ Partial Public Class ClassReport
         '示シテイテ？
         '履歴に残す？
         '一度しか発生しないので残さないことにする  2010/06/08
+        StopAutoReportTimer()
         RaiseEvent AutoReportStatusChanged(Me, False)
     End Sub
     Public Sub MakeReport(ByVal s As ClassReportSetting, ByVal DateTo As Date, Optional ByVal fVisible As Boolean = False, Optional ByVal fShow As Boolean = False)

@@ -103,9 +103,6 @@ Partial Friend Class ControlReport
 
         ' エラーチェックOK (レポート出力＝OFF)
         Dim s As New ClassOneReportSetting
-        ' With output switched off, a default setting is returned at once. No field is read,
-        ' nothing is checked and the callback is not invoked.
-        If Not CheckExec.Checked Then Return s
 
         With s
             .Enabled = CheckExec.Checked
@@ -131,6 +128,9 @@ Partial Friend Class ControlReport
             .Yearly.Enabled = CheckY.Checked
             .Yearly.SheetCount = ComboY.SelectedIndex + 1
         End With
+        ' With output switched off, the setting is returned once the fields are read. Nothing
+        ' is checked and the callback is not invoked.
+        If Not CheckExec.Checked Then Return s
 
         ' エラーチェック
         If Not [Lib].ModuleString.IsNullOrEmpty(s.FileNameHeader) _
@@ -267,7 +267,7 @@ lblErrReturn:
 #Region " テキストボックスＤ＆Ｄ処理 "  ''''''''''''''''''''''''''''''''''''''''''''''
 
     Private Sub TextBox_DragEnter(sender As Object, e As DragEventArgs) _
-    Handles TextFolder.DragEnter, TextD.DragEnter, TextM.DragEnter
+    Handles TextFolder.DragEnter, TextD.DragEnter, TextM.DragEnter, TextY.DragEnter
         ' ファイルのドラッグ＆ドロップ以外ならドロップ禁止！
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Copy only shows the drop cursor; DragDrop still checks whether the path is a folder
@@ -279,7 +279,7 @@ lblErrReturn:
     End Sub
 
     Private Sub TextBox_DragDrop(sender As Object, e As DragEventArgs) _
-    Handles TextFolder.DragDrop, TextD.DragDrop, TextM.DragDrop
+    Handles TextFolder.DragDrop, TextD.DragDrop, TextM.DragDrop, TextY.DragDrop
         ' Only the first dropped path is used.
         Dim fileNames() As String = DirectCast(e.Data.GetData(DataFormats.FileDrop, False), String())
 

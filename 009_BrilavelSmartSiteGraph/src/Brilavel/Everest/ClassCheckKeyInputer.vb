@@ -4,6 +4,7 @@ Imports System.Windows.Forms
 Namespace Global.Brilavel.Everest
 
     Public Class ClassCheckKeyInputer
+        Implements IDisposable
 
 #Region "メンバー変数"
         Private m_TargetControls As Control()
@@ -16,6 +17,14 @@ Namespace Global.Brilavel.Everest
             ' Each instance hooks the static Application.Idle event, so OnIdleHandler runs on
             ' every idle pass until the handler is removed.
             AddHandler Application.Idle, AddressOf OnIdleHandler
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not disposedValue Then
+                RemoveHandler Application.Idle, AddressOf OnIdleHandler
+                m_TargetControls = Nothing
+                disposedValue = True
+            End If
         End Sub
 #End Region
 

@@ -82,8 +82,9 @@ Public Class ClassAlarmMark
             If posX < .PlotAreaMarginLeft Then
                 ' The part of the mark left of the margin is hidden by starting the source
                 ' that many pixels further in, plus one to clear the axis line.
-                g.DrawImage(Me.img, New Rectangle(.PlotAreaMarginLeft + 1, posY, imgWidth, imgHeight), _
-                        .PlotAreaMarginLeft - posX + 1, 0, imgWidth, imgHeight, GraphicsUnit.Pixel)
+                width = imgWidth - (.PlotAreaMarginLeft - posX + 1)
+                g.DrawImage(Me.img, New Rectangle(.PlotAreaMarginLeft + 1, posY, width, imgHeight), _
+                        .PlotAreaMarginLeft - posX + 1, 0, width, imgHeight, GraphicsUnit.Pixel)
             ElseIf .PlotAreaMarginLeft + .PlotAreaWidth < posX + imgWidth Then
                 ' 右端にかかっているとき
                 width = .PlotAreaMarginLeft + .PlotAreaWidth - posX

@@ -281,6 +281,7 @@ Public Class ClassAxis
         Dim startLowerLeft As New Point(drawAxisItem.MarginLeft, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height)
         Dim startUpperRight As New Point(drawAxisItem.MarginLeft + drawAxisItem.GraphSize.Width, drawAxisItem.MarginTop)
         Dim myPen As New Pen(drawAxisItem.GridLineColor, drawAxisItem.GridLineThick)
+        Dim axisBrush As New SolidBrush(Me.AxisColor)
         Dim stringfmtRight As New StringFormat()
         Dim stringfmtCenter As New StringFormat()
         stringfmtRight.Alignment = StringAlignment.Far
@@ -306,7 +307,7 @@ Public Class ClassAxis
 
                 If Me.AxisVisible Then
                     'Y軸に書かれている数字
-                    g.DrawString(strData, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(startLowerLeft.X - 58, startLowerLeft.Y - (drawAxisItem.DivisionPixelY * yStep) - 5, 55, 15), stringfmtRight)
+                    g.DrawString(strData, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(startLowerLeft.X - 58, startLowerLeft.Y - (drawAxisItem.DivisionPixelY * yStep) - 5, 55, 15), stringfmtRight)
                 End If
                 ' Tracks the longest label so the rotated title can move clear of the labels.
                 If maxY < strData.Length Then
@@ -322,9 +323,11 @@ Public Class ClassAxis
             g.TranslateTransform(drawAxisItem.MarginLeft - 68 + (40 - 5 * maxY), drawAxisItem.GraphSize.Height + drawAxisItem.MarginTop)
             g.RotateTransform(270)
             'Y軸に書かれている文字
-            g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
+            g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
             g.ResetTransform()
         End If
+        myPen.Dispose()
+        axisBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Round-trips the value through a string with six significant digits, which strips float noise
@@ -342,6 +345,8 @@ Public Class ClassAxis
         Dim startLowerLeft As New Point(drawAxisItem.MarginLeft, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height)
         Dim startUpperRight As New Point(drawAxisItem.MarginLeft + drawAxisItem.GraphSize.Width, drawAxisItem.MarginTop)
         Dim myPen As New Pen(drawAxisItem.GridLineColor, drawAxisItem.GridLineThick)
+        Dim axisPen As New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick)
+        Dim axisBrush As New SolidBrush(Me.AxisColor)
         Dim stringfmtRight As New StringFormat()
         Dim stringfmtCenter As New StringFormat()
         stringfmtRight.Alignment = StringAlignment.Far
@@ -358,14 +363,14 @@ Public Class ClassAxis
 
         g.RotateTransform(270)
         'Y軸に書かれている文字
-        g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
+        g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
         g.ResetTransform()
 
         Dim yStep As Integer = 0 '描画する目盛りの数
         Dim splitYear As Integer = GridFirstLine(drawAxisItem.DivisionIntervalY)   '0目盛りの場所
         Dim nextY As Integer = startLowerLeft.Y '軸の長さ
 
-        g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop))               '垂直の線
+        g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop))               '垂直の線
         Dim drawStepCount As Integer
         While startUpperRight.Y <= nextY
             drawStepCount = drawAxisItem.StandardDivisionCount
@@ -376,23 +381,27 @@ Public Class ClassAxis
             If (yStep Mod (drawStepCount) = splitYear) Then '目盛りの間隔
                 g.TranslateTransform(startLowerLeft.X - zurasu - 20, startLowerLeft.Y - (drawAxisItem.DivisionPixelY * yStep) + 30)
                 g.RotateTransform(270)
-                g.DrawString(SingleAdjust(DrawMinValue + (drawAxisItem.DivisionIntervalY * yStep)).ToString, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, 60, 15), stringfmtCenter)
+                g.DrawString(SingleAdjust(DrawMinValue + (drawAxisItem.DivisionIntervalY * yStep)).ToString, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, 60, 15), stringfmtCenter)
             End If
             ' Resets after every step because each label translates the origin again.
             g.ResetTransform()
-            g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, nextY), New Point(startLowerLeft.X - zurasu - 3, nextY))
+            g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, nextY), New Point(startLowerLeft.X - zurasu - 3, nextY))
             yStep += 1
             nextY -= drawAxisItem.DivisionPixelY
         End While
-        g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop))                     '上
-        g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height))
+        g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop))                     '上
+        g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height))
 
-
+        myPen.Dispose()
+        axisPen.Dispose()
+        axisBrush.Dispose()
     End Sub
     Public Sub Draw_LogicAxis(ByVal g As Graphics, ByVal drawAxisItem As DrawAxisItem)
         Dim startLowerLeft As New Point(drawAxisItem.MarginLeft, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height)
         Dim startUpperRight As New Point(drawAxisItem.MarginLeft + drawAxisItem.GraphSize.Width, drawAxisItem.MarginTop)
         Dim myPen As New Pen(drawAxisItem.GridLineColor, drawAxisItem.GridLineThick)
+        Dim axisPen As New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick)
+        Dim axisBrush As New SolidBrush(Me.AxisColor)
         Dim stringfmtRight As New StringFormat()
         Dim stringfmtCenter As New StringFormat()
         stringfmtRight.Alignment = StringAlignment.Far
@@ -416,12 +425,12 @@ Public Class ClassAxis
                     ' Labels are drawn only when they fall inside the plot area vertically.
                     If y0 <= drawAxisItem.GraphSize.Height + drawAxisItem.MarginTop AndAlso y0 >= drawAxisItem.MarginTop Then
                         '0の表記
-                        g.DrawString("0", drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(startLowerLeft.X - 58, y0, 55, 15), stringfmtRight)
+                        g.DrawString("0", drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(startLowerLeft.X - 58, y0, 55, 15), stringfmtRight)
                     End If
 
                     If y1 <= drawAxisItem.GraphSize.Height + drawAxisItem.MarginTop AndAlso y1 >= drawAxisItem.MarginTop Then
                         '1の表記
-                        g.DrawString("1", drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(startLowerLeft.X - 58, y1, 55, 15), stringfmtRight)
+                        g.DrawString("1", drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(startLowerLeft.X - 58, y1, 55, 15), stringfmtRight)
                     End If
                 End If
             Next
@@ -431,7 +440,7 @@ Public Class ClassAxis
             g.RotateTransform(270)
             If Me.AxisVisible Then
                 'Y軸に書かれている文字
-                g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
+                g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
 
             End If
             g.ResetTransform()
@@ -442,13 +451,13 @@ Public Class ClassAxis
             g.TranslateTransform(drawAxisItem.MarginLeft - zurasu - DRAW_STANDARAD_AXIS_SPACE + 10, drawAxisItem.GraphSize.Height + drawAxisItem.MarginTop)
             g.RotateTransform(270)
             'Y軸に書かれている文字
-            g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
+            g.DrawString(Me.AxisComment, drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, drawAxisItem.GraphSize.Height, 15), stringfmtCenter)
             g.ResetTransform()
 
             Dim stepCount As Integer = 0
             Dim nextY As Integer = startLowerLeft.Y '軸の長さ
 
-            g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop))              '垂直の線
+            g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop))              '垂直の線
 
             For Each data As ClassMeasCHData In GraphData.AllClassDatas
                 If Not Me.CHVisible(data.CHIndex) Then
@@ -463,7 +472,7 @@ Public Class ClassAxis
                     g.TranslateTransform(startLowerLeft.X - zurasu - 20, y0)
                     g.RotateTransform(270)
                     '0の表記
-                    g.DrawString("0", drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, 10, 15))
+                    g.DrawString("0", drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, 10, 15))
                     g.ResetTransform()
                 End If
 
@@ -471,18 +480,21 @@ Public Class ClassAxis
                     g.TranslateTransform(startLowerLeft.X - zurasu - 20, y1)
                     g.RotateTransform(270)
                     '1の表記
-                    g.DrawString("1", drawAxisItem.GridYLabelFont, New SolidBrush(Me.AxisColor), New RectangleF(0, 0, 10, 15))
+                    g.DrawString("1", drawAxisItem.GridYLabelFont, axisBrush, New RectangleF(0, 0, 10, 15))
                     g.ResetTransform()
                 End If
 
-                g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, y0 - 5), New Point(startLowerLeft.X - zurasu - 3, y0 - 5))
-                g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, y1 - 5), New Point(startLowerLeft.X - zurasu - 3, y1 - 5))
+                g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, y0 - 5), New Point(startLowerLeft.X - zurasu - 3, y0 - 5))
+                g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, y1 - 5), New Point(startLowerLeft.X - zurasu - 3, y1 - 5))
             Next
 
-            g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop))                     '上
-            g.DrawLine(New Pen(Me.AxisColor, drawAxisItem.PlotAreaBorderLineThick), New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height))
+            g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop))                     '上
+            g.DrawLine(axisPen, New Point(startLowerLeft.X - zurasu, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height), New Point(startLowerLeft.X - zurasu - 3, drawAxisItem.MarginTop + drawAxisItem.GraphSize.Height))
 
         End If
+        myPen.Dispose()
+        axisPen.Dispose()
+        axisBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the step index, counted from the bottom of the axis, of the first labelled grid
@@ -604,7 +616,7 @@ Public Class ClassAxis
                     Continue For
                 End If
                 ' Bar channels force the minimum to 0 so that bars rise from a zero baseline.
-                If clsGraphBuilder.IsBarGraph(data.CHIndex) Then
+                If clsGraphBuilder.IsBarGraph(data.CHIndex) AndAlso tmpMin > 0 Then
                     tmpMin = 0
                 End If
                 If tmpMin > clsCalcData.Min Then
@@ -747,12 +759,15 @@ Public Class ClassAxis
 
         bfg.DrawImage(bmp, New Rectangle(tmpChangeValue - mvStartPoint, 0, bmp.Width - tmpChangeValue, bmp.Height), mvStartPoint, 0, bmp.Width - tmpChangeValue, bmp.Height, GraphicsUnit.Pixel)
 
+        bfg.Dispose()
         bfg = Graphics.FromImage(bmp)
         bfg.Clear(Color.Transparent)
         bfg.DrawImage(bmpMv, 0, 0)
+        bmpMv.Dispose()
         '移動元ビットマップと移動先ビットマップ
 
         If DrawStart > AllMaxTime Then
+            bfg.Dispose()
             Exit Sub
         End If
         Dim dgi As New DrawGraphItem()
@@ -785,6 +800,7 @@ Public Class ClassAxis
             ' the right edge.
             Dim targetStartTime As Integer = IIf(mvStartPoint <> 0, bmp.Width - tmpChangeValue, 0)
             bfg.DrawImage(bmpAdd, New Rectangle(targetStartTime, 0, tmpChangeValue, bmp.Height), targetStartTime, 0, tmpChangeValue, bmp.Height, GraphicsUnit.Pixel)
+            bmpAdd.Dispose()
         End If
         bfg.Dispose()
     End Sub

@@ -51,6 +51,10 @@ Public Class ClassDrawLogicGraph
 
         For i = plotStart To plotEnd
             If Single.IsNaN(data.CHMeasData(i).Value) Then
+                If i = plotEnd AndAlso Not strtPlot Then
+                    sameYList.Add(New Point(lastPosX, lastPosY))
+                    datePosList.Add(sameYList)
+                End If
                 Continue For
             End If
 

@@ -116,6 +116,15 @@ Public Class ClassDrawWaveGraph
             End If
         Next
 
+        ' A run whose last column is still open, for example after a trailing NaN or a single
+        ' valid sample, is closed and stored here.
+        If Not FirstFlag AndAlso (ret.Count = 0 OrElse ret(ret.Count - 1).valPoint IsNot DrawPoint.valPoint) Then
+            DrawPoint.valPoint.Add(New Point(X, YMin))
+            DrawPoint.valPoint.Add(New Point(X, YMax))
+            DrawPoint.DotPoint.Add(New RectangleF(X - dotSizePoint.Width * 0.5F, YMax - dotSizePoint.Height * 0.5F, dotSizePoint.Width, dotSizePoint.Height))
+            ret.Add(DrawPoint)
+        End If
+
         Return ret
     End Function
 
@@ -147,6 +156,9 @@ Public Class ClassDrawWaveGraph
         drawpoints = Set_DrawPoints(bmp.Size, data, drawGraphItem)
 
         If drawpoints.Count = 0 Then
+            pen.Dispose()
+            brush.Dispose()
+            g.Dispose()
             Exit Sub
         End If
 
@@ -162,6 +174,9 @@ Public Class ClassDrawWaveGraph
         If drawGraphItem.DivisionIntervalX > New TimeSpan(data.Interval * drawGraphItem.BaseTime) Then
             ' Markers are skipped when one X division spans more than one sample interval,
             ' which is Interval times BaseTime read as ticks.
+            pen.Dispose()
+            brush.Dispose()
+            g.Dispose()
             Exit Sub
         Else
             If dotSizePoint.Width <= 0 OrElse dotSizePoint.Height <= 0 Then

@@ -105,6 +105,7 @@ Public Class ControlCHSettingTab
     Public Sub Bind(ByVal _builder As Graph.AwGraphBuilder, ByVal _graph As Data.ClassGraphData)
         ' If either argument is Nothing, the previous binding is left unchanged.
         If _builder Is Nothing = True OrElse _graph Is Nothing = True Then Exit Sub
+        If _graphData Is Nothing = False Then RemoveHandler _graphData.UpdateData, AddressOf Event_GraphSetting_Update
         _graphBuilder = _builder
         _graphData = _graph
         AddHandler _graphData.UpdateData, AddressOf Event_GraphSetting_Update
@@ -447,6 +448,7 @@ Public Class ControlCHSettingTab
                     dialog.Dispose()
                 Catch ex As Exception
                     null_exp = ex
+                    MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
         End Select
     End Sub

@@ -32,7 +32,7 @@ Public Class ControlColorSelect
 
     Private Sub ControlColorSelect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
         Try
-            Dim cd As New ColorDialog
+            Using cd As New ColorDialog
             Dim cols() As Integer = New Integer() {ColorTranslator.ToWin32(BackColor)}
 
             With cd
@@ -49,8 +49,9 @@ Public Class ControlColorSelect
                     RaiseEvent ChengeColor(cd.Color)
                 End If
             End If
+            End Using
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

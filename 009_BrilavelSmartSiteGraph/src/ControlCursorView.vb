@@ -229,12 +229,12 @@ Partial Public Class ControlCursorView
             Return
         End If
 
-        Me.clsGraphBuilder = graphBuilder
-        Me._clsGraphData = clsGraphData
-
-        ' Removing the handler from the object just assigned keeps a second Bind with the same
+        ' Removing the handler from the previously bound object keeps a second Bind with the same
         ' data from adding it twice.
         Call Me.Remove_Event()
+
+        Me.clsGraphBuilder = graphBuilder
+        Me._clsGraphData = clsGraphData
 
         AddHandler Me._clsGraphData.UpDateCursorValue, AddressOf UpdateCursorValue
 
@@ -660,7 +660,7 @@ Partial Public Class ControlCursorView
     Private Sub CursorDataView_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CursorDataView.CellClick
 
         ' Header clicks (row -1) and rows without a channel are ignored.
-        If e.RowIndex < 0 OrElse e.RowIndex > Me._clsGraphData.ChNum - 1 Then
+        If Me._clsGraphData Is Nothing OrElse e.RowIndex < 0 OrElse e.RowIndex > Me._clsGraphData.ChNum - 1 Then
             Exit Sub
         End If
 
@@ -691,7 +691,7 @@ Partial Public Class ControlCursorView
                 End If
                 myDialog.Dispose()
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
     End Sub
@@ -839,6 +839,8 @@ Partial Public Class ControlCursorView
         ' second CH column in portrait.
         p = Me.printCHInfoTable1(conf, p)
         p = Me.printCHInfoTable2(conf, p)
+        conf._font.Dispose()
+        conf._pen.Dispose()
 
         ' Y below the last table row, where the caller can continue printing.
         Return p.Y
@@ -876,6 +878,7 @@ Partial Public Class ControlCursorView
             Dim _brush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(Color.Black)
             ' The two-line header gets its caption on the lower line.
             conf.g.DrawString(ModuleAwGraphBuilder.CHNumString, conf._font, _brush, x0, y0 + conf.takasa1)
+            _brush.Dispose()
             y0 += conf.takasa0
             Call Me.printTable(conf, New System.Drawing.Point(x0, y0), 1, haba, conf.ch_count, conf.takasa1)
             For i = 0 To conf.ch_count - 1
@@ -900,6 +903,7 @@ Partial Public Class ControlCursorView
         conf.g.DrawString(HeadItemString()(ListViewItems.CH), conf._font, _brush, x, y) : x += haba(0)
         conf.g.DrawString(HeadItemString()(ListViewItems.COMMENT1), conf._font, _brush, x, y) : x += haba(1)
         conf.g.DrawString(HeadItemString()(ListViewItems.COMMENT2), conf._font, _brush, x, y)
+        _brush.Dispose()
     End Sub
 
     Private Sub printHeader1_String(ByVal conf As sttuct_PrintConfig, ByVal p As System.Drawing.Point, _
@@ -919,6 +923,7 @@ Partial Public Class ControlCursorView
         Dim _brush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(Color.Black)
         x0 = p.X + (haba(0) + haba(1) + haba(2)) \ 2
         conf.g.DrawString(str_header, conf._font, _brush, x0, y0)
+        _brush.Dispose()
         ' Captions go one row below the group title.
         Call Me.printTableCell(conf, New System.Drawing.Point(p.X, p.Y + conf.takasa1), str_footer.Length, haba, str_footer, 0)
     End Sub
@@ -980,6 +985,7 @@ Partial Public Class ControlCursorView
             conf.g.DrawString(cell_str(i + start_index), conf._font, _brush, x0, y0)
             x0 += haba(i)
         Next i
+        _brush.Dispose()
     End Sub
 
     ''' <summary>

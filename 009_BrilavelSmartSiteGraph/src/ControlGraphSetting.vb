@@ -142,7 +142,11 @@ Partial Public Class ControlGraphSetting
 
         ' Builder stays Nothing until LoadSetting, so the handler may never have been added.
         If Builder IsNot Nothing Then
+            RemoveHandler Builder.Update_Division, AddressOf Update_Division
             RemoveHandler Builder.ActiveAxisChange, AddressOf ActiveAxisChange
+        End If
+        If Graph IsNot Nothing Then
+            RemoveHandler Graph.UpdateData, AddressOf Update_GraphSetting
         End If
 
         If Module9768Option.IsOptionBravirexMultiTestEnabled() Then

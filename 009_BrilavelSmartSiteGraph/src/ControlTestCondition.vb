@@ -41,6 +41,9 @@ Public Class ControlTestCondition
     ''' <remarks>
     ''' </remarks>
     Public Sub LoadSettings(ByVal b As AwGraphBuilder, ByVal g As ClassGraphData, ByVal gs As ControlGraphSetting)
+        If Graph IsNot Nothing Then
+            RemoveHandler Graph.UpdateData, AddressOf UpdateData
+        End If
         Builder = b
         GraphSetting = gs
         Graph = g

@@ -115,11 +115,11 @@ Public Class FormEditComment
                 End If
                 Continue Do
             End If
-            ' Round-trip through Shift_JIS, where an unencodable element comes back as "?". A
+            ' Round-trip through Shift_JIS, where an unencodable element comes back containing "?". A
             ' literal ? was already rejected above, so only a replacement can match here.
             Dim bytes As Byte() = SJIS_Encording.GetBytes(s)
             Dim s2 As String = SJIS_Encording.GetString(bytes)
-            If s2.Equals("?") Then
+            If s2.Contains("?") Then
                 If strNotSJISString.IndexOf(s) < 0 Then
                     strNotSJISString &= "「" & s & "」"
                 End If

@@ -79,6 +79,7 @@ Public Class FormMeasItemSelect
 
         '------------------------------------------------------------
         ' 記録モード時は【オプション】【補助】コンボボックスはすべて削除
+        If RecMode Then
         Me.DeleteComboAttributeItem(RecMemberAttribute.Option)
         Me.DeleteComboAttributeItem(RecMemberAttribute.Reference)
         ' Calculation items are removed from both the combo and the menu, along with Option and
@@ -87,6 +88,7 @@ Public Class FormMeasItemSelect
         Me.MenuItemSelectVisible(RecMemberAttribute.Option, False)
         Me.MenuItemSelectVisible(RecMemberAttribute.Reference, False)
         Me.MenuItemSelectVisible(RecMemberAttribute.Calculation, False)
+        End If
         '------------------------------------------------------------
 
     End Sub

@@ -275,7 +275,7 @@ Public Class FormMailSendSetting
         Next
         With SettingCommon
             .SmtpServer = Me.TextSMTPServer.Text
-            .MailMsgFrom = Me.TextMailMsgFrom.Text
+            .MailMsgFrom = Trim(Me.TextMailMsgFrom.Text)
             ' The value is a whole number from 0 to 65535, so CInt cannot overflow.
             .SmtpPortNo = CInt(Me.NumPortNo.Value)
             ' Clearing the credentials when authentication is off keeps the reload rule in

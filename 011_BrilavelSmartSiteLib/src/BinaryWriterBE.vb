@@ -76,10 +76,9 @@ Public Class BinaryWriterBE
         MyBase.Write(Conv4ByteEndianMC(value))
     End Sub
     ''' <summary>
-    ''' Reverses the whole buffer, not each element, so a buffer holding several values comes out
-    ''' with their order reversed too.
+    ''' Writes the buffer as is, in its original byte order.
     ''' </summary>
     Public Overloads Overrides Sub Write(ByVal buffer As Byte())
-        MyBase.Write(ConvEndian(buffer))
+        MyBase.Write(buffer)
     End Sub
 End Class

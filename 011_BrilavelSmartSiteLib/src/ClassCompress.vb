@@ -103,6 +103,7 @@ Public Class ClassCompress
             'OK
         Else
             _CompressErrMessage = CommonResources.Res_ClassCompress.Res_Messages70
+            Return False
         End If
         If BaseDir.Equals(String.Empty) Then
             ' For example "D:\Data\Y2007_11\a.csv" gives "D:\Data\Y2007_11.lzh", a sibling of the
@@ -140,6 +141,7 @@ Public Class ClassCompress
             'OK
         Else
             _CompressErrMessage = CommonResources.Res_ClassCompress.Res_Messages72
+            Return False
         End If
         ' For example "D:\Data\Run1\" gives "D:\Data\Run1.lzh". Only one trailing separator is
         ' removed.

@@ -205,7 +205,7 @@ Public Class ClassDataGridViewPlus
 				If Not column.Visible Then Continue For
 				If Not TopCol Then SB.Append(",")
 
-				SB.Append(column.HeaderText)
+				SB.Append(CsvField(column.HeaderText))
 
 				TopCol = False
 			Next
@@ -220,7 +220,7 @@ Public Class ClassDataGridViewPlus
 				If Not TopCol Then SB.Append(",")
 
 				' A Nothing value appends nothing, which leaves an empty field.
-				SB.Append(cell.Value)
+				SB.Append(CsvField(cell.Value))
 
 				TopCol = False
 			Next
@@ -244,6 +244,19 @@ Public Class ClassDataGridViewPlus
 
 		Return True
 
+	End Function
+
+	''' <summary>
+	''' CSVの1フィールド分の文字列を返す（区切り文字・引用符・改行を含む場合は引用符で囲む）
+	''' </summary>
+	Private Shared Function CsvField(ByVal Value As Object) As String
+		If Value Is Nothing Then Return ""
+		Dim S As String = Value.ToString
+		If S Is Nothing Then Return ""
+		If S.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+			Return """" & S.Replace("""", """""") & """"
+		End If
+		Return S
 	End Function
 
 	Public Delegate Sub DelegateDragDropFunc(ByVal DroppedCell As DataGridViewCell, ByVal DroppedObject As Object)

@@ -56,6 +56,7 @@ Public Class ClassConstTimer
 
             If ConstMode = CONST_MODE_OFF Then
                 Timer1s.Change(-1, -1)
+                _NextDate = DateTime.MinValue
             Else
                 Counter = GetNextInterval()
                 ' The timer ticks every 1000 ms, so Counter and every interval are counted in
@@ -234,6 +235,7 @@ Public Class ClassConstTimer2
 
             If ConstMode = EnumMode.Off Then
                 Timer1s.Change(-1, -1)
+                _NextDate = DateTime.MinValue
             Else
                 Counter = GetNextInterval()
                 Timer1s.Change(1000, 1000)

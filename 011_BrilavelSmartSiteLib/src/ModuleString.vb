@@ -72,11 +72,11 @@ Public Module ModuleString
                     Exit For
                 End If
             Next
-            Return True
+            If i = FileName.Length Then Return True
         End If
 
-        ' The message box appears only for an empty name or a leading dot, and both of those paths
-        ' return False.
+        ' The message box appears for an empty name, a leading dot or an invalid character, and
+        ' each of those paths returns False.
         If fMsg Then ModuleSystem.AppMsgBox(MsgStr, MsgBoxStyle.Exclamation)
         Return False
     End Function
@@ -467,6 +467,7 @@ ISVALIDERROR:
         Dim v() As String                   'Ipアドレス要素(配列)
         Dim s As String                     '要素一つ
         Dim i As Integer
+        Dim iv As Integer
         '.区切りに分解
         v = Split(IpAdr, ".")
         If (v.GetLength(0) <> 4) Then
@@ -488,8 +489,8 @@ ISVALIDERROR:
         For i = 0 To v.GetUpperBound(0)
             s = v(i)
             ' Only ASCII digits pass, so signs and spaces fail. A digit string beyond the Integer
-            ' range makes CInt throw.
-            If (Not IsDigit(s)) OrElse (CInt(s) > 255) Then
+            ' range fails.
+            If (Not IsDigit(s)) OrElse (Not Integer.TryParse(s, iv)) OrElse (iv > 255) Then
                 CheckIpAddress = False
                 Exit Function
             End If

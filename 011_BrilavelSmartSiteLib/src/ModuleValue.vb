@@ -231,7 +231,7 @@ Public Module ModuleValue
         Dim optionNumber As Integer = dgtNum
         If Not dgtNum < 0 Then
             If optionNumber > OptionStr.GetUpperBound(0) Then optionNumber = OptionStr.GetUpperBound(0)
-            res = Math.Round(res, dgtNum, MidpointRounding.AwayFromZero)
+            res = Math.Round(res, optionNumber, MidpointRounding.AwayFromZero)
         End If
         Return res
     End Function

@@ -29,10 +29,10 @@ Public Class StreamReaderEx
     '   続きを読む
     '========================================================================================
     Public Overrides Function ReadLine() As String
-        ' The count rises before the read, so a call at end of stream, which returns Nothing, is
-        ' counted too.
-        _LineCount += 1
+        ' The count rises after the read, and only when a line is returned, so a call at end of
+        ' stream, which returns Nothing, is not counted.
         ReadLine = MyBase.ReadLine()
+        If ReadLine IsNot Nothing Then _LineCount += 1
     End Function
 
 End Class

@@ -79,6 +79,7 @@ Public Class FormBaseList
     Private Sub SetDispRecMember(ByVal l As List(Of ClassRecMember))
         Dim i As Integer
         Dim j As Integer
+        Dim k As Integer = 0
 
         ' A null DispList leaves all rows unchecked and in their original order.
         If l Is Nothing Then Exit Sub
@@ -87,10 +88,9 @@ Public Class FormBaseList
             With Me.DataGridView1
                 For j = 0 To .Rows.Count - 1
                     ' Rows are matched by MemberIDValue, not by object, so DispList may hold
-                    ' other instances than AllMember. A found row moves to index i, the
-                    ' entry's position in DispList, not to the count of matches so far. When
-                    ' an entry has no row, the next match still goes to its own index, and an
-                    ' unmoved row stays in between.
+                    ' other instances than AllMember. A found row moves to index k, the
+                    ' count of matches so far. When an entry has no row, the next match takes
+                    ' the following index, so the placed rows stay contiguous and in order.
                     If CType(.Rows(j).Tag, ClassRecMember).MemberIDValue = l(i).MemberIDValue Then
                         'チェックを入れる
                         .Item(Me.ColumnCheck.Index, j).Value = True
@@ -101,7 +101,8 @@ Public Class FormBaseList
                         ' A row that still belongs to the grid cannot be inserted, so it is
                         ' removed first.
                         .Rows.Remove(r)
-                        .Rows.Insert(i, r)
+                        .Rows.Insert(k, r)
+                        k = k + 1
 
                         Exit For
                     End If

@@ -60,7 +60,7 @@ Class ClassControlSSSWv
 		' Each id is padded to two digits: c_id 3 and m_id 12 with name M give "/MEM M /ID 0312".
 		' An id of 100 or more adds a digit.
 		str += " /ID " & c_id.ToString("00") & m_id.ToString("00")
-		Call OpenApp(str, fWait)
+		Return OpenApp(str, fWait)
 	End Function
 
 	Friend Function ExecSSWv(ByVal file_name As String, ByVal fWait As Boolean) As Boolean
@@ -72,7 +72,7 @@ Class ClassControlSSSWv
 		fUseFileMap = False
 		' Quoted so a path with spaces reaches the viewer as one argument.
 		str = """" & file_name & """"
-		Call OpenApp(str, fWait)
+		Return OpenApp(str, fWait)
 	End Function
 
 	Friend Function ExecSSWv(ByVal FileName() As String, ByVal fWait As Boolean) As Boolean
@@ -105,9 +105,9 @@ Class ClassControlSSSWv
 
 		fUseFileMap = False
 		If FileName.Length = 1 Then
-			Call OpenApp("""" & str & """", fWait)
+			Return OpenApp("""" & str & """", fWait)
 		Else
-			Call OpenApp("/MERGE " & """" & str & """", fWait)
+			Return OpenApp("/MERGE " & """" & str & """", fWait)
 		End If
 
 	End Function

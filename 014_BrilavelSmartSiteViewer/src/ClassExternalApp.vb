@@ -79,8 +79,8 @@ Public Class ClassExternalApp
 		End If
 
 		' CloseMainWindow returns False when there is no main window to ask; the process is then
-		' killed.
-		If Not hProcess.CloseMainWindow Then
+		' killed, as is one that has not shut down itself within five seconds of the request.
+		If Not hProcess.CloseMainWindow OrElse Not hProcess.WaitForExit(5000) Then
 			hProcess.Kill()
 		End If
 

@@ -32,20 +32,19 @@ Public Class ClassSSVSetting
     Public AutoReLoadSetting As ClassAutoReLoadSetting
 
     ''' <summary>
-    ''' hrpname must not be Nothing. The match below is case-sensitive.
+    ''' hrpname must not be Nothing. The match below ignores letter case.
     ''' </summary>
     Public Sub HrpNameList_Add(ByVal hrpname As String)
         If HrpNameList Is Nothing Then
             HrpNameList = New List(Of String)
         End If
-        hrpname.ToUpper()
 
         '存在する場合は上書き
         Dim idx As Integer
         Dim bFind As Boolean = False
         ' On a match the loop exits with idx still at that entry.
         For idx = 0 To HrpNameList.Count - 1 Step 1
-            If HrpNameList(idx).Equals(hrpname) Then
+            If HrpNameList(idx).Equals(hrpname, StringComparison.OrdinalIgnoreCase) Then
                 bFind = True
                 Exit For
             End If

@@ -822,7 +822,7 @@ Public Class ClassView
             If Not ReadMikataVB6(svs, aryFiles(i), FullFileName) Then Continue For
 
             Dim ViewName As String = Path.GetFileNameWithoutExtension(aryFiles(i))
-            SaveViewVB6(GetViewFileName(ViewName), svs)
+            If Not SaveViewVB6(GetViewFileName(ViewName), svs) Then Continue For
 
             'ファイルの移動
             Call MoveFiles(SettingPath, strOld, aryFiles(i))
@@ -948,6 +948,7 @@ Public Class ClassView
             stHRP = hrpinfo
             FileClose(intFile)
         Catch ex As Exception
+            FileClose(intFile)
             Return False
         End Try
 
@@ -979,6 +980,7 @@ Public Class ClassView
             stUser = Useritem
             FileClose(intFile)
         Catch ex As Exception
+            FileClose(intFile)
             Return False
         End Try
 
@@ -1027,6 +1029,7 @@ Public Class ClassView
             stGraph = Graph
             FileClose(intFile)
         Catch ex As Exception
+            FileClose(intFile)
             Return False
         End Try
 

@@ -27,6 +27,7 @@ Public Class ControlDateAndMember
         End Get
         Set(ByVal value As Boolean)
             PanelMember2.Visible = value
+            _visibleMember2 = value
             ' Hidden panels leave no gap because the panels below are moved up.
             SetPanelTop()
         End Set
@@ -43,9 +44,13 @@ Public Class ControlDateAndMember
         End Get
         Set(ByVal value As Boolean)
             PanelAB.Visible = value
+            _visibleAB = value
             SetPanelTop()
         End Set
     End Property
+
+    Private _visibleMember2 As Boolean
+    Private _visibleAB As Boolean
 
     ''' <summary>
     ''' PanelAB,Member2を使っているかで位置設定
@@ -56,12 +61,12 @@ Public Class ControlDateAndMember
         ' hidden and AB shown, PanelAB goes to 36 and PanelSpan to 72.
         Dim y As Integer = 36
 
-        If PanelMember2.Visible Then
+        If _visibleMember2 Then
             PanelMember2.Top = y
             y += 36
         End If
 
-        If PanelAB.Visible Then
+        If _visibleAB Then
             PanelAB.Top = y
             y += 36
         End If
@@ -133,6 +138,8 @@ Public Class ControlDateAndMember
 
         ' この呼び出しはデザイナーで必要です。
         InitializeComponent()
+        _visibleMember2 = PanelMember2.Visible
+        _visibleAB = PanelAB.Visible
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         InitResources()

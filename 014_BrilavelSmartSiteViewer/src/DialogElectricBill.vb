@@ -113,7 +113,7 @@ Public Class DialogElectricBill
 #Region "Calc"
 
     Private Sub ButtonCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCalc.Click
-        Dim Bill As Integer
+        Dim Bill As Double
         Dim kWh As Single
         Dim d1, d2 As DateTime
 
@@ -125,11 +125,11 @@ Public Class DialogElectricBill
         '入力された値をセット
         Dim Volt As Single
         Dim Pf As Single
-        Dim Rate As Integer
+        Dim Rate As Double
 
         Volt = CType(Trim(TextVolt.Text), Single)
         Pf = CType(Trim(TextPf.Text), Single)
-        Rate = CType(Trim(TextRate.Text), Integer)
+        Rate = CType(Trim(TextRate.Text), Double)
 
         With ControlDateAndMember1
             .GetSelectedDateSpan(d1, d2)
@@ -147,11 +147,11 @@ Public Class DialogElectricBill
 
         '値をテキストボックスに表示
         TextkWh.Text = kWh.ToString("0.0")
-        TextBill.Text = Bill.ToString
+        TextBill.Text = Bill.ToString("0")
 
     End Sub
 
-    Private Shared Sub CalcBill(ByRef kWh As Single, ByRef Bill As Integer, ByVal Reader As IDataReader, ByVal Member As ClassRecMember, ByVal Rate As Integer, ByVal Volt As Single, _
+    Private Shared Sub CalcBill(ByRef kWh As Single, ByRef Bill As Double, ByVal Reader As IDataReader, ByVal Member As ClassRecMember, ByVal Rate As Double, ByVal Volt As Single, _
         ByVal Pf As Single, ByVal d1 As Date, ByVal d2 As Date)
         '電気料金の計算
 
@@ -192,8 +192,8 @@ Public Class DialogElectricBill
         Else
             kWh = 0
         End If
-        ' Converting to Integer rounds, so 0.4 kWh at 23 gives 9.2, shown as 9.
-        Bill = CType(kWh * Rate, Integer)
+        ' Rounded to a whole amount, so 0.4 kWh at 23 gives 9.2, shown as 9.
+        Bill = Math.Round(kWh * Rate)
 
         Reader.ReadForDisplay = fLastFilter
 

@@ -102,7 +102,7 @@ Public Class DialogOperatingRatio
             Else
                 ' "/" divides as Double, so 900 of 3600 gives 25.0 rather than a truncated
                 ' integer.
-                TextRatio.Text = (100 * OnTime / TotalTime).ToString("0.0")
+                TextRatio.Text = (100.0 * OnTime / TotalTime).ToString("0.0")
             End If
         End With
     End Sub

@@ -85,7 +85,7 @@ Public Class DialogOverCorrect
         ' The handler is attached here so the unit labels follow later selections; the next line
         ' shows the unit for the initial selection.
         AddHandler Me.ControlDateAndMember1.SelectedMemberChanged, AddressOf MemberChanged
-        Me.DispMemberUnit(Me.ControlDateAndMember1.Member1)
+        If Me.Reader IsNot Nothing Then Me.DispMemberUnit(Me.ControlDateAndMember1.Member1)
     End Sub
 
     Private Sub MemberChanged(ByVal sender As ControlDateAndMember, ByVal m As ClassRecMember)

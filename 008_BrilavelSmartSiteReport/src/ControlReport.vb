@@ -245,6 +245,7 @@ lblErrReturn:
         If d.ShowDialog() = Windows.Forms.DialogResult.OK Then
             SetTempleteFile(box, d.FileName)
         End If
+        d.Dispose()
     End Sub
 
     Private Sub SetTempleteFile(Text As TextBox, XltFile As String)

@@ -100,7 +100,7 @@ Handles RadioDispSpan.CheckedChanged, RadioCustomSpan.CheckedChanged
 
 
     Private Sub ButtonRef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRef.Click
-        Dim Fdlg As New SaveFileDialog()
+        Using Fdlg As New SaveFileDialog()
         With Fdlg
             .Filter = Res_CommonLR5000.Res_Filter
             .Title = Res_CommonLR5000.Res_Title
@@ -112,6 +112,7 @@ Handles RadioDispSpan.CheckedChanged, RadioCustomSpan.CheckedChanged
             ' パステキストのセット
             Me.TextFileName.Text = Fdlg.FileName
         End If
+        End Using
     End Sub
 
     Private Sub ButtonClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonClose.Click
@@ -183,6 +184,11 @@ Handles RadioDispSpan.CheckedChanged, RadioCustomSpan.CheckedChanged
                 MsgBox(Res_CommonLR5000.Res_OK)
             End If
         Else
+            Try
+                ' 空のディレクトリのみ削除
+                IO.Directory.Delete(SaveDir)
+            Catch ex As Exception
+            End Try
             MsgBox(Res_CommonLR5000.Res_NG, MsgBoxStyle.Exclamation)
         End If
         Return

@@ -81,7 +81,7 @@ Public Class FormReportTemplete
     Private Sub ButtonD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
             ButtonD.Click, ButtonM.Click
 
-        Dim dlg As New SaveFileDialog
+        Using dlg As New SaveFileDialog
 
         With dlg
             .Filter = My.Resources.Res_FormReportTemplete.Res_Template
@@ -98,6 +98,7 @@ Public Class FormReportTemplete
         Else
             SetTempleteFile(TextM, dlg.FileName)
         End If
+        End Using
 
     End Sub
 

@@ -227,6 +227,7 @@ Public Class DialogViewSetting
         ' Only a new name changes the set of views, so an overwrite leaves the local lists as they
         ' are.
         If Me.RadioButton1.Checked Then Call UpdateViewListEvent()
+        Call CheckDeleteButtonState()
 
 
     End Sub
@@ -244,6 +245,7 @@ Public Class DialogViewSetting
         ' Reloading the lists leaves ComboBox1 with no selection, so the Delete button state is
         ' recomputed.
         Call CheckDeleteButtonState()
+        Call CheckSaveButtonState()
     End Sub
 
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged

@@ -85,7 +85,7 @@ Partial Friend Class FormMain
         ' Sizes the window to the working area of the screen the form is on.
         Me.Height = Screen.GetWorkingArea(Me).Height
         Me.Width = Screen.GetWorkingArea(Me).Width
-        Me.Location = New Point(0, 0)
+        Me.Location = Screen.GetWorkingArea(Me).Location
     End Sub
 
     Private Sub FormMain_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown

@@ -38,15 +38,17 @@ Partial Friend Class FormReading
         'イベントを登録する
         AddHandler Reader.EventReading, AddressOf Reader_EventReading
 
-        Reader.ReadData(MemberList, StartDate, StopDate)
+        Try
+            Reader.ReadData(MemberList, StartDate, StopDate)
+        Finally
+            '登録を解除する
+            RemoveHandler Reader.EventReading, AddressOf Reader_EventReading
 
-        '登録を解除する
-        RemoveHandler Reader.EventReading, AddressOf Reader_EventReading
+            Reader = Nothing
+            MemberList = Nothing
 
-        Reader = Nothing
-        MemberList = Nothing
-
-        Me.Close()
+            Me.Close()
+        End Try
 
     End Sub
 

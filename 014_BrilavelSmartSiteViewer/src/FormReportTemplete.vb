@@ -206,7 +206,7 @@ Public Class FormReportTemplete
 
         ' Interval is 1 only for the last entry (index 14, one second), and that interval requires
         ' the daily file to have the Excel 2007 extension.
-        If (Interval = 1) AndAlso Not ClassExcelCheck.IsFileExtentionExcel2007(FileNameD) Then
+        If (Interval = 1) AndAlso CheckD.Checked AndAlso Not ClassExcelCheck.IsFileExtentionExcel2007(FileNameD) Then
             MsgBox(My.Resources.Res_FormReportTemplete.Res_Message1 & vbCrLf & _
                    My.Resources.Res_FormReportTemplete.Res_Message2, MsgBoxStyle.Exclamation)
             Exit Sub

@@ -83,7 +83,7 @@ Friend Class FormGraph
     ''' </summary>
     Private Sub FormGraph_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'イベント解除 2011.05.13
-        RemoveHandler _graphData.UpdateData, AddressOf Event_UpdateData
+        If Not _graphData Is Nothing Then RemoveHandler _graphData.UpdateData, AddressOf Event_UpdateData
         RemoveHandler Me.ControlCursorView1.Event_CHColorChanged, AddressOf Event_CHColorChanged
         RemoveHandler Me.ControlCHSettingTab1.Event_CHColorChanged, AddressOf Event_CHColorChanged
         RemoveHandler Me.ControlCHSettingTab1.Event_CHVisibleChanged, AddressOf Event_CHVisibleChanged

@@ -44,7 +44,7 @@ Public Class FormTable
     End Sub
 
     Private Sub FormTable_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        RemoveHandler Me.graphData.UpdateData, AddressOf Me.Event_UpdateData
+        If Not Me.graphData Is Nothing Then RemoveHandler Me.graphData.UpdateData, AddressOf Me.Event_UpdateData
         If Not Me.dataGridView1 Is Nothing Then
             RemoveHandler Me.dataGridView1.Event_DataCellDoubleClick, AddressOf DataCellDubleClick
             Me.Controls.Remove(Me.dataGridView1)

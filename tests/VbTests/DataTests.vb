@@ -269,4 +269,12 @@ Public Class DataTests
         Assert.Equal(TimeSpan.FromMinutes(50), ClassHrpFileEx.CalcExecSpan(#1/1/2024 11:00:00 AM#, Schedule, False))
     End Sub
 
+    ''' <summary>Alarms at one time on one channel, a high alarm (kind 2) and a rapid-rise one (kind 17), order alike whichever is compared first.</summary>
+    <Fact>
+    Public Sub AlarmsOfKindsEitherSideOf15OrderAlikeBothWays()
+        Dim High As New ClassAlarmData(New ClassAlarmDataItem With {.AlarmDate = Day1, .ChNo = 1, .AlarmKind = CInt(Module2300Alarm.Enum2300Alarm.HiOccur)})
+        Dim Rapid As New ClassAlarmData(New ClassAlarmDataItem With {.AlarmDate = Day1, .ChNo = 1, .AlarmKind = CInt(Module2300Alarm.Enum2300Alarm.HiRapidOccur)})
+        Assert.Equal(-Math.Sign(High.CompareTo(Rapid)), Math.Sign(Rapid.CompareTo(High)))
+    End Sub
+
 End Class

@@ -36,4 +36,24 @@ Public Class TableTests
         Assert.EndsWith(",05:00:00,105,2.5", rows(5))
     End Sub
 
+    ''' <summary>
+    ''' A grid saved to CSV: the row header is its row's first field, a value holding a comma stays one
+    ''' field, and a row header with no value makes the save throw instead of leaving a cut-off file.
+    ''' </summary>
+    <Fact>
+    Public Sub GridCsvKeepsEachValueInItsColumn()
+        Dim csv As String = Path.Combine(Hrp2Record.NewFolder(), "grid.csv")
+        Using grid As New DataGridView With {.AllowUserToAddRows = False}
+            grid.Columns.Add("A", "A")
+            grid.Columns.Add("B", "B")
+            grid.Rows.Add("1,5", "x")
+            grid.Rows(0).HeaderCell.Value = "R1"
+            ClassDataTable.SaveCsvFile(grid, csv)
+            Assert.Equal({",A,B", "R1,""1,5"",x"}, File.ReadAllLines(csv))
+
+            grid.Rows.Add("2", "y")
+            Assert.Throws(Of NullReferenceException)(Sub() ClassDataTable.SaveCsvFile(grid, csv))
+        End Using
+    End Sub
+
 End Class

@@ -107,6 +107,26 @@ Public Class DataTests
     End Sub
 
     <Fact>
+    Public Sub SaveAsHrp2KeepsACommaInTheModuleCommentAndLeavesAnUnreadableProjectAlone()
+        Dim Folder As String = NewFolder()
+        Dim Hrp2 As String = WriteHrp2(Folder)
+        WriteText(Hrp2, "BRILAVEL Record Project File2,1,1", "000000001,1,0,2,""Mod,A"",1,2024-01-01 00:00:00")
+        Dim Source As List(Of ClassRecMember) = OpenAndRead(Hrp2, Day1)
+        Dim Saved As String = Path.Combine(Folder, "part.hrp2")
+        Assert.True(ClassDataReaderHrp2.SaveAsHrp2(Saved, New List(Of ClassRecMember) From {Source(1)}, Day1, Day1))
+        Dim Members As List(Of ClassRecMember) = OpenAndRead(Saved, Day1)
+        Assert.Equal(1, Members.Count)
+        Assert.Equal("Mod,A", Members(0).ModelComment)
+
+        ' A project whose module line does not parse is not overwritten with the new module alone.
+        Dim Broken As String = Path.Combine(Folder, "broken.hrp2")
+        WriteText(Broken, "BRILAVEL Record Project File2,1,1", "000000002,1,0,x,ModB,1,2024-01-01 00:00:00")
+        Dim Before As String = File.ReadAllText(Broken)
+        Assert.False(ClassDataReaderHrp2.SaveAsHrp2(Broken, New List(Of ClassRecMember) From {Source(0)}, Day1, Day1))
+        Assert.Equal(Before, File.ReadAllText(Broken))
+    End Sub
+
+    <Fact>
     Public Sub CalcMembersAreAppendedToTheHrp2AndReadBack()
         Dim Hrp2 As String = WriteHrp2(NewFolder())
         Dim Reader As ClassDataReaderHrp2 = CType(ModuleDataReader.CreateDataReader(Hrp2), ClassDataReaderHrp2)
@@ -243,6 +263,40 @@ Public Class DataTests
         Assert.Equal("Amp", Alarms(0).AlarmItem.ChComment)
         Assert.Equal(15.0F, Alarms(0).AlarmItem.UpperData)
         Assert.Equal(EnumPlotType.Occur, Alarms(0).PlotType)
+    End Sub
+
+    ''' <summary>A 2354 day file: ClassID, ClassSize, enable bytes, then the records' 4-byte words.</summary>
+    Private Shared Sub Write2354Day(ByVal FileName As String, ByVal d As Date, ByVal ClassID As Short, ByVal ClassSize As Short,
+                                    ByVal Enabled() As Byte, ByVal ParamArray Words() As Single)
+        Dim Day As New List(Of Byte)
+        Day.AddRange(BE(1S)) : Day.AddRange(BE(Seconds2000(d))) : Day.AddRange(BE(1S)) : Day.AddRange(BE(60S))
+        Day.AddRange(BE(1S)) : Day.AddRange(BE(3S)) : Day.AddRange(BE(0S)) : Day.AddRange(BE(ClassID)) : Day.AddRange(BE(ClassSize))
+        Day.AddRange(Enabled) : Day.AddRange(New Byte(75 - Enabled.Length) {})
+        For Each v As Single In Words
+            Day.AddRange(BE(v))
+        Next
+        Directory.CreateDirectory(Path.GetDirectoryName(FileName))
+        File.WriteAllBytes(FileName, Day.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Folder2354ReadsTheDayAfterAReadDayAndWaveFilesWithASlotPastTheDigitalBits()
+        Dim Folder As String = NewFolder()
+        WriteText(Path.Combine(Folder, "SET", "master.ini"), "MASTER,1,2,3,4", "1,3,0,1,Mod,0,0")
+        WriteText(Path.Combine(Folder, "SET", "01_03.ini"), "-", "INTERVAL,60", "-", "COMMENT,Board", "-", "INST,V,Volt,0,0,1")
+        Dim Day2 As Date = Day1.AddDays(1)
+        Write2354Day(Path.Combine(Folder, "Y2024_01", "D01_01_03.bin"), Day1, 103, 8, {1}, 1, 0, 2, 0)
+        Write2354Day(Path.Combine(Folder, "Y2024_01", "D02_01_03.bin"), Day2, 103, 8, {1}, 3, 0, 4, 0, 5, 0)
+        Dim Members As List(Of ClassRecMember) = OpenAndRead(Folder, Day1)
+        Members(0).GetReader().ReadData(Members, Day2, Day2)
+        Assert.Equal("01 00:01=2 02 00:00=3 02 00:01=4 02 00:02=5", Points(Members(0)))
+
+        ' A wave record: two digital words, then 16 analog slots; enable bit 24 follows the 8 digital bits.
+        Dim Record1(17) As Single, Record2(17) As Single
+        Record1(2) = 6 : Record2(2) = 7
+        Write2354Day(Path.Combine(Folder, "Y2024_01", "D01_01_03.bin"), Day1, 121, 72, {1, 0, 0, 1}, Record1.Concat(Record2).ToArray())
+        Members = OpenAndRead(Folder, Day1)
+        Assert.Equal("01 00:01=7 02 00:00=3", Points(Members(0)))
     End Sub
 
     <Fact>

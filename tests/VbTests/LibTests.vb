@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+Imports Brilavel.SmartSite.Data
 Imports Brilavel.SmartSite.Lib
 
 Public Class LibTests
@@ -28,6 +30,34 @@ Public Class LibTests
         Assert.Equal("1", ModuleSystem.ReadIniFile(ini, "Other", "Span", "x"))
         Assert.Equal("x", ModuleSystem.ReadIniFile(ini, "View", "Missing", "x"))
         IO.File.Delete(ini)
+    End Sub
+
+    <Fact>
+    Public Sub FormatValueRoundsToAtMostFiveDigits()
+        Assert.Equal(1.23457F, ModuleValue.FormatValue(1.234567F, 0, 16))
+    End Sub
+
+    <Fact>
+    Public Sub FileNameCheckRefusesWhatAFileNameCannotHold()
+        Assert.False(ModuleString.CheckFileNameString("a/b", False))
+        Assert.True(ModuleString.CheckFileNameString("report", False))
+    End Sub
+
+End Class
+
+<Collection("WinForms")>
+Public Class DialogTests
+
+    ''' <summary>A saved display list whose first member is gone from the record puts the others first, in the list's order.</summary>
+    <Fact>
+    Public Sub MemberListPlacesTheSavedMembersInOrderPastOneThatIsGone()
+        Dim all As List(Of ClassRecMember) = Hrp2Record.Members(Hrp2Record.Write(Hrp2Record.NewFolder()))
+        Dim gone As New ClassRecMember(Nothing, Nothing, 9, 9, 9)
+        Using f As New Brilavel.SmartSite.Dialog.FormBaseList(all, New List(Of ClassRecMember) From {gone, all(1), all(0)}, "")
+            Dim grid As DataGridView = CType(Value(f, "DataGridView1"), DataGridView)
+            Assert.Same(all(1), grid.Rows(0).Tag)
+            Assert.Same(all(0), grid.Rows(1).Tag)
+        End Using
     End Sub
 
 End Class

@@ -262,6 +262,21 @@ Public Class ViewerCalcTests
         Assert.Equal("50.0", Ratio)
     End Sub
 
+    ''' <summary>A price with a fraction is taken as it is: 42.24 kWh at 23.5 a kWh cost 993 (not 1014 at 24).</summary>
+    <Fact>
+    Public Sub ElectricBillTakesAFractionalPrice()
+        OpenRecord()
+        Dim Bill As String = Nothing
+        WithDialogs(Sub() Run(Main, "MenuCalcBill_Click", Nothing, Nothing),
+                    [On]("DialogElectricBill", Sub(f)
+                                                   Fill(f, "ComboMember1=2;TextRate=23.5;TextVolt=100;TextPf=0.8")
+                                                   CType(f.Controls.Find("ButtonCalc", True)(0), Button).PerformClick()
+                                                   Bill = f.Controls.Find("TextBill", True)(0).Text
+                                                   Press(f, "ButtonClose")
+                                               End Sub))
+        Assert.Equal("993", Bill)
+    End Sub
+
     ''' <summary>
     ''' Save as .hrp2 refuses a name whose folder exists, then writes the shown items over the shown
     ''' day into a new record and opens it.

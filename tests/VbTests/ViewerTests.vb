@@ -192,4 +192,13 @@ Public Class ViewerTests
         Reader.CreateMember()
         Assert.True(Brilavel.SmartSiteViewer.ClassView.CanUsePrevView(Reader))
     End Sub
+
+    ''' <summary>A record added to the recent list again in other letter case keeps one entry, spelt as last given.</summary>
+    <Fact>
+    Public Sub RecentListKeepsOneEntryForANameInOtherCase()
+        Dim Setting As New Brilavel.SmartSiteViewer.ClassSSVSetting
+        Setting.HrpNameList_Add("C:\Data\Rec.hrp2")
+        Setting.HrpNameList_Add("c:\data\rec.hrp2")
+        Assert.Equal({"c:\data\rec.hrp2"}, Setting.HrpNameList.ToArray())
+    End Sub
 End Class

@@ -334,6 +334,31 @@ Public Class ViewerReportTests
         End Using
     End Sub
 
+    ''' <summary>A save or a delete reloads both lists, clearing their choices, so Delete and overwrite Save wait for a new one.</summary>
+    <Fact>
+    Public Sub ViewManagerButtonsWaitForANewChoiceAfterTheListsReload()
+        Open(WriteHrp2(1))
+        Using Dlg As Form = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.DialogViewSetting"),
+                                                           Value(Main, "View"), CType(Value(Main, "ReaderList"), List(Of IDataReader))(0), Builder(),
+                                                           Value(Main, "DispMember"), Value(Main, "DispSpan"), Value(Main, "DispFrom")), Form)
+            Dlg.Show()
+            Ctl(Of TextBox)(Dlg, "TextBox1").Text = "A"
+            Ctl(Of Button)(Dlg, "btnSave").PerformClick()
+            Ctl(Of ComboBox)(Dlg, "ComboBox1").SelectedIndex = 0
+            Ctl(Of TextBox)(Dlg, "TextBox1").Text = "B"
+            Ctl(Of Button)(Dlg, "btnSave").PerformClick()
+            Assert.False(Ctl(Of Button)(Dlg, "btnDelete").Enabled)
+
+            Ctl(Of RadioButton)(Dlg, "RadioButton2").Checked = True
+            Ctl(Of ComboBox)(Dlg, "ComboBox4").SelectedIndex = 0
+            Ctl(Of ComboBox)(Dlg, "ComboBox1").SelectedIndex = 0
+            Drive(Answer("Yes"))
+            Ctl(Of Button)(Dlg, "btnDelete").PerformClick()
+            Assert.Equal(1, Ctl(Of ComboBox)(Dlg, "ComboBox4").Items.Count)
+            Assert.False(Ctl(Of Button)(Dlg, "btnSave").Enabled)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub HelpStartsTheHelpViewerOnTheHelpFileAndVersionShowsTheVersion()
         Open(WriteHrp2(1))

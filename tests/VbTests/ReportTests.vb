@@ -146,4 +146,51 @@ Public Class ReportTests
         Assert.True(ClassExcelCheck.IsTempleteFileEnabled("daily.xltx", False))
     End Sub
 
+    ''' <summary>A run that stops on a template tag it cannot read leaves the next run, on another thread, free to make its report.</summary>
+    <Fact>
+    Public Sub RunStoppedByATemplateTagLeavesTheNextRunFree()
+        Dim dir As String = Hrp2Record.NewFolder()
+        Dim rec As String = Hrp2Record.Write(dir)
+        Dim xlt As String = Path.Combine(dir, "daily.xlt")
+        ClassMakeReport.MakeTemplete(Hrp2Record.Members(rec), xlt, 3600, Nothing)
+        ' A day offset beyond the Short range.
+        Dim bad As String = Path.Combine(dir, "bad.xlt")
+        Dim book As IWorkbook = WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(xlt)))
+        book.GetSheetAt(0).GetRow(0).CreateCell(0).SetCellValue("<<Date,I40000>>")
+        Using fs As FileStream = File.Create(bad)
+            book.Write(fs)
+        End Using
+
+        Dim s As New ClassOneReportSetting With {.Enabled = True, .SaveFolder = dir, .FileNameHeader = "R"}
+        s.Daily.Enabled = True
+        s.Daily.FileName = bad
+        Dim rep As New ClassMakeReport(rec)
+        rep.MakeReport(s, #1/1/2024#, #1/1/2024#, False, False, False)
+        Assert.Empty(rep.ReportFileList)
+
+        s.Daily.FileName = xlt
+        Dim other As New Threading.Thread(Sub() rep.MakeReport(s, #1/1/2024#, #1/1/2024#, False, False, False))
+        other.Start()
+        other.Join()
+        Assert.Equal(New String() {Path.Combine(dir, "RY2024M01.xls")}, rep.ReportFileList.ToArray())
+    End Sub
+
+    ''' <summary>An entry with report output switched off keeps the folder, name parts and templates it holds.</summary>
+    <Fact>
+    Public Sub EntryWithOutputOffKeepsWhatItHolds()
+        Dim before As New ClassOneReportSetting With {.Enabled = False, .SaveFolder = "/tmp/reports", .FileNameHeader = "A", .FileNameFooter = "Z"}
+        before.Daily.Enabled = True
+        before.Daily.FileName = "/tmp/reports/daily.xlt"
+        Dim entry As Control = CType(Activator.CreateInstance(GetType(ClassReport).Assembly.GetType("Brilavel.SmartSite.Report.ControlReport"), True), Control)
+        Reflect.Run(entry, "LoadSetting", Nothing, before)
+        Dim after As ClassOneReportSetting = CType(Reflect.Run(entry, "SaveSetting", New Object() {Nothing}), ClassOneReportSetting)
+        entry.Dispose()
+        Assert.False(after.Enabled)
+        Assert.Equal("/tmp/reports", after.SaveFolder)
+        Assert.Equal("A", after.FileNameHeader)
+        Assert.Equal("Z", after.FileNameFooter)
+        Assert.True(after.Daily.Enabled)
+        Assert.Equal("/tmp/reports/daily.xlt", after.Daily.FileName)
+    End Sub
+
 End Class

@@ -239,4 +239,28 @@ Public Class GraphTests
         Assert.InRange(Builder.DrawMaxTime, Start.AddMinutes(49), Start.AddMinutes(51))
     End Sub
 
+    ''' <summary>A line channel holding a single sample still shows its point.</summary>
+    <Fact>
+    Public Sub LineChannelWithASingleSampleShowsItsPoint()
+        Dim one As New ClassMeasCHData(Data.AllClassDatas(0).RecMember, False, 0)
+        one.Add(New ClassPlotData(25, Start.AddMinutes(2)))
+        Dim bmp As New Bitmap(200, 100)
+        ' 20 px a minute and 1 px a unit put the sample at (40, 75).
+        Call New ClassDrawWaveGraph().Draw_Graph(bmp, New List(Of ClassMeasCHData) From {one}, New DrawGraphItem With {
+            .DrawMinTime = Start, .DrawStart = Start, .DrawStop = Start.AddMinutes(10), .DrawMinValue = 0,
+            .DivisionPixelX = 20, .DivisionIntervalX = TimeSpan.FromMinutes(1), .DivisionPixelY = 10, .DivisionIntervalY = 10,
+            .SeriesColor = {Color.Blue}, .SeriesLineWidth = {1}, .BaseTime = TimeSpan.TicksPerSecond})
+        Assert.NotEqual(0, bmp.GetPixel(40, 75).A)
+    End Sub
+
+    ''' <summary>A bar channel keeps its axis down to the negative minimum of a line channel before it.</summary>
+    <Fact>
+    Public Sub BarChannelKeepsTheNegativeMinimumOfALineChannelBeforeIt()
+        Data.AllClassDatas(0).Add(New ClassPlotData(-5, Start.AddSeconds(30)))
+        Data.AllClassDatas(0).UpdateCalcData(False, Start.Date)
+        Builder.IsBarGraph(1) = True
+        Builder.DisplayPanel_DrawGraph(True)
+        Assert.Equal(-5.0F, Builder.Axis(0).AxisAllMinValue)
+    End Sub
+
 End Class

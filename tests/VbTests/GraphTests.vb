@@ -263,4 +263,16 @@ Public Class GraphTests
         Assert.Equal(-5.0F, Builder.Axis(0).AxisAllMinValue)
     End Sub
 
+    <Fact>
+    Public Sub ClosedSettingPanelNoLongerListensToTheGraph()
+        ' As the LR5000 floating settings window does: the panel goes, the graph and data stay.
+        Dim panel As New ControlGraphSetting()
+        Form.Controls.Add(panel)
+        panel.LoadSetting(Builder, Data)
+        panel.Dispose()
+        For Each d As [Delegate] In {CType(Value(Data, "UpdateDataEvent"), [Delegate]), CType(Value(Builder, "Update_DivisionEvent"), [Delegate])}
+            If d IsNot Nothing Then Assert.DoesNotContain(panel, d.GetInvocationList().Select(Function(h) h.Target))
+        Next
+    End Sub
+
 End Class

@@ -297,7 +297,7 @@ Public Class ClassDataReaderDataMini
             If StartIndex >= 0 AndAlso StopIndex >= 0 AndAlso StopIndex >= StartIndex Then
                 ' The block start time is recomputed from the index, so it lands exactly on a
                 ' sample time.
-                m.MeasData.Add(dm.Data, StartIndex, StopIndex, dm.FirstDate.AddSeconds(StartIndex * m.Interval), CInt(m.Interval))
+                m.MeasData.Add(dm.Data, StartIndex, StopIndex, dm.FirstDate.AddSeconds(StartIndex * m.Interval), m.Interval)
             End If
         Next
 
@@ -332,7 +332,7 @@ Public Class ClassDataReaderDataMini
         ' Stops once min and max are adjacent or equal. Example: 10 samples from 0:00 every 600 s,
         ' target 0:15, leaves min 1 (0:10) and max 2 (0:20).
         Do While max - min > 1
-            Dim tmpI As Integer = CInt((min + max) \ 2)
+            Dim tmpI As Integer = (min + max) \ 2
             Dim tmpT As Long = GetTicks(tmpI, FirstDate, Interval)
             If targetT = tmpT Then
                 Return tmpI

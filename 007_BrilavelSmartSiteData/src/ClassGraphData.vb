@@ -280,7 +280,7 @@ Partial Public Class ClassGraphData
         Set(ByVal value As Date)
             Dim diffDate As Boolean
 
-            diffDate = DirectCast(value <> _cursorDate(cursorType), Boolean)
+            diffDate = value <> _cursorDate(cursorType)
             _cursorDate(cursorType) = value
             If diffDate Then
                 Call CalcCursorABData()

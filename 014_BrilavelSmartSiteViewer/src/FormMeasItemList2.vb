@@ -54,7 +54,7 @@ Public Class FormMeasItemList2
         ' vWidths is indexed by column index, so it needs one entry per grid column (11 now). A
         ' column added without a width throws IndexOutOfRangeException here.
         For Each c As DataGridViewColumn In DataGridView1.Columns
-            c.Width = vWidths(CInt(c.Index))
+            c.Width = vWidths(c.Index)
         Next
 
 

@@ -321,7 +321,7 @@ namespace Daltedor.DataClearUp
                                 // A signed exponent at byte 88 is turned into a prefix by
                                 // Define.ConvExp2String and put in front of the unit text from
                                 // bytes 90–111.
-                                short sn1 = (short)(BitConverter.ToInt16(_tbuf, 88));
+                                short sn1 = BitConverter.ToInt16(_tbuf, 88);
                                 string s1 = Define.ConvExp2String((int)sn1);
                                 dtr[rm.GetString("Res_strCH1U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 90, 22).Trim("\0".ToCharArray());
                                 dtr[rm.GetString("Res_strCH2")] = "";
@@ -337,7 +337,7 @@ namespace Daltedor.DataClearUp
                                 {
                                     ch1isnull = false;
                                     dtr[rm.GetString("Res_strCH1")] = ConstClass.Shiftjis.GetString(_tbuf, 124, 42).Trim("\0".ToCharArray());
-                                    short sn = (short)(BitConverter.ToInt16(_tbuf, 88));
+                                    short sn = BitConverter.ToInt16(_tbuf, 88);
                                     string _s = Define.ConvExp2String((int)sn);
                                     dtr[rm.GetString("Res_strCH1U")] = _s + ConstClass.Shiftjis.GetString(_tbuf, 90, 22).Trim("\0".ToCharArray());
                                     dtr[rm.GetString("Res_strCH2")] = "";
@@ -349,7 +349,7 @@ namespace Daltedor.DataClearUp
                                     dtr[rm.GetString("Res_strCH1")] = "";
                                     dtr[rm.GetString("Res_strCH1U")] = "";
                                     dtr[rm.GetString("Res_strCH2")] = ConstClass.Shiftjis.GetString(_tbuf, 124, 42).Trim("\0".ToCharArray());
-                                    short sn1 = (short)(BitConverter.ToInt16(_tbuf, 88));
+                                    short sn1 = BitConverter.ToInt16(_tbuf, 88);
                                     string s1 = Define.ConvExp2String((int)sn1);
                                     dtr[rm.GetString("Res_strCH2U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 90, 22).Trim("\0".ToCharArray());
 
@@ -360,13 +360,13 @@ namespace Daltedor.DataClearUp
                                 ch1isnull = false;
                                 ch2isnull = false;
                                 dtr[rm.GetString("Res_strCH1")] = ConstClass.Shiftjis.GetString(_tbuf, 124, 42).Trim("\0".ToCharArray());
-                                short sn1 = (short)(BitConverter.ToInt16(_tbuf, 88));
+                                short sn1 = BitConverter.ToInt16(_tbuf, 88);
                                 string s1 = Define.ConvExp2String((int)sn1);
                                 dtr[rm.GetString("Res_strCH1U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 90, 22).Trim("\0".ToCharArray());
                                 // The V type stores the second channel's name at 212, exponent at
                                 // 176 and unit at 178.
                                 dtr[rm.GetString("Res_strCH2")] = ConstClass.Shiftjis.GetString(_tbuf, 212, 42).Trim("\0".ToCharArray());
-                                sn1 = (short)BitConverter.ToInt16(_tbuf, 176);
+                                sn1 = BitConverter.ToInt16(_tbuf, 176);
                                 s1 = Define.ConvExp2String((int)sn1);
                                 dtr[rm.GetString("Res_strCH2U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 178, 22).Trim("\0".ToCharArray());
                             }
@@ -375,13 +375,13 @@ namespace Daltedor.DataClearUp
                                 ch1isnull = false;
                                 ch2isnull = false;
                                 dtr[rm.GetString("Res_strCH1")] = ConstClass.Shiftjis.GetString(_tbuf, 124, 42).Trim("\0".ToCharArray());
-                                short sn1 = (short)(BitConverter.ToInt16(_tbuf, 88));
+                                short sn1 = BitConverter.ToInt16(_tbuf, 88);
                                 string s1 = Define.ConvExp2String((int)sn1);
                                 dtr[rm.GetString("Res_strCH1U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 90, 22).Trim("\0".ToCharArray());
                                 // The TH2 type stores the second channel's name at 476, exponent
                                 // at 440 and unit at 442.
                                 dtr[rm.GetString("Res_strCH2")] = ConstClass.Shiftjis.GetString(_tbuf, 476, 42).Trim("\0".ToCharArray());
-                                sn1 = (short)(BitConverter.ToInt16(_tbuf, 440));
+                                sn1 = BitConverter.ToInt16(_tbuf, 440);
                                 s1 = Define.ConvExp2String((int)sn1);
                                 dtr[rm.GetString("Res_strCH2U")] = s1 + ConstClass.Shiftjis.GetString(_tbuf, 442, 22).Trim("\0".ToCharArray());
                             }

@@ -256,8 +256,8 @@ namespace Daltedor
 
 									// These two values from the module ini, at offsets 68 and 72,
 									// select the bin subfolders through GetBinFilePath.
-									buf2 = (uint)BitConverter.ToUInt32(iniBuf, 0 + 68);
-									buf3 = (uint)BitConverter.ToUInt32(iniBuf, 0 + 72);
+									buf2 = BitConverter.ToUInt32(iniBuf, 0 + 68);
+									buf3 = BitConverter.ToUInt32(iniBuf, 0 + 72);
                                     // This is the time taken from field 6, in the same units that
                                     // ToTime gives.
                                     buf4= PublicMethods.ToTime(Convert.ToDateTime(values[6],CultureInfo.InvariantCulture));
@@ -292,7 +292,7 @@ namespace Daltedor
                                     // the merged headers below write it back at the same offset.
                                     // Every time difference is divided by it to get a sample
                                     // count.
-                                    tmpSampleRate = (int)BitConverter.ToInt32(buf, 12);
+                                    tmpSampleRate = BitConverter.ToInt32(buf, 12);
                                     uint pinTime = 0;
                                     // When the record time equals the ini start, it is used as it
                                     // is. Otherwise it is rounded up to the next multiple of the
@@ -446,10 +446,10 @@ namespace Daltedor
 																		// 8 end time, 12 sample interval, 16 data count, 20
 																		// data size (2 bytes), 22 type (2 bytes). Samples
 																		// follow the header.
-																		uint standardstartmsec = (uint)BitConverter.ToUInt32(buf6, 0 + 4);
-																		uint standardendmsec = (uint)BitConverter.ToUInt32(buf6, 0 + 8);
-																		uint startmsec = (uint)BitConverter.ToUInt32(buf5, 0 + 4);
-																		uint endmsec = (uint)BitConverter.ToUInt32(buf5, 0 + 8);
+																		uint standardstartmsec = BitConverter.ToUInt32(buf6, 0 + 4);
+																		uint standardendmsec = BitConverter.ToUInt32(buf6, 0 + 8);
+																		uint startmsec = BitConverter.ToUInt32(buf5, 0 + 4);
+																		uint endmsec = BitConverter.ToUInt32(buf5, 0 + 8);
 																		// Field 3 is the number of channels. One time step
 																		// takes this many values of DataSize bytes each.
 																		int pdNum12 = int.Parse(values[3]);

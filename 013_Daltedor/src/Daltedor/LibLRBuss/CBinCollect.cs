@@ -149,7 +149,7 @@ namespace Daltedor.LibLRBuss
                 {
                     // When the alarm is off, both limits are written as NaN rather than zero, so a
                     // reader can tell "no limit" apart from a limit of 0.
-                    cbuf = BitConverter.GetBytes((float)(Single.NaN));
+                    cbuf = BitConverter.GetBytes(Single.NaN);
                     System.Buffer.BlockCopy(cbuf, 0, buf, offset + 34, cbuf.Length);
                     System.Buffer.BlockCopy(cbuf, 0, buf, offset + 38, cbuf.Length);
                 }
@@ -391,7 +391,7 @@ namespace Daltedor.LibLRBuss
                     }
                     // Each converted value is placed at a fixed slot after the header, so the slot
                     // index m and the data position move together.
-                    System.Buffer.BlockCopy(CPByte, 0, BinByte, (int)(m * ConstClass.DataSize + ConstClass.BIN_HEADER_LENGTH), CPByte.Length);
+                    System.Buffer.BlockCopy(CPByte, 0, BinByte, m * ConstClass.DataSize + ConstClass.BIN_HEADER_LENGTH, CPByte.Length);
                     DataIndex++;
                 }
                 //将此BIN数据添加到List中

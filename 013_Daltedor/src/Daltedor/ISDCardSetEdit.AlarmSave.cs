@@ -53,33 +53,33 @@ namespace Daltedor
                                 // For channel 1, LR5001, LR5011 and LR5021 share the LR50X1CH1
                                 // label. LR5019 uses LR5021CH1, and LR5041, LR5042 and LR5045
                                 // share LR504XCH1.
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
                                 // LR5061 shows only the high limit. Its low limit is stored but
                                 // not displayed.
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString();
                                     break;
                             }
@@ -100,31 +100,31 @@ namespace Daltedor
                             // resources.
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {                                
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
                             }
@@ -145,32 +145,32 @@ namespace Daltedor
                                 // LR5051 (LR5051CH2) write a separate channel 2 label. The other
                                 // kinds write the same control as channel 1, so whichever channel
                                 // was saved last decides what that control shows.
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR5001CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
                                 // As for channel 1, LR5061 shows only the high limit.
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString();
                                     break;
                             }
@@ -188,31 +188,31 @@ namespace Daltedor
                             // enabled text above, including LR50X1CH1 for LR5011 and LR5021.
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR5001CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
                             }
@@ -243,32 +243,32 @@ namespace Daltedor
                             // IsChange still apply.
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit.ToString();
                                     break;
                                 // Only the high limit is displayed for LR5061.
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt.ToString();
                                     break;
                             }
@@ -285,31 +285,31 @@ namespace Daltedor
                             LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled = false;
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
                             }
@@ -326,36 +326,36 @@ namespace Daltedor
                             LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit = Convert.ToSingle(SetAlarm.TxtLimit.Text);
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR5001CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     // In this branch an LR5021 shows channel 2's limits on
                                     // LR5021CH2. The disabled case below still writes LR50X1CH1
                                     // for LR5021.
                                     this.LR5021CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH2.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString() + " " + this.resoMangers.GetString("Res_lbl4") + LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit.ToString();
                                     break;
                                 // Only the high limit is displayed for LR5061, on the LR5061CH1
                                 // control.
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangers.GetString("Res_lbl3") + LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt.ToString();
                                     break;
                             }
@@ -371,33 +371,33 @@ namespace Daltedor
                             LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled = false;
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
-                                case (int)LR5000ModuleKind.LR5001:
+                                case LR5000ModuleKind.LR5001:
                                     this.LR5001CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5011:
+                                case LR5000ModuleKind.LR5011:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5019:
+                                case LR5000ModuleKind.LR5019:
                                     this.LR5021CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
                                 // In both flag branches, clearing channel 2 on an LR5021 writes
                                 // the LR50X1CH1 label.
-                                case (int)LR5000ModuleKind.LR5021:
+                                case LR5000ModuleKind.LR5021:
                                     this.LR50X1CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5041:
+                                case LR5000ModuleKind.LR5041:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5042:
+                                case LR5000ModuleKind.LR5042:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5045:
+                                case LR5000ModuleKind.LR5045:
                                     this.LR504XCH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5051:
+                                case LR5000ModuleKind.LR5051:
                                     this.LR5051CH2.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
-                                case (int)LR5000ModuleKind.LR5061:
+                                case LR5000ModuleKind.LR5061:
                                     this.LR5061CH1.LblAlarm.Text = this.resoMangert.GetString("Res_Use");
                                     break;
                             }

@@ -122,7 +122,7 @@ namespace Daltedor.LibLRBuss
                         BinaryReader binfileb = new BinaryReader(fileb, ConstClass.Shiftjis);
                         // Only the 24-byte header is read; the interval is the Int32 at bytes 12
                         // to 15.
-                        byte[] arrayb = binfileb.ReadBytes((int)24);
+                        byte[] arrayb = binfileb.ReadBytes(ConstClass.BIN_HEADER_LENGTH);
                         binfileb.Close();
                         fileb.Close();
                         #endregion

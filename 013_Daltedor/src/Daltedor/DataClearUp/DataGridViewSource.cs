@@ -402,7 +402,7 @@ namespace Daltedor.DataClearUp
                             {
                                 dtr[rm.GetString("Res_strTime")] = "60" + rm.GetString("Res_strMin");
                             }
-                            else if (timetmp == 3600 * 24)
+                            else if (timetmp == ConstClass.C_OneDaySec)
                             {
                                 dtr[rm.GetString("Res_strTime")] = "1" + rm.GetString("Res_strDay");
                             }

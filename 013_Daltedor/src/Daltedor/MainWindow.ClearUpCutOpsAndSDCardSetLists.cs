@@ -275,7 +275,7 @@ namespace Daltedor
                         byte[] back = BitConverter.GetBytes((UInt32)0);
                         Buffer.BlockCopy(back, 0, NBy, 16, back.Length);
                         back = BitConverter.GetBytes(float.NaN);
-                        for (int i_3 = 24; i_3 < NBy.Length; i_3 += 4)
+                        for (int i_3 = ConstClass.BIN_HEADER_LENGTH; i_3 < NBy.Length; i_3 += ConstClass.DataSize)
                         {
                             Buffer.BlockCopy(back, 0, NBy, i_3, back.Length);
                         }
@@ -300,8 +300,8 @@ namespace Daltedor
                                 // 24-byte header. For example, with ch = 2 and a step of 10 s, the
                                 // sample at Old_First + 30 starts at byte (3 * 2 * 4) + 24 = 48
                                 // and spans 8 bytes.
-                                i_2 = (int)(((Time1 - Old_First) / i_m) * ch * 4 + 24);
-                                Array.Copy(mList[j], i_2, NBy, i_2, ch * 4);
+                                i_2 = (int)(((Time1 - Old_First) / i_m) * ch * ConstClass.DataSize + ConstClass.BIN_HEADER_LENGTH);
+                                Array.Copy(mList[j], i_2, NBy, i_2, ch * ConstClass.DataSize);
                                 Single s1 = Single.NaN;
 
                                 // Only the first channel of the step is tested. The counter at

@@ -39,7 +39,7 @@ Public Class ControlGraphInfo
 
         ControlCHSettingTab1.Bind(_graphBuilder, _graphData)
         ' Keep this argument matching the one in Event_UpdateData.
-        ControlCHSettingTab1.RefleshData(16, _graphData.SourceStartDate, _graphData.DestinationStartDate)
+        ControlCHSettingTab1.RefleshData(GRAPH_CH_MAX, _graphData.SourceStartDate, _graphData.DestinationStartDate)
 
         ControlCursorView1.Bind(_graphBuilder, _graphData)
 
@@ -77,7 +77,7 @@ Public Class ControlGraphInfo
     Private Sub Event_UpdateData(ByVal sender As ClassGraphData)
         If sender Is Nothing Then Exit Sub
         ControlCursorView1.RefleshData()
-        ControlCHSettingTab1.RefleshData(16, sender.SourceStartDate, sender.DestinationStartDate)
+        ControlCHSettingTab1.RefleshData(GRAPH_CH_MAX, sender.SourceStartDate, sender.DestinationStartDate)
     End Sub
 
     ''' <summary>

@@ -10,8 +10,7 @@ namespace Daltedor
         public DateTime StringTransformDateTime(string strTime)
         {
             // Throws FormatException on unparseable text; null yields DateTime.MinValue.
-            DateTime dtGetTime = Convert.ToDateTime(strTime);
-            return dtGetTime;
+            return Convert.ToDateTime(strTime);
         }
 
         /// <summary>

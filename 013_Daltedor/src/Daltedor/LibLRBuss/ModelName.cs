@@ -73,9 +73,7 @@ namespace Daltedor.LibLRBuss
         /// </summary>
         public string GetModelName(int ModelKind)
         {
-            string name = null;
-            name = ListModelName[ModelKind];
-            return name;
+            return ListModelName[ModelKind];
         }
 
         public Dictionary<string, string> ListModelNameProductsName { get { return listModelNameProductsName; } }
@@ -121,9 +119,7 @@ namespace Daltedor.LibLRBuss
         /// </summary>
         public string GetPproductsName(int ModelKind)
         {
-            string name = null;
-            name = ListPproductsName[ModelKind];
-            return name;
+            return ListPproductsName[ModelKind];
         }
 
         /// <summary>

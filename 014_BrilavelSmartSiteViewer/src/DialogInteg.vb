@@ -113,10 +113,8 @@ Public Class DialogInteg
             s.DgtNum = .DgtNum
         End With
 
-        Dim m As ClassRecMember
         ' Only Member1 and the span are passed; Member2 is not used here.
-        m = Reader.CreateIntegMember(Member1, Span1, Span2, s)
-        Return m
+        Return Reader.CreateIntegMember(Member1, Span1, Span2, s)
 
     End Function
 

@@ -763,7 +763,7 @@ Partial Friend Class FormMain
     ''' メニュー：オプション
     ''' </summary>
     Private Sub MenuToolOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuToolOption.Click
-        Dim fReios As Boolean = False
+        Dim fReRead As Boolean = False
 
         Dim Dlg As New DialogOption()
         With Dlg
@@ -773,18 +773,18 @@ Partial Friend Class FormMain
             If .ShowDialog = DialogResult.OK Then
                 If .ReadWithIntegrating <> Me.ReadWithIntegrating Then
                     Me.ReadWithIntegrating = .ReadWithIntegrating
-                    fReios = True
+                    fReRead = True
                 End If
 
 				If .NotUseDispSetting <> Me.NotUseDispSetting Then
 					Me.NotUseDispSetting = .NotUseDispSetting
-					fReios = True
+					fReRead = True
 				End If
 			End If
 		End With
 
         ' The data is reread only when at least one option actually changed.
-        If fReios Then ReReadData(True)
+        If fReRead Then ReReadData(True)
     End Sub
 
     '--------------------------------------------------------------------------

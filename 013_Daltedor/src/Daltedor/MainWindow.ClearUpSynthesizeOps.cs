@@ -546,53 +546,53 @@ namespace Daltedor
 
                                                                                     Buffer.BlockCopy(buf6, ConstClass.BIN_HEADER_LENGTH + tm123, datalist, buf5.Length, buf6.Length - ConstClass.BIN_HEADER_LENGTH - tm123);
 
-                                                                                    int ss55 = 0;
-                                                                                    int ennn5 = 0;
-                                                                                    int ennn6 = 0;
-                                                                                    int po5 = ConstClass.BIN_HEADER_LENGTH;
-                                                                                    int tyu5 = buf5.Length - tm123;
+                                                                                    int filledFromSourceCount = 0;
+                                                                                    int targetValueCount = 0;
+                                                                                    int sourceValueCount = 0;
+                                                                                    int targetOffset = ConstClass.BIN_HEADER_LENGTH;
+                                                                                    int sourceOffset = buf5.Length - tm123;
 
                                                                                     // Over the overlap, target values are kept and a target
                                                                                     // slot that is NaN is replaced by the source value. Non-empty values on
                                                                                     // each side are counted so that the data count can
                                                                                     // be corrected.
-                                                                                    while (tyu5 < buf5.Length)
+                                                                                    while (sourceOffset < buf5.Length)
                                                                                     {
-                                                                                        float f1 = BitConverter.ToSingle(buf6, po5);
-                                                                                        float f2 = BitConverter.ToSingle(buf5, tyu5);
+                                                                                        float f1 = BitConverter.ToSingle(buf6, targetOffset);
+                                                                                        float f2 = BitConverter.ToSingle(buf5, sourceOffset);
                                                                                         if (!float.NaN.Equals(f1))
                                                                                         {
-                                                                                            ennn5++;
-                                                                                            Buffer.BlockCopy(buf6, po5, datalist, tyu5, (int)ConstClass.DataSize);
+                                                                                            targetValueCount++;
+                                                                                            Buffer.BlockCopy(buf6, targetOffset, datalist, sourceOffset, (int)ConstClass.DataSize);
                                                                                         }
                                                                                         if (!float.NaN.Equals(f2))
                                                                                         {
-                                                                                            ennn6++;
+                                                                                            sourceValueCount++;
                                                                                         }
 
                                                                                         if (float.NaN.Equals(f1))
                                                                                         {
                                                                                             if (!float.NaN.Equals(f2))
                                                                                             {
-                                                                                                ss55++;
-                                                                                                Buffer.BlockCopy(buf5, tyu5, datalist, tyu5, (int)ConstClass.DataSize);
+                                                                                                filledFromSourceCount++;
+                                                                                                Buffer.BlockCopy(buf5, sourceOffset, datalist, sourceOffset, (int)ConstClass.DataSize);
                                                                                             }
                                                                                         }
-                                                                                        tyu5 += ConstClass.DataSize;
-                                                                                        po5 += ConstClass.DataSize;
+                                                                                        sourceOffset += ConstClass.DataSize;
+                                                                                        targetOffset += ConstClass.DataSize;
                                                                                     }
 
                                                                                     // The slot counts are divided by the channel count
                                                                                     // so that they become time-step counts, like the
                                                                                     // header's data count.
-                                                                                    ss55 = ss55 / pdNum12;
-                                                                                    ennn5 = ennn5 / pdNum12;
-                                                                                    ennn6 = ennn6 / pdNum12;
+                                                                                    filledFromSourceCount = filledFromSourceCount / pdNum12;
+                                                                                    targetValueCount = targetValueCount / pdNum12;
+                                                                                    sourceValueCount = sourceValueCount / pdNum12;
 
                                                                                     // Both full counts minus the non-empty overlap steps
                                                                                     // on each side, plus the steps filled in from the
                                                                                     // source.
-                                                                                    int pdDataCount = (BitConverter.ToInt32(buf5, 16)) - ennn6 + (BitConverter.ToInt32(buf6, 16)) - ennn5 + ss55;
+                                                                                    int pdDataCount = (BitConverter.ToInt32(buf5, 16)) - sourceValueCount + (BitConverter.ToInt32(buf6, 16)) - targetValueCount + filledFromSourceCount;
                                                                                     byte[] pdDataCountBuffer = BitConverter.GetBytes(pdDataCount);
                                                                                     Buffer.BlockCopy(pdDataCountBuffer, 0, datalist, 16, pdDataCountBuffer.Length);
 

@@ -511,8 +511,8 @@ namespace Daltedor
                                                                                     // the merged span. For example, the target starting
                                                                                     // 50 after the source with interval 10, 2 channels
                                                                                     // and 4 bytes gives 5 * 2 * 4 = 40.
-                                                                                    int tm123 = (((int)(((long)standardstartmsec - (long)startmsec) / tmpSampleRate)) * pdNum12) * ConstClass.DataSize;
-                                                                                    Buffer.BlockCopy(buf6, (int)ConstClass.BIN_HEADER_LENGTH, datalist, tm123 + ConstClass.BIN_HEADER_LENGTH, buf6.Length - ConstClass.BIN_HEADER_LENGTH);
+                                                                                    int targetDataOffset = (((int)(((long)standardstartmsec - (long)startmsec) / tmpSampleRate)) * pdNum12) * ConstClass.DataSize;
+                                                                                    Buffer.BlockCopy(buf6, (int)ConstClass.BIN_HEADER_LENGTH, datalist, targetDataOffset + ConstClass.BIN_HEADER_LENGTH, buf6.Length - ConstClass.BIN_HEADER_LENGTH);
                                                                                     opsr.WriteBufToDevice(binTmpDstFile2, datalist);
                                                                                 }
                                                                                 catch
@@ -542,15 +542,15 @@ namespace Daltedor
 
                                                                                     // This is the size in bytes of the overlapping part,
                                                                                     // computed in the same way as the offset above.
-                                                                                    int tm123 = ((((int)(((long)endmsec - (long)standardstartmsec) / tmpSampleRate)) + 1) * pdNum12) * ConstClass.DataSize;
+                                                                                    int overlapLength = ((((int)(((long)endmsec - (long)standardstartmsec) / tmpSampleRate)) + 1) * pdNum12) * ConstClass.DataSize;
 
-                                                                                    Buffer.BlockCopy(buf6, ConstClass.BIN_HEADER_LENGTH + tm123, datalist, buf5.Length, buf6.Length - ConstClass.BIN_HEADER_LENGTH - tm123);
+                                                                                    Buffer.BlockCopy(buf6, ConstClass.BIN_HEADER_LENGTH + overlapLength, datalist, buf5.Length, buf6.Length - ConstClass.BIN_HEADER_LENGTH - overlapLength);
 
                                                                                     int filledFromSourceCount = 0;
                                                                                     int targetValueCount = 0;
                                                                                     int sourceValueCount = 0;
                                                                                     int targetOffset = ConstClass.BIN_HEADER_LENGTH;
-                                                                                    int sourceOffset = buf5.Length - tm123;
+                                                                                    int sourceOffset = buf5.Length - overlapLength;
 
                                                                                     // Over the overlap, target values are kept and a target
                                                                                     // slot that is NaN is replaced by the source value. Non-empty values on

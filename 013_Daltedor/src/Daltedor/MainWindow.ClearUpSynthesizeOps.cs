@@ -621,7 +621,7 @@ namespace Daltedor
                                                                             {
                                                                                 try
                                                                                 {
-                                                                                    int tmSize12 = 0;
+                                                                                    int addedCount = 0;
                                                                                     FileStream fs12 = new FileStream(binTmpDstFile2, FileMode.OpenOrCreate, FileAccess.Write);
                                                                                     BinaryWriter bw1 = new BinaryWriter(fs12);
                                                                                     // The header is skipped, because its count and end
@@ -649,7 +649,7 @@ namespace Daltedor
                                                                                                 if (!float.NaN.Equals(ff2))
                                                                                                 {
                                                                                                     bw1.Write(ff2);
-                                                                                                    tmSize12++;
+                                                                                                    addedCount++;
                                                                                                     continue;
                                                                                                 }
                                                                                             }
@@ -664,13 +664,13 @@ namespace Daltedor
                                                                                     // filled slots converted to steps.
                                                                                     if (endmsec >= standardendmsec)
                                                                                     {
-                                                                                        tmSize12 = tmSize12 / pdNum12 + (int)(((long)endmsec - (long)standardendmsec) / tmpSampleRate);
+                                                                                        addedCount = addedCount / pdNum12 + (int)(((long)endmsec - (long)standardendmsec) / tmpSampleRate);
                                                                                     }
                                                                                     else
                                                                                     {
-                                                                                        tmSize12 = tmSize12 / pdNum12;
+                                                                                        addedCount = addedCount / pdNum12;
                                                                                     }
-                                                                                    int kdPdDataCount = (BitConverter.ToInt32(buf6, 16)) + tmSize12;
+                                                                                    int kdPdDataCount = (BitConverter.ToInt32(buf6, 16)) + addedCount;
 																					bw1.Seek(16, SeekOrigin.Begin);
 																					bw1.Write(kdPdDataCount);
 
@@ -697,7 +697,7 @@ namespace Daltedor
                                                                         {
                                                                             try
                                                                             {
-                                                                                int tmSize12 = 0;
+                                                                                int addedCount = 0;
                                                                                 // This is the byte position of the source start
                                                                                 // inside the target. For example, 30 after the
                                                                                 // target start with interval 10, 2 channels and 4
@@ -716,7 +716,7 @@ namespace Daltedor
                                                                                     if (i + standardbufOffset >= buf6.Length)
                                                                                     {
                                                                                         bw1.Write(buf5, i, (int)ConstClass.DataSize);
-                                                                                        tmSize12++;
+                                                                                        addedCount++;
                                                                                     }
                                                                                     else
                                                                                     {
@@ -728,7 +728,7 @@ namespace Daltedor
                                                                                             if (!float.NaN.Equals(ff2))
                                                                                             {
                                                                                                 bw1.Write(ff2);
-                                                                                                tmSize12++;
+                                                                                                addedCount++;
                                                                                                 continue;
                                                                                             }
                                                                                         }
@@ -736,11 +736,11 @@ namespace Daltedor
                                                                                     }
 
                                                                                 }
-                                                                                tmSize12 = tmSize12 / pdNum12;
-                                                                                int kdPdDataCount = (BitConverter.ToInt32(buf6, 16)) + tmSize12;
+                                                                                addedCount = addedCount / pdNum12;
+                                                                                int kdPdDataCount = (BitConverter.ToInt32(buf6, 16)) + addedCount;
                                                                                 // The data count is only rewritten when at least one
                                                                                 // slot was filled or appended.
-                                                                                if (tmSize12 > 0)
+                                                                                if (addedCount > 0)
                                                                                 {
                                                                                     bw1.Seek(16, SeekOrigin.Begin);
                                                                                     bw1.Write(kdPdDataCount);

@@ -767,7 +767,7 @@ namespace Daltedor
                                                                         {
                                                                             try
                                                                             {
-                                                                                int q577 = 0;
+                                                                                int gapValueCount = 0;
                                                                                 FileStream fs12 = new FileStream(binTmpDstFile2, FileMode.OpenOrCreate, FileAccess.Write);
                                                                                 BinaryWriter bw1 = new BinaryWriter(fs12);
                                                                                 // When the source starts exactly at the target end,
@@ -792,11 +792,11 @@ namespace Daltedor
                                                                                         // files, filled with NaN. For example, a gap of 50
                                                                                         // with interval 10 and 2 channels gives (5 - 1) * 2
                                                                                         // = 8 values.
-                                                                                        q577 = (int)(((long)startmsec - (long)standardendmsec) / tmpSampleRate - 1) * pdNum12;
+                                                                                        gapValueCount = (int)(((long)startmsec - (long)standardendmsec) / tmpSampleRate - 1) * pdNum12;
                                                                                         bw1.Seek(buf6.Length, SeekOrigin.Begin);
                                                                                     }
                                                                                 }
-                                                                                for (int q = 0; q < q577; q++)
+                                                                                for (int q = 0; q < gapValueCount; q++)
                                                                                 {
                                                                                     bw1.Write(float.NaN);
                                                                                 }

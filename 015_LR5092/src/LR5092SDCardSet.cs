@@ -309,14 +309,14 @@ namespace LR5092
                     if (File.Exists(FilePath))
                     {
                         FileStream RecordingFile = new FileStream(FilePath, FileMode.Open);
-                        byte[] Rwriter = new byte[RecordingFile.Length];
+                        byte[] setBytes = new byte[RecordingFile.Length];
                         RecordingFile.Seek(0, SeekOrigin.Begin);
-                        RecordingFile.Read(Rwriter, 0, Rwriter.Length);
+                        RecordingFile.Read(setBytes, 0, setBytes.Length);
                         RecordingFile.Close();
 
-                        if (Rwriter.Length != 0)
+                        if (setBytes.Length != 0)
                         {
-                            arrSET.Add(Rwriter);
+                            arrSET.Add(setBytes);
                         }
                     }
                     else

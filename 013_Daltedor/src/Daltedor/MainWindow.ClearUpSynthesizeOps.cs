@@ -468,13 +468,13 @@ namespace Daltedor
                                                                             byte[] datalist = new byte[samllEndBufLength];
 
 
-                                                                            byte[] datasss = BitConverter.GetBytes(float.NaN);
+                                                                            byte[] nanBytes = BitConverter.GetBytes(float.NaN);
                                                                             // Every sample slot is first filled with NaN, so any
                                                                             // time step that neither file covers reads as an
                                                                             // empty value.
                                                                             for (int c = ConstClass.BIN_HEADER_LENGTH; c < datalist.Length; c += ConstClass.DataSize)
                                                                             {
-                                                                                Buffer.BlockCopy(datasss, 0, datalist, c, datasss.Length);
+                                                                                Buffer.BlockCopy(nanBytes, 0, datalist, c, nanBytes.Length);
                                                                             }
 
                                                                             // The source ends before the target starts. The two

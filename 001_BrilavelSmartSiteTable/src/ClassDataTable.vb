@@ -273,11 +273,7 @@ Namespace Brilavel.SmartSite.Table
                             Else
 
                                 If cel.Value IsNot Nothing Then
-                                    Dim s As String = cel.Value.ToString
-                                    If s.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
-                                        s = """" & s.Replace("""", """""") & """"
-                                    End If
-                                    sb.Append(s)
+                                    sb.Append(ModuleString.CsvField(cel.Value))
                                 End If
 
                             End If

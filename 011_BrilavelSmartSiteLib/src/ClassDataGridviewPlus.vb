@@ -246,18 +246,5 @@ Public Class ClassDataGridViewPlus
 
 	End Function
 
-	''' <summary>
-	''' CSVの1フィールド分の文字列を返す（区切り文字・引用符・改行を含む場合は引用符で囲む）
-	''' </summary>
-	Private Shared Function CsvField(ByVal Value As Object) As String
-		If Value Is Nothing Then Return ""
-		Dim S As String = Value.ToString
-		If S Is Nothing Then Return ""
-		If S.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
-			Return """" & S.Replace("""", """""") & """"
-		End If
-		Return S
-	End Function
-
 	Public Delegate Sub DelegateDragDropFunc(ByVal DroppedCell As DataGridViewCell, ByVal DroppedObject As Object)
 End Class

@@ -49,17 +49,29 @@ End Module
 <Collection("WinForms")>
 Public Class ReportTests
 
+    ''' <summary>The record's daily format file, as the template dialog makes it at an hour's interval.</summary>
+    Private Shared Function WriteDailyTemplate(ByVal dir As String, ByVal rec As String) As String
+        Dim xlt As String = Path.Combine(dir, "daily.xlt")
+        ClassMakeReport.MakeTemplete(Hrp2Record.Members(rec), xlt, 3600, Nothing)
+        Return xlt
+    End Function
+
+    ''' <summary>A report entry that writes daily books, named R…, from the given template into dir.</summary>
+    Private Shared Function DailySetting(ByVal dir As String, ByVal template As String) As ClassOneReportSetting
+        Dim s As New ClassOneReportSetting With {.Enabled = True, .SaveFolder = dir, .FileNameHeader = "R"}
+        s.Daily.Enabled = True
+        s.Daily.FileName = template
+        Return s
+    End Function
+
     ''' <summary>Report format file, then a daily report from it: the book, and with CSV output the .csv, hold the record's values.</summary>
     <Fact>
     Public Sub DailyReportFromTheFormatFileHoldsTheRecordValues()
         Dim dir As String = Hrp2Record.NewFolder()
         Dim rec As String = Hrp2Record.Write(dir)
-        Dim xlt As String = Path.Combine(dir, "daily.xlt")
-        ClassMakeReport.MakeTemplete(Hrp2Record.Members(rec), xlt, 3600, Nothing)
+        Dim xlt As String = WriteDailyTemplate(dir, rec)
 
-        Dim s As New ClassOneReportSetting With {.Enabled = True, .SaveFolder = dir, .FileNameHeader = "R"}
-        s.Daily.Enabled = True
-        s.Daily.FileName = xlt
+        Dim s As ClassOneReportSetting = DailySetting(dir, xlt)
         Dim rep As New ClassMakeReport(rec)
         rep.MakeReport(s, #1/1/2024#, #1/1/2024#, False, False, False)
 
@@ -84,8 +96,7 @@ Public Class ReportTests
     Public Sub AutoReportFromTheDialogIsMailedAndItsSettingsLoadAgain()
         Dim dir As String = Hrp2Record.NewFolder()
         Dim rec As String = Hrp2Record.Write(dir)
-        Dim xlt As String = Path.Combine(dir, "daily.xlt")
-        ClassMakeReport.MakeTemplete(Hrp2Record.Members(rec), xlt, 3600, Nothing)
+        Dim xlt As String = WriteDailyTemplate(dir, rec)
         Hrp2Record.UseSettingFolder()
 
         Using smtp As New SmtpTestServer(), owner As New Form
@@ -151,8 +162,7 @@ Public Class ReportTests
     Public Sub RunStoppedByATemplateTagLeavesTheNextRunFree()
         Dim dir As String = Hrp2Record.NewFolder()
         Dim rec As String = Hrp2Record.Write(dir)
-        Dim xlt As String = Path.Combine(dir, "daily.xlt")
-        ClassMakeReport.MakeTemplete(Hrp2Record.Members(rec), xlt, 3600, Nothing)
+        Dim xlt As String = WriteDailyTemplate(dir, rec)
         ' A day offset beyond the Short range.
         Dim bad As String = Path.Combine(dir, "bad.xlt")
         Dim book As IWorkbook = WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(xlt)))
@@ -161,9 +171,7 @@ Public Class ReportTests
             book.Write(fs)
         End Using
 
-        Dim s As New ClassOneReportSetting With {.Enabled = True, .SaveFolder = dir, .FileNameHeader = "R"}
-        s.Daily.Enabled = True
-        s.Daily.FileName = bad
+        Dim s As ClassOneReportSetting = DailySetting(dir, bad)
         Dim rep As New ClassMakeReport(rec)
         rep.MakeReport(s, #1/1/2024#, #1/1/2024#, False, False, False)
         Assert.Empty(rep.ReportFileList)

@@ -321,12 +321,17 @@ Public Class ViewerReportTests
         Assert.Equal(0, Selector.Items.Count)
     End Sub
 
+    ''' <summary>The view manager over the open record's first reader and shown members, as the menu makes it.</summary>
+    Private Function ViewDialog() As Form
+        Return CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.DialogViewSetting"),
+                                              Value(Main, "View"), CType(Value(Main, "ReaderList"), List(Of IDataReader))(0), Builder(),
+                                              Value(Main, "DispMember"), Value(Main, "DispSpan"), Value(Main, "DispFrom")), Form)
+    End Function
+
     <Fact>
     Public Sub ViewNamesAreRefusedWhenTooLongEmptyDottedOrWithForbiddenCharacters()
         Open(WriteHrp2(1))
-        Using Dlg As Form = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.DialogViewSetting"),
-                                                           Value(Main, "View"), CType(Value(Main, "ReaderList"), List(Of IDataReader))(0), Builder(),
-                                                           Value(Main, "DispMember"), Value(Main, "DispSpan"), Value(Main, "DispFrom")), Form)
+        Using Dlg As Form = ViewDialog()
             For Each Bad As String In {New String("a"c, 21), "   ", ".view", "a/b", "a,b", "a" & vbTab}
                 Assert.False(CBool(Run(Dlg, "CheckFileNameString", Bad, False)), Bad)
             Next
@@ -338,9 +343,7 @@ Public Class ViewerReportTests
     <Fact>
     Public Sub ViewManagerButtonsWaitForANewChoiceAfterTheListsReload()
         Open(WriteHrp2(1))
-        Using Dlg As Form = CType(Activator.CreateInstance(Viewer.GetType("Brilavel.SmartSiteViewer.DialogViewSetting"),
-                                                           Value(Main, "View"), CType(Value(Main, "ReaderList"), List(Of IDataReader))(0), Builder(),
-                                                           Value(Main, "DispMember"), Value(Main, "DispSpan"), Value(Main, "DispFrom")), Form)
+        Using Dlg As Form = ViewDialog()
             Dlg.Show()
             Ctl(Of TextBox)(Dlg, "TextBox1").Text = "A"
             Ctl(Of Button)(Dlg, "btnSave").PerformClick()

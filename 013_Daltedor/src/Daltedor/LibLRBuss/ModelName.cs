@@ -90,8 +90,7 @@ namespace Daltedor.LibLRBuss
             listPproductsName.Add(3, rm.GetString("Res_str3637"));
             listPproductsName.Add(4, rm.GetString("Res_str3638"));
             listPproductsName.Add(5, rm.GetString("Res_str3639"));
-            // Code 6 gets the 3640 product name even though its model name is "3638"; code 90
-            // likewise reuses another product name.
+            // Code 6 gets the 3640 product name even though its model name is "3638".
             listPproductsName.Add(6, rm.GetString("Res_str3640"));
             listPproductsName.Add(7, rm.GetString("Res_str3640"));
             listPproductsName.Add(8, rm.GetString("Res_str3645"));
@@ -100,7 +99,7 @@ namespace Daltedor.LibLRBuss
             listPproductsName.Add(22, rm.GetString("Res_str3672"));
             listPproductsName.Add(23, rm.GetString("Res_str3673"));
             listPproductsName.Add(24, rm.GetString("Res_str3674"));
-            listPproductsName.Add(90, rm.GetString("Res_str3673"));
+            listPproductsName.Add(90, rm.GetString("Res_str36355x"));
             listPproductsName.Add(100, rm.GetString("Res_strLR5001"));
             listPproductsName.Add(101, rm.GetString("Res_strLR5011"));
             listPproductsName.Add(102, rm.GetString("Res_strLR5021"));
@@ -135,9 +134,7 @@ namespace Daltedor.LibLRBuss
             listModelNameProductsName.Add("3639", rm.GetString("Res_str3639"));
             listModelNameProductsName.Add("3640", rm.GetString("Res_str3640"));
             listModelNameProductsName.Add("3645", rm.GetString("Res_str3645"));
-            // The resource key here is spelled differently from the others; if it is absent,
-            // GetString returns null and the entry holds null.
-            listModelNameProductsName.Add("3635-5x", rm.GetString("Res_strRes_str36355x"));
+            listModelNameProductsName.Add("3635-5x", rm.GetString("Res_str36355x"));
             listModelNameProductsName.Add("3670", rm.GetString("Res_str3670"));
             listModelNameProductsName.Add("3671", rm.GetString("Res_str3671"));
             listModelNameProductsName.Add("3672", rm.GetString("Res_str3672"));

@@ -210,6 +210,11 @@ namespace CsTests
             Assert.Equal(DeviceValues(509200001, 1, 501100001), RecordValues(strHrp2, "501100001"));
             Assert.True(File.Exists(Path.Combine(SettingsFolder, "Module", "SD", "REC.ini")));
             Assert.Contains("SingleFileName=", File.ReadAllText(Path.Combine(SettingsFolder, "Module", "SD", "REC.ini")));
+            // Read again into the record, where a folder now stands in the way of its day file: the read fails.
+            string strDay = Directory.GetFiles(strHrp2.Substring(0, strHrp2.Length - ".hrp2".Length), "D*.bin", SearchOption.AllDirectories)[0];
+            File.Delete(strDay);
+            Directory.CreateDirectory(strDay);
+            RunJob("ReadSdCardAndFail");
         }
 
         [Fact]
@@ -495,6 +500,19 @@ namespace CsTests
             {
                 Fail("the read did not end");
             }
+        }
+
+        private static void ReadSdCardAndFail()
+        {
+            try
+            {
+                ReadSdCard();
+            }
+            catch (InvalidOperationException ex) when (ex.Message == "the read did not end")
+            {
+                return;
+            }
+            Fail("the read ended though a day file was not written");
         }
 
         private static void WaitForAutoRead()

@@ -895,6 +895,9 @@ namespace Daltedor.OperationRecorder
                 {
                     WriteBufToDevice(INIHaveFullNmae, bufINIHave);
                 }
+                // Success unless a day file below fails to be written; the loop stops at the
+                // first one that fails.
+                bSucess = true;
                 for (int indexNewBinBuf = 0; indexNewBinBuf < listBufBIN.Count; indexNewBinBuf++)
                 {
                     // Each daily buffer is filed by the start time at header offset 4. Its folder
@@ -971,7 +974,7 @@ namespace Daltedor.OperationRecorder
                                         int allLengthCover = (int)(((uHadBINStartTime - uCurBINStartTime) / lr5000settings.IntervalSec) * lr5000settings.MeasItemCount * ConstClass.DataSize);
                                         Buffer.BlockCopy(bufBINHave, ConstClass.BIN_HEADER_LENGTH, newBuf, allLengthCover + ConstClass.BIN_HEADER_LENGTH, bufBINHave.Length - ConstClass.BIN_HEADER_LENGTH);
 
-                                        WriteBufToDevice(strBINAppendName, newBuf); bSucess = true;
+                                        bSucess = WriteBufToDevice(strBINAppendName, newBuf);
                                     }
                                     catch
                                     { bSucess = false; }
@@ -1050,7 +1053,7 @@ namespace Daltedor.OperationRecorder
                                         bufByte = BitConverter.GetBytes(DataCount);
                                         Buffer.BlockCopy(bufByte, 0, newBuf, 16, bufByte.Length);
 
-                                        WriteBufToDevice(strBINAppendName, newBuf); bSucess = true;
+                                        bSucess = WriteBufToDevice(strBINAppendName, newBuf);
                                     }
                                     catch
                                     { bSucess = false; }
@@ -1257,11 +1260,11 @@ namespace Daltedor.OperationRecorder
                         if (WriteBufToDevice(strBINAppendName, listBufBIN[indexNewBinBuf])) { bSucess = true; }
                         else { bSucess = false; }
                     }
+                    if (!bSucess)
+                    {
+                        break;
+                    }
                 }
-
-                // Once the hrp file exists, success is always reported here, whatever each file
-                // merge returned.
-                bSucess = true;
             }
             else
             {
@@ -1281,7 +1284,7 @@ namespace Daltedor.OperationRecorder
                             DateTime DateOneBuf = PublicMethods.ToDate(BitConverter.ToUInt32(listBufBIN[indexNewBinBuf], 4));
                             strBINAppendName = FullName + "\\Y" + DateOneBuf.ToString("yyyy", CultureInfo.InvariantCulture) + "_" + DateOneBuf.ToString("MM") + "\\D" + DateOneBuf.ToString("dd")
                                 + "_" + lr5000settings.SerialNumber.ToString() + "_000.bin";
-                            WriteBufToDevice(strBINAppendName, listBufBIN[indexNewBinBuf]);
+                            if (!WriteBufToDevice(strBINAppendName, listBufBIN[indexNewBinBuf])) { return false; }
                         }
                         catch
                         {
@@ -1336,7 +1339,7 @@ namespace Daltedor.OperationRecorder
                                     DateOneBuf = PublicMethods.ToDate(BitConverter.ToUInt32(listBufBIN[indexBINBuf], 4));
                                     strBINAppendName = FullName + "\\Y" + DateOneBuf.ToString("yyyy", CultureInfo.InvariantCulture) + "_" + DateOneBuf.ToString("MM") + "\\D" + DateOneBuf.ToString("dd")
                                         + "_" + lr5000settings.SerialNumber.ToString() + "_" + RunNumber.PadLeft(3, '0') + ".bin";
-                                    WriteBufToDevice(strBINAppendName, listBufBIN[indexBINBuf]);
+                                    if (!WriteBufToDevice(strBINAppendName, listBufBIN[indexBINBuf])) { return false; }
                                 }
                                 catch
                                 {

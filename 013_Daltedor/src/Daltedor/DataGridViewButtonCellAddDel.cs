@@ -17,6 +17,7 @@ namespace Daltedor
             string strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) + "\\Image\\DataCollectorSeting";
             Image image = ImageFile.FromFile(strFilePaht + "\\imgDelete_x16.png");
             graphics.DrawImage(image, (cellBounds.Location.X + 5), (cellBounds.Location.Y + 5), image.Width, image.Height);
+            image.Dispose();
         }
     }
 
@@ -33,6 +34,7 @@ namespace Daltedor
             string strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar)) + "\\Image\\DataCollectorSeting";
             Image image = ImageFile.FromFile(strFilePaht + "\\imgAdd_x16.png");
             graphics.DrawImage(image, (cellBounds.Location.X + 5), (cellBounds.Location.Y + 5), image.Width, image.Height);
+            image.Dispose();
         }
     }
 

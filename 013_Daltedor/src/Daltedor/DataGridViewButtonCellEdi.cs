@@ -32,9 +32,11 @@ namespace Daltedor
             strFilePaht = strPath.Substring(0, strPath.LastIndexOf(System.IO.Path.DirectorySeparatorChar));
             strFilePaht += "\\Image\\DataCollectorSeting";
             // Loads the icon from the Image\DataCollectorSeting folder next to the executable on
-            // every paint; a missing file makes Image.FromFile throw during painting.
+            // every paint and disposes it once drawn; a missing file makes Image.FromFile throw
+            // during painting.
             m_ImageOne = ImageFile.FromFile(strFilePaht + "\\imgEdit_x16.png");
             graphics.DrawImage(m_ImageOne, (cellBounds.Location.X + 5), (cellBounds.Location.Y + 5), m_ImageOne.Width, m_ImageOne.Height);
+            m_ImageOne.Dispose();
         }
 
         #endregion

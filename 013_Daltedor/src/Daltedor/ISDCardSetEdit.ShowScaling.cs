@@ -387,12 +387,12 @@ namespace Daltedor
                         case LR5092.LR500ModelKind.LR5020_100:
                             if (LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint == -1)
                             {
-                                SetScalingSeting.ChkPoint.Checked = true;
+                                SetScalingSeting.ChkPoint.Checked = false;
                                 SetScalingSeting.CboPoint.SelectedValue = 0;
                             }
                             else
                             {
-                                SetScalingSeting.ChkPoint.Checked = false;
+                                SetScalingSeting.ChkPoint.Checked = true;
                                 SetScalingSeting.CboPoint.SelectedValue = LR5092.LR5092CollectorSet.LRSettings.CH2.Scaling.DpPoint;
                             }
 

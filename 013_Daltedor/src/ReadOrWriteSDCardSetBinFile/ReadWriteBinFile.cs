@@ -442,15 +442,15 @@ namespace ReadOrWriteSDCardSetBinFile
 
                     SDSaveMinitypeDataMeterSetDataStructItem.m_strCHOneLowerLimitValue = SDCardSetXmlItem.m_SDCardSaveMDMSet.CHOneLowerLimitValue.ToString();
 
-                    // Stored 0 is read as 1 and any nonzero as 0.
+                    // Stored 0 is read as 0 and any nonzero as 1.
                     if (SDCardSetXmlItem.m_SDCardSaveMDMSet.iCHOneAlarmInput == 0)
                     {
-                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHOneAlarmInput = 1;
+                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHOneAlarmInput = 0;
                     }
 
                     else
                     {
-                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHOneAlarmInput = 0;
+                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHOneAlarmInput = 1;
                     }
 
                     //保存2通道设置
@@ -497,12 +497,12 @@ namespace ReadOrWriteSDCardSetBinFile
 
                     if (SDCardSetXmlItem.m_SDCardSaveMDMSet.iCHTwoAlarmInput == 0)
                     {
-                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHTwoAlarmInput = 1;
+                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHTwoAlarmInput = 0;
                     }
 
                     else
                     {
-                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHTwoAlarmInput = 0;
+                        SDSaveMinitypeDataMeterSetDataStructItem.m_iCHTwoAlarmInput = 1;
                     }
 
                     //保存记录设置

@@ -56,21 +56,22 @@ namespace Daltedor
                     // Any CHNum other than 1, including 0 or 3, is treated as channel 2.
                     if (CHNum == 1)
                     {
-                        basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                         // Convert.ToSingle parses with the current culture. Empty or non-numeric
-                        // text throws FormatException. Enabled has already been written at that
-                        // point, so the model can be left with the new on/off state and the old
-                        // limits.
-                        basesetting.CH1.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                        // text throws FormatException. Both limits are parsed before anything is
+                        // stored, so a failed parse leaves the channel's alarm as it was.
+                        float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                         // Nothing here checks that the low limit is below the high limit. Both
                         // values are stored as typed.
                         basesetting.CH1.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                        basesetting.CH1.Alarm.HiLimt = hiLimit;
+                        basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                     }
                     else
                     {
-                        basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
-                        basesetting.CH2.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                        float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                         basesetting.CH2.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                        basesetting.CH2.Alarm.HiLimt = hiLimit;
+                        basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                     }
                    
                     // The label is refreshed only after the values are stored, so it shows the
@@ -319,17 +320,19 @@ namespace Daltedor
 
                     if (CHNum == 1)
                     {
-                        basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
-                        // Culture-dependent parse. It throws on empty or non-numeric text after
-                        // Enabled has already been set.
-                        basesetting.CH1.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                        // Culture-dependent parse. It throws on empty or non-numeric text before
+                        // anything is stored.
+                        float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                         basesetting.CH1.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                        basesetting.CH1.Alarm.HiLimt = hiLimit;
+                        basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                     }
                     else
                     {
-                        basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
-                        basesetting.CH2.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                        float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                         basesetting.CH2.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                        basesetting.CH2.Alarm.HiLimt = hiLimit;
+                        basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                     }
                    
                     // The label refresh follows the stored values. The per-model panel sharing is
@@ -554,17 +557,19 @@ namespace Daltedor
 
                 if (CHNum == 1)
                 {
-                    basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
-                    // Current-culture parse. It throws FormatException on empty text, leaving the
-                    // Enabled flag already changed.
-                    basesetting.CH1.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                    // Current-culture parse. It throws FormatException on empty text before
+                    // anything is stored.
+                    float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                     basesetting.CH1.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                    basesetting.CH1.Alarm.HiLimt = hiLimit;
+                    basesetting.CH1.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                 }
                 else
                 {
-                    basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
-                    basesetting.CH2.Alarm.HiLimt = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
+                    float hiLimit = Convert.ToSingle(this.SetAlarm.TxtHiLimt.Text);
                     basesetting.CH2.Alarm.LoLimit = Convert.ToSingle(this.SetAlarm.TxtLimit.Text);
+                    basesetting.CH2.Alarm.HiLimt = hiLimit;
+                    basesetting.CH2.Alarm.Enabled = this.SetAlarm.ChkIsUse.Checked;
                 }
 
                 // The displayed text is built from the stored float values, not from the textbox

@@ -29,19 +29,19 @@ namespace Daltedor
                         // text boxes.
                         if (SetAlarm.ChkIsUse.Checked)
                         {
-                            // Enabled is stored before the limits are parsed. If Convert.ToSingle
-                            // throws, the exception leaves this method with nothing rolled back.
-                            // Empty or non-numeric text gives FormatException, and a value beyond
-                            // float range gives OverflowException. Enabled is then already true
-                            // and IsChange has not been set. If only the low text fails, HiLimt is
-                            // new and LoLimit is old.
-                            LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
+                            // Both limits are parsed before anything is stored. If Convert.ToSingle
+                            // throws, the exception leaves this method with the channel's alarm and
+                            // IsChange as they were. Empty or non-numeric text gives
+                            // FormatException, and a value beyond float range gives
+                            // OverflowException.
                             // Parsing follows the current culture's decimal separator, so "12.5"
                             // and "12,5" read differently from one machine to another. Null text
                             // yields 0 instead of throwing. Nothing here requires the high limit
                             // to be above the low one.
-                            LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
+                            float hiLimit = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
                             LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit = Convert.ToSingle(SetAlarm.TxtLimit.Text);
+                            LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt = hiLimit;
+                            LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
                             // The label reads Res_lbl3 text, high limit, a space, Res_lbl4 text,
                             // low limit. For example, high 50 and low -10 give lbl3 + "50 " + lbl4
                             // + "-10". float.ToString also uses the current culture. A ModuleKind
@@ -130,15 +130,16 @@ namespace Daltedor
                             }
                         }
                         break;
-                    // Channel 2 follows the same rules as channel 1. That covers the write order
-                    // before parsing, culture-dependent parsing, and the unchanged limits when the
-                    // box is cleared.
+                    // Channel 2 follows the same rules as channel 1. That covers parsing both
+                    // limits before anything is stored, culture-dependent parsing, and the
+                    // unchanged limits when the box is cleared.
                     default://主通道2
                         if (SetAlarm.ChkIsUse.Checked)
                         {
-                            LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
-                            LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
+                            float hiLimit = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
                             LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit = Convert.ToSingle(SetAlarm.TxtLimit.Text);
+                            LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt = hiLimit;
+                            LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
                                 // For channel 2, only LR5001 (LR5001CH2), LR5019 (LR5021CH2) and
@@ -231,14 +232,13 @@ namespace Daltedor
                     case 1://主通道1
                         if (SetAlarm.ChkIsUse.Checked)
                         {
-                            // Enabled is written before the parses below, so a bad limit text
-                            // leaves Enabled true with one or both limits unchanged and IsChange
-                            // not set.
-                            LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
                             // Culture-dependent parse: null text gives 0, while empty or
-                            // non-numeric text throws.
-                            LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
+                            // non-numeric text throws before anything is stored, so the alarm
+                            // and IsChange stay as they were.
+                            float hiLimit = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
                             LR5092CollectorSet.LRSettings.CH1.Alarm.LoLimit = Convert.ToSingle(SetAlarm.TxtLimit.Text);
+                            LR5092CollectorSet.LRSettings.CH1.Alarm.HiLimt = hiLimit;
+                            LR5092CollectorSet.LRSettings.CH1.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
                             // An unlisted ModuleKind skips the label, but the new settings and
                             // IsChange still apply.
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
@@ -319,11 +319,12 @@ namespace Daltedor
                     default://主通道2
                         if (SetAlarm.ChkIsUse.Checked)
                         {
-                            // Same ordering as above: Enabled is stored before either limit
-                            // parses.
-                            LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
-                            LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
+                            // Same ordering as above: both limits are parsed before anything is
+                            // stored.
+                            float hiLimit = Convert.ToSingle(SetAlarm.TxtHiLimt.Text);
                             LR5092CollectorSet.LRSettings.CH2.Alarm.LoLimit = Convert.ToSingle(SetAlarm.TxtLimit.Text);
+                            LR5092CollectorSet.LRSettings.CH2.Alarm.HiLimt = hiLimit;
+                            LR5092CollectorSet.LRSettings.CH2.Alarm.Enabled = SetAlarm.ChkIsUse.Checked;
                             switch (LR5092CollectorSet.LRSettings.ModuleKind)
                             {
                                 case LR5000ModuleKind.LR5001:

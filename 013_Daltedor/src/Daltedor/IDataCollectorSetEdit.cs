@@ -86,8 +86,10 @@ namespace Daltedor
                     // reads below would throw.
                     LR5000Settings LR5001 = null;
                     // Only the LR5001 case copies the comments, interval, start/stop method, times
-                    // and mode into the controls. The other kinds only pick their channel object,
-                    // so those controls keep whatever they held before.
+                    // and mode into the controls: LR5001 is the model list's first item, so
+                    // selecting it below raises no SelectedIndexChanged. For any other kind that
+                    // selection runs CboModelKind_SelectedIndexChanged, which fills these controls
+                    // from the settings that SwapLR5000Settings loads below.
                     switch ((LR500ModelKind)LR5092CollectorSet.LR5092Settings.LR5000Settings.ModuleKind)
                     {
                         case LR500ModelKind.LR5001:    //100

@@ -232,12 +232,12 @@ namespace Daltedor
 			// and the read run.
 			DataStructFile.DataStruct.subWindowOn = true;
 			// Three threads run at once: one shows the progress dialog, one runs the read, and one
-			// drives the bar and then binds and shows the results.
+			// drives the bar, waits for the read to end, and then binds and shows the results.
 			Thread threadFrmShow = new System.Threading.Thread(ShowForm);
 			threadFrmShow.Start();
 
-			Thread threadAddlr5092Read = new System.Threading.Thread(AddLR5092SetFrom5092Read);
-			threadAddlr5092Read.Start();
+			m_SettingsReadThread = new System.Threading.Thread(AddLR5092SetFrom5092Read);
+			m_SettingsReadThread.Start();
 
 			Thread threadSetProgress = new System.Threading.Thread(SetProgress);
 			threadSetProgress.Start();
@@ -264,10 +264,14 @@ namespace Daltedor
 		/// </summary>
 		private void SetProgress()
 		{
-			// The timing is fixed at 100 steps × 50 ms, about 5 s, before the tables are bound and
-			// the result window opens. Nothing here waits on the read thread.
+			// The bar takes 100 steps × 50 ms, about 5 s, and its last step waits for the read
+			// thread, so the tables are bound from the whole read however long it takes.
 			for (int i = 1; i <= 100; i++)
 			{
+				if (i == 100)
+				{
+					m_SettingsReadThread.Join();
+				}
 				frm_Progress.SetProgress(100, i);
 				Thread.Sleep(50);
 				if (i == 100)

@@ -459,13 +459,17 @@ namespace Daltedor
         }
 
         /// <summary>
-        /// The progress bar advances 100 steps of 50 ms, about 5 seconds. The grids are bound only
-        /// on the final step.
+        /// The progress bar advances 100 steps of 50 ms, about 5 seconds; its final step waits for
+        /// the read of the settings to end, and only then are the grids bound.
         /// </summary>
         private void BindDgvDataSource()
         {
             for (int i = 1; i <= 100; i++)
             {
+                if (i == 100)
+                {
+                    m_SettingsReadThread.Join();
+                }
                 frm_Progress.SetProgress(100, i);
                 Thread.Sleep(50);
 

@@ -672,15 +672,16 @@ namespace Daltedor
                 // active.
                 DataStructFile.DataStruct.subWindowOn = true;
 
-                // Three threads start here with no ordering between them. Anything they touch on
-                // the form must go through Invoke, as BindMemoryDataSource does.
+                // Three threads start here; the binding one waits for the read (m_SettingsReadThread)
+                // before it binds. Anything they touch on the form must go through Invoke, as
+                // BindMemoryDataSource does.
                 ThreadStart threadStart_ShowForm = new ThreadStart(ShowForm);
                 new Thread(threadStart_ShowForm).Start();
 
                 ThreadStart threadStart = new ThreadStart(AddLR5092SetFrom5092);
-                Thread th = new Thread(threadStart);
-                th.Priority = ThreadPriority.Highest;
-                th.Start();
+                m_SettingsReadThread = new Thread(threadStart);
+                m_SettingsReadThread.Priority = ThreadPriority.Highest;
+                m_SettingsReadThread.Start();
 
                 ThreadStart threadStart1 = new ThreadStart(BindDgvDataSource);
                 new Thread(threadStart1).Start();

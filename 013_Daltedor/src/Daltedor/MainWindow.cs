@@ -669,6 +669,8 @@ namespace Daltedor
         private IDataCollectorSet m_DataCollectorSet = new IDataCollectorSet();//显示DataCollector设置窗体
         private IDataCollectorSetReadToPC objSetReadToPc = new IDataCollectorSetReadToPC();//显示DataCollector程序启动时，判断是否从 LR5092导出数据到 PC
         private IDataCollectorSetProgress frm_Progress = new IDataCollectorSetProgress();//进度条
+        // The read of the collector's settings that the progress loop waits for before it binds them.
+        private System.Threading.Thread m_SettingsReadThread;
 
         private IDataCollectorReadEquipmentShow m_DataCollectorReadEquipmentShow = new IDataCollectorReadEquipmentShow();//有DataCollector连接计算机并要进行DataCollector数据导出前的显示窗体
         private IDataCollectorReadNullEquipmentExplain m_DataCollectorReadNullEquipmentExplain = new IDataCollectorReadNullEquipmentExplain();//没有连接计算机前显示的DataCollector数据导出前的显示窗体的说明窗体

@@ -250,10 +250,15 @@ namespace LR5092
         public static void SwapLR5092Settings(ClassLR5000Info.LR5092Settings source, ClassLR5000Info.LR5092Settings des)
         {
 
-            // Copies field by field into des, which must already hold LR5000Settings with CH1, CH2
-            // and an SD list; des keeps any field not listed here.
+            // Copies field by field into des, which must already hold an SD list; des keeps any
+            // field not listed here. des has no LR5000Settings when it was loaded from a SET file
+            // without the memory set, so a new one is made to copy into.
             des.ModuleComment = source.ModuleComment;
             des.fSendClosk = source.fSendClosk;
+            if (des.LR5000Settings == null)
+            {
+                des.LR5000Settings = new ClassLR5000Info.LR5000Settings();
+            }
             des.LR5000Settings.AutoDispOff = source.LR5000Settings.AutoDispOff;
             des.LR5000Settings.CH1_Comment = source.LR5000Settings.CH1_Comment;
             des.LR5000Settings.CH2_Comment = source.LR5000Settings.CH2_Comment;

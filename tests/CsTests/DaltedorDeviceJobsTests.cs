@@ -577,25 +577,20 @@ namespace CsTests
 
         private static void ReadCollectorSettingsToPC()
         {
+            // Kept with the card sets only, the SET file holds no collector's own settings; the
+            // collector chosen again is shown from that file.
+            ReadSettingsToPC(false);
+            m_Main.DgvMessageCellClick(0, 509200001);
+            if (LR5092.LR5092CollectorSet.LR5092Settings.LR5000Settings != null)
+            {
+                Fail("the SET file kept the collector's own settings");
+            }
             LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment = "Old";
             // The PC's collector list and screen hold another comment than the collector's (Hall).
             LR5092.LR5092EquipmentShow.DtdgvMessage.Rows[0]["ModuleComment"] = "Old";
             TextBox comment = Control<TextBox>(Screen("m_DataCollectorSet"), "TxtModelComment");
             comment.Text = "Old";
-            Form readToPC = (Form)Screen("objSetReadToPc");
-            System.Windows.Forms.Timer okTimer = new System.Windows.Forms.Timer();
-            okTimer.Interval = 100;
-            okTimer.Tick += delegate
-            {
-                if (readToPC.Visible)
-                {
-                    okTimer.Stop();
-                    Click("objSetReadToPc", "BtnOK_Click");
-                }
-            };
-            okTimer.Start();
-            Click("m_DataCollectorSet", "BtnReadSeting_Click");
-            WaitFor(() => !okTimer.Enabled && !readToPC.Visible, 20000);
+            ReadSettingsToPC(true);
             if (LR5092.LR5092CollectorSet.LR5092Settings.SD_LR5000Settings[0].ModuleComment != "Card1")
             {
                 Fail("the card set read is not shown");
@@ -604,6 +599,26 @@ namespace CsTests
             {
                 Fail("the comment read is not shown: " + comment.Text);
             }
+        }
+
+        /// <summary>Reads the collector's settings to the PC and presses OK, the collector's own settings ticked or not.</summary>
+        private static void ReadSettingsToPC(bool bBasicSet)
+        {
+            Form readToPC = (Form)Screen("objSetReadToPc");
+            System.Windows.Forms.Timer okTimer = new System.Windows.Forms.Timer();
+            okTimer.Interval = 100;
+            okTimer.Tick += delegate
+            {
+                if (readToPC.Visible)
+                {
+                    okTimer.Stop();
+                    Control<CheckBox>(readToPC, "ChkBasicSet").Checked = bBasicSet;
+                    Click("objSetReadToPc", "BtnOK_Click");
+                }
+            };
+            okTimer.Start();
+            Click("m_DataCollectorSet", "BtnReadSeting_Click");
+            WaitFor(() => !okTimer.Enabled && !readToPC.Visible, 20000);
         }
 
         private static void CopyPasteSaveOpenSmallMeterSettings()
